@@ -1,0 +1,142 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class frmSettings
+    Inherits System.Windows.Forms.Form
+
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container()
+        Dim UltraExplorerBarGroup1 As Infragistics.Win.UltraWinExplorerBar.UltraExplorerBarGroup = New Infragistics.Win.UltraWinExplorerBar.UltraExplorerBarGroup()
+        Dim UltraExplorerBarItem1 As Infragistics.Win.UltraWinExplorerBar.UltraExplorerBarItem = New Infragistics.Win.UltraWinExplorerBar.UltraExplorerBarItem()
+        Dim Appearance1 As Infragistics.Win.Appearance = New Infragistics.Win.Appearance()
+        Dim Appearance2 As Infragistics.Win.Appearance = New Infragistics.Win.Appearance()
+        Me.SplitContainer1 = New System.Windows.Forms.SplitContainer()
+        Me.btnJobQueueDisplayMode = New System.Windows.Forms.Button()
+        Me.btnDatabaseConnection = New System.Windows.Forms.Button()
+        Me.Label1 = New System.Windows.Forms.Label()
+        Me.UltraExplorerBar1 = New Infragistics.Win.UltraWinExplorerBar.UltraExplorerBar()
+        Me.tmrSync = New System.Windows.Forms.Timer(Me.components)
+        CType(Me.SplitContainer1, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.SplitContainer1.Panel1.SuspendLayout()
+        Me.SplitContainer1.Panel2.SuspendLayout()
+        Me.SplitContainer1.SuspendLayout()
+        CType(Me.UltraExplorerBar1, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.SuspendLayout()
+        '
+        'SplitContainer1
+        '
+        Me.SplitContainer1.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
+        Me.SplitContainer1.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.SplitContainer1.FixedPanel = System.Windows.Forms.FixedPanel.Panel2
+        Me.SplitContainer1.Location = New System.Drawing.Point(0, 0)
+        Me.SplitContainer1.Name = "SplitContainer1"
+        '
+        'SplitContainer1.Panel1
+        '
+        Me.SplitContainer1.Panel1.Controls.Add(Me.btnJobQueueDisplayMode)
+        Me.SplitContainer1.Panel1.Controls.Add(Me.btnDatabaseConnection)
+        Me.SplitContainer1.Panel1.Controls.Add(Me.Label1)
+        '
+        'SplitContainer1.Panel2
+        '
+        Me.SplitContainer1.Panel2.Controls.Add(Me.UltraExplorerBar1)
+        Me.SplitContainer1.Size = New System.Drawing.Size(829, 572)
+        Me.SplitContainer1.SplitterDistance = 629
+        Me.SplitContainer1.TabIndex = 0
+        '
+        'btnJobQueueDisplayMode
+        '
+        Me.btnJobQueueDisplayMode.Location = New System.Drawing.Point(184, 79)
+        Me.btnJobQueueDisplayMode.Name = "btnJobQueueDisplayMode"
+        Me.btnJobQueueDisplayMode.Size = New System.Drawing.Size(168, 37)
+        Me.btnJobQueueDisplayMode.TabIndex = 2
+        Me.btnJobQueueDisplayMode.Text = "Job Queue Display Mode"
+        Me.btnJobQueueDisplayMode.UseVisualStyleBackColor = True
+        '
+        'btnDatabaseConnection
+        '
+        Me.btnDatabaseConnection.Location = New System.Drawing.Point(10, 79)
+        Me.btnDatabaseConnection.Name = "btnDatabaseConnection"
+        Me.btnDatabaseConnection.Size = New System.Drawing.Size(168, 37)
+        Me.btnDatabaseConnection.TabIndex = 0
+        Me.btnDatabaseConnection.Text = "Database Connection"
+        Me.btnDatabaseConnection.UseVisualStyleBackColor = True
+        '
+        'Label1
+        '
+        Me.Label1.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left) _
+            Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.Label1.Font = New System.Drawing.Font("Microsoft Sans Serif", 20.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label1.Location = New System.Drawing.Point(11, 18)
+        Me.Label1.Name = "Label1"
+        Me.Label1.Size = New System.Drawing.Size(609, 41)
+        Me.Label1.TabIndex = 1
+        Me.Label1.Text = "Settings"
+        Me.Label1.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        '
+        'UltraExplorerBar1
+        '
+        Me.UltraExplorerBar1.Dock = System.Windows.Forms.DockStyle.Fill
+        UltraExplorerBarItem1.Key = "Save"
+        Appearance1.Image = My.Resources.Resources.DefaultButton
+        UltraExplorerBarItem1.Settings.AppearancesLarge.ActiveAppearance = Appearance1
+        Appearance2.Image = My.Resources.Resources.DefaultButton
+        UltraExplorerBarItem1.Settings.AppearancesLarge.Appearance = Appearance2
+        UltraExplorerBarItem1.Text = "Save"
+        UltraExplorerBarGroup1.Items.AddRange(New Infragistics.Win.UltraWinExplorerBar.UltraExplorerBarItem() {UltraExplorerBarItem1})
+        UltraExplorerBarGroup1.Text = "Settings"
+        Me.UltraExplorerBar1.Groups.AddRange(New Infragistics.Win.UltraWinExplorerBar.UltraExplorerBarGroup() {UltraExplorerBarGroup1})
+        Me.UltraExplorerBar1.GroupSettings.Style = CType(5, Infragistics.Win.UltraWinExplorerBar.GroupStyle)
+        Me.UltraExplorerBar1.ImageSizeLarge = New System.Drawing.Size(64, 64)
+        Me.UltraExplorerBar1.Location = New System.Drawing.Point(0, 0)
+        Me.UltraExplorerBar1.Name = "UltraExplorerBar1"
+        Me.UltraExplorerBar1.Size = New System.Drawing.Size(192, 568)
+        Me.UltraExplorerBar1.Style = CType(1, Infragistics.Win.UltraWinExplorerBar.UltraExplorerBarStyle)
+        Me.UltraExplorerBar1.TabIndex = 0
+        '
+        'tmrSync
+        '
+        Me.tmrSync.Interval = 1000
+        '
+        'frmSettings
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.ClientSize = New System.Drawing.Size(829, 572)
+        Me.Controls.Add(Me.SplitContainer1)
+        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.None
+        Me.Name = "frmSettings"
+        Me.Text = "Sync To Device"
+        Me.SplitContainer1.Panel1.ResumeLayout(False)
+        Me.SplitContainer1.Panel2.ResumeLayout(False)
+        CType(Me.SplitContainer1, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.SplitContainer1.ResumeLayout(False)
+        CType(Me.UltraExplorerBar1, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.ResumeLayout(False)
+
+    End Sub
+
+    Friend WithEvents SplitContainer1 As System.Windows.Forms.SplitContainer
+    Friend WithEvents UltraExplorerBar1 As Infragistics.Win.UltraWinExplorerBar.UltraExplorerBar
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents tmrSync As System.Windows.Forms.Timer
+    Friend WithEvents btnDatabaseConnection As System.Windows.Forms.Button
+    Friend WithEvents btnJobQueueDisplayMode As System.Windows.Forms.Button
+End Class
