@@ -4,7 +4,7 @@ Imports System.Threading
 Partial Friend NotInheritable Class clsDbJobs
 
     ' Db Method 1: Insert record into table
-    Friend Overloads Shared Sub Insert(ByVal scConnection As SqlConnection, ByVal guidID As Guid, ByVal guidPaintID As Nullable(Of Guid), _
+    Friend Shared Sub Insert(ByVal scConnection As SqlConnection, ByVal guidID As Guid, ByVal guidPaintID As Nullable(Of Guid), _
                                        ByVal intPriority As Nullable(Of Int32), ByVal strCustomer As String, _
                                        ByVal strManufacturer As String, ByVal strColor As String, ByVal strPhoneNumber As String, _
                                        ByVal strYear As String, ByVal strPaintCode As String, ByVal strQty As String, ByVal strUOM As String, _
@@ -177,7 +177,7 @@ Partial Friend NotInheritable Class clsDbJobs
     ''' must belong to scConnection. The row becomes visible to other connections only when the
     ''' caller commits. If the caller rolls back, the returned ID no longer matches any row.
     ''' </summary>
-    Friend Overloads Shared Function Insert(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, _
+    Friend Shared Function Insert(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, _
                                             ByVal guidPaintID As Nullable(Of Guid), ByVal intPriority As Nullable(Of Int32), _
                                             ByVal strCustomer As String, ByVal strManufacturer As String, ByVal strColor As String, _
                                             ByVal strPhoneNumber As String, ByVal strYear As String, ByVal strPaintCode As String, _
@@ -342,7 +342,7 @@ Partial Friend NotInheritable Class clsDbJobs
     ''' belong to scConnection. Whether a repeated ID is rejected depends on the keys of the
     ''' Jobs table. If it is rejected, the error arrives wrapped as ApplicationException.
     ''' </summary>
-    Friend Overloads Shared Sub Insert(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, _
+    Friend Shared Sub Insert(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, _
                                        ByVal guidID As Guid, ByVal guidPaintID As Nullable(Of Guid), ByVal intPriority As Nullable(Of Int32), _
                                        ByVal strCustomer As String, ByVal strManufacturer As String, ByVal strColor As String, _
                                        ByVal strPhoneNumber As String, ByVal strYear As String, ByVal strPaintCode As String, _

@@ -16,7 +16,7 @@ Partial Friend NotInheritable Class clsDbJobs
 	''' New SqlParameter("@ParameterName", ParameterValue)</param>
 	''' <returns>A typed DataTable containing 0, 1 or more rows of Jobs data.</returns>
 	''' <remarks></remarks>
-	Friend Overloads Shared Function GetDataTableLike(ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As clsDtJobs
+	Friend Shared Function GetDataTableLike(ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As clsDtJobs
 		Try
 			Dim asFilter As New List(Of String)
 			Dim strSQL = "SELECT [ID], [PaintID], [Priority], [Customer], [Manufacturer], [Color], [PhoneNumber], " _
@@ -80,7 +80,7 @@ Partial Friend NotInheritable Class clsDbJobs
 	''' Same filtering as GetDataTableLike, plus ORDER BY. strOrderBy is rebuilt from known Jobs
 	''' columns before any SQL is built, so a bad sort expression fails before the query runs.
 	''' </summary>
-	Friend Overloads Shared Function GetDataTableLikeSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As clsDtJobs
+	Friend Shared Function GetDataTableLikeSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As clsDtJobs
 		Try
 			' Normalizing inside the Try means an invalid or Nothing sort expression reaches the
 			' caller as ApplicationException, not ArgumentException.
@@ -139,7 +139,7 @@ Partial Friend NotInheritable Class clsDbJobs
 	''' <summary>
 	''' Reads by ID only. Returns an empty table when no row has that ID.
 	''' </summary>
-	Friend Overloads Shared Function GetDataTable(ByVal scConnection As SqlConnection, ByVal guidID As System.Guid) As clsDtJobs
+	Friend Shared Function GetDataTable(ByVal scConnection As SqlConnection, ByVal guidID As System.Guid) As clsDtJobs
 		Try
 
 			Dim strSQL = "SELECT [ID], [PaintID], [Priority], [Customer], [Manufacturer], [Color], [PhoneNumber], " _
@@ -168,7 +168,7 @@ Partial Friend NotInheritable Class clsDbJobs
 	''' <summary>
 	''' The sort only changes anything if more than one row shares the ID.
 	''' </summary>
-	Friend Overloads Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal guidID As System.Guid) As clsDtJobs
+	Friend Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal guidID As System.Guid) As clsDtJobs
 		Try
 			strOrderBy = NormalizedOrderBy(strOrderBy)
 
@@ -207,7 +207,7 @@ Partial Friend NotInheritable Class clsDbJobs
 	''' </summary>
 	''' <returns>A CodeSmith-typed DataSet containing the data from the Jobs table.</returns>
 	''' <remarks></remarks>
-	Friend Overloads Shared Function GetDataSet(ByVal scConnection As SqlConnection) As clsDsJobs
+	Friend Shared Function GetDataSet(ByVal scConnection As SqlConnection) As clsDsJobs
 		' No filter and no sort: every row of Jobs is read.
 		Try
 
@@ -236,7 +236,7 @@ Partial Friend NotInheritable Class clsDbJobs
 	''' <summary>
 	''' Whole table, sorted by the normalized expression.
 	''' </summary>
-	Friend Overloads Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection) As clsDsJobs
+	Friend Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection) As clsDsJobs
 		Try
 			strOrderBy = NormalizedOrderBy(strOrderBy)
 
@@ -270,7 +270,7 @@ Partial Friend NotInheritable Class clsDbJobs
 	''' New SqlParameter("@ParameterName", ParameterValue)</param>
 	''' <returns>A CodeSmith-typed DataSet containing 0, 1 or more rows of Jobs data.</returns>
 	''' <remarks></remarks>
-	Friend Overloads Shared Function GetDataSet(ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As clsDsJobs
+	Friend Shared Function GetDataSet(ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As clsDsJobs
 		Try
 			Dim asFilter As New List(Of String)
 			Dim strSQL = "SELECT [ID], [PaintID], [Priority], [Customer], [Manufacturer], [Color], [PhoneNumber], " _
@@ -313,7 +313,7 @@ Partial Friend NotInheritable Class clsDbJobs
 	''' <summary>
 	''' Exact-match filtering as in GetDataSet, plus ORDER BY appended after the WHERE clause.
 	''' </summary>
-	Friend Overloads Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As clsDsJobs
+	Friend Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As clsDsJobs
 		Try
 			strOrderBy = NormalizedOrderBy(strOrderBy)
 			Dim asFilter As New List(Of String)
@@ -364,7 +364,7 @@ Partial Friend NotInheritable Class clsDbJobs
 	''' New SqlParameter("@ParameterName", ParameterValue)</param>
 	''' <returns>A CodeSmith-typed DataSet containing 0, 1 or more rows of Jobs data.</returns>
 	''' <remarks></remarks>
-	Friend Overloads Shared Function GetDataSetLike(ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As clsDsJobs
+	Friend Shared Function GetDataSetLike(ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As clsDsJobs
 		Try
 			Dim asFilter As New List(Of String)
 			Dim strSQL = "SELECT [ID], [PaintID], [Priority], [Customer], [Manufacturer], [Color], [PhoneNumber], " _
@@ -411,7 +411,7 @@ Partial Friend NotInheritable Class clsDbJobs
 	''' LIKE filtering for strings and = for other values, plus ORDER BY appended after the WHERE
 	''' clause.
 	''' </summary>
-	Friend Overloads Shared Function GetDataSetLikeSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As clsDsJobs
+	Friend Shared Function GetDataSetLikeSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As clsDsJobs
 		Try
 			strOrderBy = NormalizedOrderBy(strOrderBy)
 			Dim asFilter As New List(Of String)
@@ -464,7 +464,7 @@ Partial Friend NotInheritable Class clsDbJobs
 	''' <summary>
 	''' Same lookup as GetDataTable by ID, but the rows land in the "Jobs" table of a data set.
 	''' </summary>
-	Friend Overloads Shared Function GetDataSet(ByVal scConnection As SqlConnection, ByVal guidID As System.Guid) As clsDsJobs
+	Friend Shared Function GetDataSet(ByVal scConnection As SqlConnection, ByVal guidID As System.Guid) As clsDsJobs
 		Try
 
 			Dim strSQL = "SELECT [ID], [PaintID], [Priority], [Customer], [Manufacturer], [Color], [PhoneNumber], " _
@@ -490,7 +490,7 @@ Partial Friend NotInheritable Class clsDbJobs
 			Throw New ApplicationException("clsDbJobs.GetDataSet: Error retrieving data from table ""Jobs"": " & ex.Message, ex)
 		End Try
 	End Function
-	Friend Overloads Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal guidID As System.Guid) As clsDsJobs
+	Friend Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal guidID As System.Guid) As clsDsJobs
 		Try
 			strOrderBy = NormalizedOrderBy(strOrderBy)
 
@@ -526,7 +526,7 @@ Partial Friend NotInheritable Class clsDbJobs
 	''' <summary>
 	''' Same query and result as GetDataSet by ID. Only the prefix of the error message differs.
 	''' </summary>
-	Friend Overloads Shared Function GetRecord(ByVal scConnection As SqlConnection _
+	Friend Shared Function GetRecord(ByVal scConnection As SqlConnection _
 																			  , ByVal guidID As System.Guid _
 																			  ) As clsDsJobs
 
@@ -559,7 +559,7 @@ Partial Friend NotInheritable Class clsDbJobs
 	''' Exact-match filtering for every value, strings included. No parameters returns the whole
 	''' table.
 	''' </summary>
-	Friend Overloads Shared Function GetRecord(ByVal scConnection As SqlConnection, _
+	Friend Shared Function GetRecord(ByVal scConnection As SqlConnection, _
 																			 ByVal ParamArray aspParams() As SqlParameter _
 																			  ) As clsDsJobs
 
@@ -603,7 +603,7 @@ Partial Friend NotInheritable Class clsDbJobs
 	''' Strings are compared with LIKE and other values with =. No parameters returns the whole
 	''' table.
 	''' </summary>
-	Friend Overloads Shared Function GetRecordLike(ByVal scConnection As SqlConnection, _
+	Friend Shared Function GetRecordLike(ByVal scConnection As SqlConnection, _
 																			 ByVal ParamArray aspParams() As SqlParameter _
 																			  ) As clsDsJobs
 
@@ -662,7 +662,7 @@ Partial Friend NotInheritable Class clsDbJobs
 	''' <param name="stTransaction">The SqlTransaction in which the SELECT will run.</param>
 	''' <returns></returns>
 	''' <remarks></remarks>
-	Friend Overloads Shared Function GetDataRow(ByVal scConnection As SqlConnection _
+	Friend Shared Function GetDataRow(ByVal scConnection As SqlConnection _
 												  , ByVal stTransaction As SqlTransaction _
 												  ) As clsDrJobs
 		' Stays Nothing when the query returns no rows, and that is what the caller gets back.

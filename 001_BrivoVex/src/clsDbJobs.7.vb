@@ -4,11 +4,6 @@ Imports System.Data.SqlClient
 
 Partial Friend NotInheritable Class clsDbJobs
 
-	' * Columns of table "Jobs" that may be referenced in an ORDER BY clause.
-	Private Shared ReadOnly astrSortColumns As String() = {"ID", "PaintID", "Priority", "Customer", "Manufacturer", "Color", _
-	 "PhoneNumber", "Year", "PaintCode", "Qty", "UOM", "AdditionalInfo", "CreatedBy", "EnteredDate", "PickupTime", _
-	 "IsFinished", "FinishedDate", "IsDeleted", "DeletedDate", "PaintMixer"}
-
 	' * Builds an ORDER BY list from "<Column> [ASC|DESC], ..." using only columns of table "Jobs".
 	Private Shared Function BuildOrderBy(ByVal strOrderBy As String) As String
 		' Each comma-separated item becomes one "[Column] [DIRECTION]" part. For example,

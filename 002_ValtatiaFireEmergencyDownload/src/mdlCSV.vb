@@ -53,7 +53,7 @@ Module mdlCSV
                     If lstNewFields.Count > lstFields.Count Then
                         Dim i As Integer
 
-                        For i = lstFields.Count - 1 To lstNewFields.Count - 1
+                        For i = lstFields.Count To lstNewFields.Count - 1
                             lstFields.Add("Field" & i + 1)
                             dt.Columns.Add(New DataColumn("Field" & i + 1))
                         Next
