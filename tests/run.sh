@@ -15,6 +15,7 @@ mono stubs/SqlServer/bin/Release/net48/SqlServer.exe "$strPort" "$strData" \
   001_BrivoVex/src/Database 002_ValtatiaFireEmergencyDownload/src/Database > "$strData/server.log" 2>&1 &
 intServer=$!
 trap 'kill $intServer 2>/dev/null' EXIT
+for i in $(seq 100); do (echo > "/dev/tcp/127.0.0.1/$strPort") 2>/dev/null && break; sleep 0.2; done
 export SQLSERVER_PORT=$strPort
 strRunner=$(ls "${NUGET_PACKAGES:-$HOME/.nuget/packages}"/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe)
 intFailedRuns=0
