@@ -1,6 +1,11 @@
 Public Class frmMain
     Dim m_frm As System.Windows.Forms.Form
     Private Sub LoadStatusStrip()
+        ' Read from the current connection string each time, so a change saved in
+        ' frmDatabaseConnection shows at the next tick.
+        Dim scsbBuilder As New System.Data.SqlClient.SqlConnectionStringBuilder(g_strConnectionString)
+        tstripServerName.Text = scsbBuilder.DataSource
+        tstripDatabase.Text = scsbBuilder.InitialCatalog
     End Sub
 
     Private Sub UltraExplorerBar1_ItemClick(sender As Object, e As Infragistics.Win.UltraWinExplorerBar.ItemEventArgs) Handles UltraExplorerBar1.ItemClick
@@ -12,27 +17,27 @@ Public Class frmMain
         Select Case e.Item.Key
             Case "Jobs"
                 m_frm = New frmJobView
-                m_frm.MdiParent = Me
-                ' MdiParent must be set first: it makes the form non-top-level, and WinForms
-                ' rejects a top-level form as a child of the panel.
+                m_frm.TopLevel = False
+                ' TopLevel must be cleared first: WinForms rejects a top-level form as a child of
+                ' the panel, and Mono also rejects an MDI child there.
                 m_frm.Parent = SplitContainer1.Panel2
                 m_frm.Dock = DockStyle.Fill
                 m_frm.Show()
             Case "Paint Mixer"
                 m_frm = New frmPaintMixerView
-                m_frm.MdiParent = Me
+                m_frm.TopLevel = False
                 m_frm.Parent = SplitContainer1.Panel2
                 m_frm.Dock = DockStyle.Fill
                 m_frm.Show()
             Case "Board Status"
                 m_frm = New frmBoardStatus
-                m_frm.MdiParent = Me
+                m_frm.TopLevel = False
                 m_frm.Parent = SplitContainer1.Panel2
                 m_frm.Dock = DockStyle.Fill
                 m_frm.Show()
             Case "Settings"
                 m_frm = New frmSettings
-                m_frm.MdiParent = Me
+                m_frm.TopLevel = False
                 m_frm.Parent = SplitContainer1.Panel2
                 m_frm.Dock = DockStyle.Fill
                 m_frm.Show()
@@ -59,7 +64,7 @@ Public Class frmMain
             ' start.
             Me.UltraExplorerBar1.Groups(0).Items("Jobs").Active = True
             m_frm = New frmJobView
-            m_frm.MdiParent = Me
+            m_frm.TopLevel = False
             m_frm.Parent = SplitContainer1.Panel2
             m_frm.Dock = DockStyle.Fill
             m_frm.Show()

@@ -34,11 +34,17 @@ Public Class frmSettings
     End Sub
 
     Private Sub btnDatabaseConnection_Click(sender As Object, e As EventArgs) Handles btnDatabaseConnection.Click
-
+        ' Opens modally, so the settings view waits until the connection dialog closes.
+        Using objDB As New frmDatabaseConnection
+            objDB.ShowDialog()
+        End Using
     End Sub
 
     Private Sub UltraExplorerBar1_ItemClick(sender As Object, e As Infragistics.Win.UltraWinExplorerBar.ItemEventArgs) Handles UltraExplorerBar1.ItemClick
-
+        Select Case e.Item.Key
+            Case "Save"
+                SaveSettings()
+        End Select
     End Sub
 
     Private Sub btnJobQueueDisplayMode_Click(sender As Object, e As EventArgs) Handles btnJobQueueDisplayMode.Click
