@@ -31,6 +31,8 @@ Public Class frmRFIDCalibrate
 		If m_rrRfid IsNot Nothing Then
 			m_rrRfid.Close()
 			m_rrRfid.Dispose()
+			' Letting go of the reader detaches its events: its tag timer goes on and would call this closed form.
+			m_rrRfid = Nothing
 		End If
 	End Sub
 

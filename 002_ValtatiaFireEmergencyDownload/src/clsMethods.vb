@@ -3,6 +3,10 @@ Imports System.Runtime.InteropServices
 Imports System.Data.OleDb
 Public Class clsMethods
 
+    ' LogonUser's logon type and provider, as CreateCSVFile passes them (9 and 0).
+    Public Const LOGON32_LOGON_NEW_CREDENTIALS As Integer = 9
+    Public Const LOGON32_PROVIDER_DEFAULT As Integer = 0
+
     Public Declare Auto Function LogonUser Lib "advapi32.dll" ( _
 ByVal un As String, _
 ByVal domain As String, _

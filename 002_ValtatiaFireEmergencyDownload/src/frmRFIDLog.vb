@@ -244,7 +244,7 @@ Public Class frmRFIDLog
     Private Sub ImportItemToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ImportItemToolStripMenuItem.Click
         If OpenFileDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then
             Try
-                m_dtImportingItems = clsMethods.ReadCSVFileToDataTable(OpenFileDialog1.FileName, ",", True)
+                m_dtImportingItems = mdlCSV.ReadCsvToDataTable(IO.File.OpenRead(OpenFileDialog1.FileName), True)
                 Dim intTotalItem As Integer = m_dtImportingItems.Rows.Count
                 ' The worker is started before ShowDialog. ShowDialog then blocks here until the
                 ' completed handler closes the status form.
@@ -316,8 +316,8 @@ Public Class frmRFIDLog
         Application.DoEvents()
         System.Threading.Thread.Sleep(2000)
         If Not m_WatingStatus Is Nothing Then
-            m_WatingStatus.Dispose()
             m_WatingStatus.Close()
+            m_WatingStatus.Dispose()
         End If
     End Sub
 

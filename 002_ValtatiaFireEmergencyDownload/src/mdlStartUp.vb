@@ -476,6 +476,7 @@ Partial Module mdlStartUp
             Dim iconMenu As New System.Windows.Forms.ContextMenuStrip()
             m_RFIDMenu = CType(iconMenu.Items.Add("&RFID Tracking"), ToolStripItem)
             m_settingsMenu = CType(iconMenu.Items.Add("&Settings"), ToolStripItem)
+            m_auditMenu = CType(iconMenu.Items.Add("&Audit"), ToolStripItem)
             m_exitMenu = CType(iconMenu.Items.Add("&Exit"), ToolStripItem)
             m_NotifyIcon.BalloonTipTitle = Application.ProductName & " " & Application.ProductVersion
             m_NotifyIcon.BalloonTipText = "Please connect mobile device via USB to download database"
