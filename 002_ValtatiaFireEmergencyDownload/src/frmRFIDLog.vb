@@ -297,7 +297,8 @@ Public Class frmRFIDLog
                 bgWorker.ReportProgress(Convert.ToInt32(i * (100 / intTotalItem)))
             Next
         Catch ex As Exception
-            MessageBox.Show(ex.Message)
+            ' Shown from the UI thread: a message box on the worker thread can't be answered under Mono.
+            Me.Invoke(New MethodInvoker(Sub() MessageBox.Show(ex.Message)))
         End Try
     End Sub
 

@@ -27,8 +27,8 @@ Public Class frmWatingStatus
             ' CancelAsync only raises CancellationPending; the worker must check it and stop
             ' itself.
             m_bgWorkerSyncData.CancelAsync()
-            MyBase.Dispose()
             Me.Close()
+            MyBase.Dispose()
         End If
     End Sub
 

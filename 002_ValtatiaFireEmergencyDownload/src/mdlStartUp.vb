@@ -53,6 +53,9 @@ Partial Module mdlStartUp
             End If
         Catch ex As Exception
         End Try
+        ' A tray icon still shown at exit is removed by its finalizer, which under Mono waits on the
+        ' display for good and keeps the process alive.
+        m_NotifyIcon.Visible = False
         Application.Exit()
     End Sub
 
@@ -462,9 +465,13 @@ Partial Module mdlStartUp
         Try
             ' A second instance exits silently when a process of the same name is already running.
             For Each pr As Process In Process.GetProcesses()
-                If pr.ProcessName = Process.GetCurrentProcess().ProcessName And pr.Id <> Process.GetCurrentProcess().Id Then
-                    Exit Sub
-                End If
+                ' A process that ends during the loop has no name left to read; it is skipped.
+                Try
+                    If pr.ProcessName = Process.GetCurrentProcess().ProcessName And pr.Id <> Process.GetCurrentProcess().Id Then
+                        Exit Sub
+                    End If
+                Catch ex As InvalidOperationException
+                End Try
             Next
             ' Must run before the timer setup, which reads g_intSyncDataInMinutes.
             ConfigurationSettings()
