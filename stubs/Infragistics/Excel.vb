@@ -20,28 +20,18 @@ Namespace Infragistics.Documents.Excel
 
     Public Enum HorizontalCellAlignment
         [Default]
-        General
         Left
         Center
-        Right
     End Enum
 
     Public Enum VerticalCellAlignment
         [Default]
-        Top
         Center
-        Bottom
     End Enum
 
     Public Enum CellBorderLineStyle
         [Default]
-        None
         Thin
-        Medium
-        Dashed
-        Dotted
-        Thick
-        [Double]
     End Enum
 
     Public Class Workbook
@@ -89,16 +79,6 @@ Namespace Infragistics.Documents.Excel
                 Return New Worksheet(m_book, m_book.m_wb.GetSheetAt(index))
             End Get
         End Property
-
-        Public ReadOnly Property Count As Integer
-            Get
-                Return m_book.m_wb.NumberOfSheets
-            End Get
-        End Property
-
-        Public Function Add(strName As String) As Worksheet
-            Return New Worksheet(m_book, m_book.m_wb.CreateSheet(strName))
-        End Function
     End Class
 
     Public Class Worksheet
@@ -113,12 +93,6 @@ Namespace Infragistics.Documents.Excel
             Rows = New WorksheetRowCollection(Me)
             MergedCellsRegions = New WorksheetMergedCellsRegionCollection(Me)
         End Sub
-
-        Public ReadOnly Property Name As String
-            Get
-                Return m_sheet.SheetName
-            End Get
-        End Property
 
         Friend Function GetCell(intRow As Integer, intCol As Integer) As ICell
             Dim row As IRow = If(m_sheet.GetRow(intRow), m_sheet.CreateRow(intRow))
@@ -182,17 +156,7 @@ Namespace Infragistics.Documents.Excel
 
         ''' <summary>Text, a number (any numeric type, stored as Double), Boolean or DateTime; Nothing or
         ''' DBNull empties the cell; anything else is stored as its text.</summary>
-        Public Property Value As Object
-            Get
-                Select Case m_cell.CellType
-                    Case CellType.Numeric
-                        If DateUtil.IsCellDateFormatted(m_cell) Then Return m_cell.DateCellValue
-                        Return m_cell.NumericCellValue
-                    Case CellType.String : Return m_cell.StringCellValue
-                    Case CellType.Boolean : Return m_cell.BooleanCellValue
-                    Case Else : Return Nothing
-                End Select
-            End Get
+        Public WriteOnly Property Value As Object
             Set(value As Object)
                 SetValue(m_cell, value, CellFormat)
             End Set
@@ -247,10 +211,7 @@ Namespace Infragistics.Documents.Excel
         End Sub
 
         ''' <summary>The region's value is held by its top-left cell.</summary>
-        Public Property Value As Object
-            Get
-                Return New WorksheetCell(Nothing, m_arrCells(0)).Value
-            End Get
+        Public WriteOnly Property Value As Object
             Set(value As Object)
                 WorksheetCell.SetValue(m_arrCells(0), value, CellFormat)
             End Set
@@ -268,12 +229,6 @@ Namespace Infragistics.Documents.Excel
             m_arrCells = arrCells
         End Sub
 
-        Private ReadOnly Property Style As ICellStyle
-            Get
-                Return m_arrCells(0).CellStyle
-            End Get
-        End Property
-
         Private Sub Restyle(strProperty As String, objValue As Object, setter As Action(Of ICellStyle))
             For Each cell As ICell In m_arrCells
                 Dim strKey As String = cell.CellStyle.Index & "|" & strProperty & "|" & CStr(objValue)
@@ -288,80 +243,55 @@ Namespace Infragistics.Documents.Excel
             Next
         End Sub
 
-        ''' <summary>Maps between this file's enums and NPOI's by member name; Default and unknown names
-        ''' give the fallback.</summary>
+        ''' <summary>Maps this file's enums to NPOI's by member name; Default gives the fallback.</summary>
         Private Shared Function Map(Of T As Structure)(value As Object, fallback As T) As T
             Dim result As T = Nothing
             Return If([Enum].TryParse(value.ToString(), result), result, fallback)
         End Function
 
-        Public Property FormatString As String
-            Get
-                Return Style.GetDataFormatString()
-            End Get
+        Public WriteOnly Property FormatString As String
             Set(value As String)
                 Restyle("Format", value, Sub(st) st.DataFormat = m_book.m_wb.CreateDataFormat().GetFormat(value))
             End Set
         End Property
 
-        Public Property ShrinkToFit As ExcelDefaultableBoolean
-            Get
-                Return If(Style.ShrinkToFit, ExcelDefaultableBoolean.True, ExcelDefaultableBoolean.False)
-            End Get
+        Public WriteOnly Property ShrinkToFit As ExcelDefaultableBoolean
             Set(value As ExcelDefaultableBoolean)
                 Restyle("Shrink", value, Sub(st) st.ShrinkToFit = (value = ExcelDefaultableBoolean.True))
             End Set
         End Property
 
-        Public Property Alignment As HorizontalCellAlignment
-            Get
-                Return Map(Style.Alignment, HorizontalCellAlignment.Default)
-            End Get
+        Public WriteOnly Property Alignment As HorizontalCellAlignment
             Set(value As HorizontalCellAlignment)
                 Restyle("HAlign", value, Sub(st) st.Alignment = Map(value, NPOI.SS.UserModel.HorizontalAlignment.General))
             End Set
         End Property
 
-        Public Property VerticalAlignment As VerticalCellAlignment
-            Get
-                Return Map(Style.VerticalAlignment, VerticalCellAlignment.Default)
-            End Get
+        Public WriteOnly Property VerticalAlignment As VerticalCellAlignment
             Set(value As VerticalCellAlignment)
                 Restyle("VAlign", value, Sub(st) st.VerticalAlignment = Map(value, NPOI.SS.UserModel.VerticalAlignment.Bottom))
             End Set
         End Property
 
-        Public Property TopBorderStyle As CellBorderLineStyle
-            Get
-                Return Map(Style.BorderTop, CellBorderLineStyle.Default)
-            End Get
+        Public WriteOnly Property TopBorderStyle As CellBorderLineStyle
             Set(value As CellBorderLineStyle)
                 Restyle("Top", value, Sub(st) st.BorderTop = Map(value, BorderStyle.None))
             End Set
         End Property
 
-        Public Property BottomBorderStyle As CellBorderLineStyle
-            Get
-                Return Map(Style.BorderBottom, CellBorderLineStyle.Default)
-            End Get
+        Public WriteOnly Property BottomBorderStyle As CellBorderLineStyle
             Set(value As CellBorderLineStyle)
                 Restyle("Bottom", value, Sub(st) st.BorderBottom = Map(value, BorderStyle.None))
             End Set
         End Property
 
-        Public Property LeftBorderStyle As CellBorderLineStyle
-            Get
-                Return Map(Style.BorderLeft, CellBorderLineStyle.Default)
-            End Get
+        Public WriteOnly Property LeftBorderStyle As CellBorderLineStyle
             Set(value As CellBorderLineStyle)
                 Restyle("Left", value, Sub(st) st.BorderLeft = Map(value, BorderStyle.None))
             End Set
         End Property
 
-        Public Property RightBorderStyle As CellBorderLineStyle
-            Get
-                Return Map(Style.BorderRight, CellBorderLineStyle.Default)
-            End Get
+        Public WriteOnly Property RightBorderStyle As CellBorderLineStyle
             Set(value As CellBorderLineStyle)
                 Restyle("Right", value, Sub(st) st.BorderRight = Map(value, BorderStyle.None))
             End Set

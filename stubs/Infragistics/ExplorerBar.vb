@@ -7,7 +7,6 @@ Imports System.ComponentModel
 Namespace Infragistics.Win.UltraWinExplorerBar
 
     Public Enum UltraExplorerBarStyle
-        ExplorerBar = 0
         Listbar = 1
     End Enum
 

@@ -27,7 +27,6 @@ Namespace Infragistics.Win.UltraWinGrid
     Public Enum SelectType
         [Default]
         None
-        [Single]
         Extended
     End Enum
 
@@ -173,26 +172,14 @@ Namespace Infragistics.Win.UltraWinGrid
             m_col = col
         End Sub
 
-        Public ReadOnly Property Key As String
-            Get
-                Return m_col.Name
-            End Get
-        End Property
-
-        Public Property Hidden As Boolean
-            Get
-                Return Not m_col.Visible
-            End Get
+        Public WriteOnly Property Hidden As Boolean
             Set(value As Boolean)
                 m_col.Visible = Not value
             End Set
         End Property
 
         ''' <summary>A .NET format string for the column's values, e.g. "dd-MM-yyyy".</summary>
-        Public Property Format As String
-            Get
-                Return m_col.DefaultCellStyle.Format
-            End Get
+        Public WriteOnly Property Format As String
             Set(value As String)
                 m_col.DefaultCellStyle.Format = value
             End Set
@@ -266,13 +253,10 @@ Namespace Infragistics.Win.UltraWinGrid
             m_cell = cell
         End Sub
 
-        Public Property Value As Object
+        Public ReadOnly Property Value As Object
             Get
                 Return m_cell.Value
             End Get
-            Set(value As Object)
-                m_cell.Value = value
-            End Set
         End Property
     End Class
 
@@ -339,7 +323,7 @@ Namespace Infragistics.Win.UltraWinGrid
 
     Public Class RowsCollection
         Implements IEnumerable
-        Private ReadOnly m_lstRows As List(Of UltraGridRow)
+        Friend ReadOnly m_lstRows As List(Of UltraGridRow)
 
         Friend Sub New(rows As IEnumerable)
             m_lstRows = New List(Of UltraGridRow)
@@ -348,18 +332,6 @@ Namespace Infragistics.Win.UltraWinGrid
             Next
             m_lstRows.Sort(Function(a, b) a.Index.CompareTo(b.Index))
         End Sub
-
-        Public ReadOnly Property Count As Integer
-            Get
-                Return m_lstRows.Count
-            End Get
-        End Property
-
-        Default Public ReadOnly Property Item(index As Integer) As UltraGridRow
-            Get
-                Return m_lstRows(index)
-            End Get
-        End Property
 
         ''' <summary>The grid shows one flat table: there are no child rows to expand.</summary>
         Public Sub ExpandAll(blnRecursive As Boolean)
@@ -399,12 +371,6 @@ Namespace Infragistics.Win.UltraWinGrid
 
     Public Class BeforeRowsDeletedEventArgs
         Inherits CancelEventArgs
-        Public ReadOnly Property Rows As UltraGridRow()
-        Public Property DisplayPromptMsg As Boolean = True
-
-        Public Sub New(rows As UltraGridRow())
-            Me.Rows = rows
-        End Sub
     End Class
 
     Public Class UltraGrid
@@ -426,10 +392,7 @@ Namespace Infragistics.Win.UltraWinGrid
         End Sub
 
         ''' <summary>A DataSet shows its first table; a DataTable or list shows as it is.</summary>
-        Public Shadows Property DataSource As Object
-            Get
-                Return m_objDataSource
-            End Get
+        Public Shadows WriteOnly Property DataSource As Object
             Set(value As Object)
                 m_objDataSource = value
                 DataBind()
@@ -477,20 +440,16 @@ Namespace Infragistics.Win.UltraWinGrid
         End Function
 
         ''' <summary>What the Delete key does: when AllowDelete isn't False and rows are selected, raise
-        ''' BeforeRowsDeleted; unless cancelled (or refused at the prompt) remove the rows from the
-        ''' bound table (marked deleted) and raise AfterRowsDeleted.</summary>
+        ''' BeforeRowsDeleted; unless cancelled (or refused at the prompt, if blnDisplayPrompt) remove the
+        ''' rows from the bound table (marked deleted) and raise AfterRowsDeleted.</summary>
         Public Sub DeleteSelectedRows(blnDisplayPrompt As Boolean)
             If DisplayLayout.Override.AllowDelete = DefaultableBoolean.False Then Return
-            Dim colRows As RowsCollection = Selected.Rows
-            If colRows.Count = 0 Then Return
-            Dim arrRows(colRows.Count - 1) As UltraGridRow
-            For i As Integer = 0 To colRows.Count - 1
-                arrRows(i) = colRows(i)
-            Next
-            Dim e As New BeforeRowsDeletedEventArgs(arrRows) With {.DisplayPromptMsg = blnDisplayPrompt}
+            Dim arrRows() As UltraGridRow = Selected.Rows.m_lstRows.ToArray()
+            If arrRows.Length = 0 Then Return
+            Dim e As New BeforeRowsDeletedEventArgs
             RaiseEvent BeforeRowsDeleted(Me, e)
             If e.Cancel Then Return
-            If e.DisplayPromptMsg AndAlso MessageBox.Show("You have selected " & arrRows.Length & " row(s) for deletion." & vbCrLf &
+            If blnDisplayPrompt AndAlso MessageBox.Show("You have selected " & arrRows.Length & " row(s) for deletion." & vbCrLf &
                     "Choose Yes to delete the row(s) or No to exit.", "Delete Rows", MessageBoxButtons.YesNo, MessageBoxIcon.Warning) <> DialogResult.Yes Then Return
             For Each row As UltraGridRow In arrRows
                 Dim drv As DataRowView = TryCast(row.m_row.DataBoundItem, DataRowView)

@@ -18,17 +18,11 @@ Namespace Infragistics.Win.Misc
         Public Property HorizontalAlignment As DefaultableFlowLayoutAlignment
         Public Property VerticalAlignment As DefaultableFlowLayoutAlignment
 
-        Public Sub New()
-        End Sub
-
         Public Sub New(container As IContainer)
             container.Add(Me)
         End Sub
 
-        Public Property ContainerControl As Control
-            Get
-                Return m_ctlContainer
-            End Get
+        Public WriteOnly Property ContainerControl As Control
             Set(value As Control)
                 If m_ctlContainer IsNot Nothing Then RemoveHandler m_ctlContainer.Layout, AddressOf Container_Layout
                 m_ctlContainer = value
@@ -95,20 +89,14 @@ Namespace Infragistics.Win.UltraWinProgressBar
             SetStyle(ControlStyles.AllPaintingInWmPaint Or ControlStyles.OptimizedDoubleBuffer Or ControlStyles.ResizeRedraw Or ControlStyles.UserPaint, True)
         End Sub
 
-        Public Property Minimum As Integer
-            Get
-                Return m_intMinimum
-            End Get
+        Public WriteOnly Property Minimum As Integer
             Set(value As Integer)
                 m_intMinimum = value
                 Me.Value = m_intValue
             End Set
         End Property
 
-        Public Property Maximum As Integer
-            Get
-                Return m_intMaximum
-            End Get
+        Public WriteOnly Property Maximum As Integer
             Set(value As Integer)
                 m_intMaximum = value
                 Me.Value = m_intValue

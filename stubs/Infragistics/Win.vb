@@ -12,14 +12,12 @@ Namespace Infragistics.Win
 
     Public Enum UIElementBorderStyle
         [Default]
-        None
         Solid
         Dotted
     End Enum
 
     Public Enum GradientStyle
         [Default]
-        None
         Vertical
         Horizontal
     End Enum
@@ -31,13 +29,11 @@ Namespace Infragistics.Win
 
     Public Enum TextTrimming
         [Default]
-        None
         EllipsisCharacter
     End Enum
 
     Public Enum HeaderStyle
         [Default]
-        Standard
         WindowsXPCommand
     End Enum
 
@@ -47,7 +43,7 @@ Namespace Infragistics.Win
 
     ''' <summary>Look of an element. Setting a colour raises Changed so the owning control repaints.</summary>
     Public Class Appearance
-        Public Event Changed As EventHandler
+        Friend Event Changed As EventHandler
         Private m_clrBack As Color = Color.Empty
         Private m_clrFore As Color = Color.Empty
 
