@@ -1,7 +1,7 @@
 ' Stand-in for SQL Server's database engine, behind the TDS front end in SqlServer.vb: one SQLite
 ' file (Mono.Data.Sqlite) per database name, created on first use by running the schema script
 ' <name>.sql; the T-SQL forms the programs' SQL uses and SQLite lacks are translated here, and the
-' script's stored procedures are kept in memory by name with their parameters and statements.
+' script's stored procedures are kept in memory by name with their statements.
 ' Strings compare without regard to case, as under SQL Server's default collation: text columns get
 ' COLLATE NOCASE and ORDER BY terms are sorted NOCASE. Guids are kept as upper-case text and
 ' datetimes as 'yyyy-MM-dd HH:mm:ss.fff' text, so that they compare and sort right.
@@ -16,21 +16,13 @@ Imports System.Text
 Imports System.Text.RegularExpressions
 Imports Mono.Data.Sqlite
 
-Friend Class clsProcedure
-    Friend lstParamNames As New List(Of String)   ' "@Login"
-    Friend lstDefaults As New List(Of String)     ' default value's SQL, or Nothing
-    Friend lstStatements As List(Of String)
-End Class
-
 Friend Class clsSqlDatabase
     Friend Const DATE_FORMAT As String = "yyyy-MM-dd HH:mm:ss.fff"
     Private Const RX As RegexOptions = RegexOptions.IgnoreCase Or RegexOptions.Singleline
-    Private Shared ReadOnly s_rxLimit As New Regex("\G\s(LIMIT|OFFSET)\b", RegexOptions.IgnoreCase)
     Private Shared ReadOnly s_rxGuid As New Regex("^\{?[0-9A-F]{8}-([0-9A-F]{4}-){3}[0-9A-F]{12}\}?$", RegexOptions.IgnoreCase)
 
     Friend ReadOnly m_scConnection As SqliteConnection
-    Friend ReadOnly m_dicProcedures As New Dictionary(Of String, clsProcedure)(StringComparer.OrdinalIgnoreCase)
-    Friend ReadOnly m_dicIdentityColumns As New Dictionary(Of String, String)(StringComparer.OrdinalIgnoreCase) ' column -> declared type
+    Friend ReadOnly m_dicProcedures As New Dictionary(Of String, List(Of String))(StringComparer.OrdinalIgnoreCase) ' name -> statements
     Friend ReadOnly m_hsIdentityTables As New HashSet(Of String)(StringComparer.OrdinalIgnoreCase)
 
     Friend Sub New(ByVal strName As String, ByVal strDataFolder As String, ByVal lstSchemaFolders As List(Of String))
@@ -44,16 +36,16 @@ Friend Class clsSqlDatabase
         m_scConnection = New SqliteConnection("Data Source=" & strFile & ";Version=3")
         m_scConnection.Open()
         Try
-            ' The script is read at every start: its procedures and identity columns live in memory.
+            ' The script is read at every start: its procedures and identity tables live in memory.
             Dim lstRun As New List(Of String)
             For Each strBatch In Regex.Split(StripComments(strScript), "^\s*GO\s*$", RegexOptions.Multiline Or RegexOptions.IgnoreCase)
-                Dim m = Regex.Match(strBatch, "^\s*CREATE\s+PROC(EDURE)?\s+(\S+?)(\s.*?)?\bAS\b(.*)$", RX)
+                Dim m = Regex.Match(strBatch, "^\s*CREATE\s+PROCEDURE\s+(\S+)\s.*?\bAS\b(.*)$", RX)
                 If m.Success Then
-                    AddProcedure(m.Groups(2).Value, m.Groups(3).Value, m.Groups(4).Value)
+                    m_dicProcedures(BareName(m.Groups(1).Value)) = SplitStatements(m.Groups(2).Value, True)
                 Else
                     For Each strStmt In SplitStatements(strBatch, True)
                         If Regex.IsMatch(strStmt, "^\s*CREATE\s+TABLE\b", RX) Then strStmt = TranslateCreateTable(Translate(strStmt)) Else strStmt = Translate(strStmt)
-                        If Not Regex.IsMatch(strStmt, "^\s*(SET|USE|PRINT|CREATE\s+DATABASE)\b", RX) Then lstRun.Add(strStmt)
+                        lstRun.Add(strStmt)
                     Next
                 End If
             Next
@@ -76,47 +68,31 @@ Friend Class clsSqlDatabase
         End Try
     End Sub
 
-    Private Sub AddProcedure(ByVal strName As String, ByVal strParams As String, ByVal strBody As String)
-        Dim proc As New clsProcedure
-        For Each m As Match In Regex.Matches(strParams, "(@\w+)\s+\w+(\s*\([^)]*\))?(\s*=\s*('[^']*'|[^,\s)]+))?", RX)
-            proc.lstParamNames.Add(m.Groups(1).Value)
-            proc.lstDefaults.Add(If(m.Groups(4).Success, m.Groups(4).Value, Nothing))
-        Next
-        strBody = Regex.Replace(strBody, "^\s*BEGIN\b(.*)\bEND\s*;?\s*$", "$1", RX)
-        proc.lstStatements = SplitStatements(strBody, True)
-        m_dicProcedures(BareName(strName)) = proc
-    End Sub
-
-    ' "[dbo].[uspX]" -> "uspX"
+    ' "[uspX]" -> "uspX"
     Friend Shared Function BareName(ByVal strName As String) As String
-        strName = strName.Replace("[", "").Replace("]", "")
-        Return strName.Substring(strName.LastIndexOf("."c) + 1)
+        Return strName.Replace("[", "").Replace("]", "")
     End Function
 
-    ' IDENTITY columns become SQLite's INTEGER PRIMARY KEY AUTOINCREMENT (their declared type is
-    ' remembered for the result metadata); text columns compare NOCASE.
+    ' The BIGINT IDENTITY column becomes SQLite's INTEGER PRIMARY KEY AUTOINCREMENT (INTEGER is
+    ' read back as bigint in the result metadata); text columns compare NOCASE.
     Private Function TranslateCreateTable(ByVal strSql As String) As String
-        Dim strTable = BareName(Regex.Match(strSql, "^\s*CREATE\s+TABLE\s+([\w\[\]\.]+)", RX).Groups(1).Value)
-        Dim rxIdentity As New Regex("([(,]\s*)(\[[^\]]+\]|\w+)\s+(BIGINT|INT|SMALLINT|TINYINT)\s+IDENTITY\s*(\(\s*\d+\s*,\s*\d+\s*\))?(\s+NOT\s+NULL|\s+PRIMARY\s+KEY)*", RX)
-        Dim m = rxIdentity.Match(strSql)
-        If m.Success Then
+        Dim strTable = BareName(Regex.Match(strSql, "^\s*CREATE\s+TABLE\s+([\w\[\]]+)", RX).Groups(1).Value)
+        Dim rxIdentity As New Regex("\bBIGINT\s+IDENTITY\s*\(\s*\d+\s*,\s*\d+\s*\)\s+PRIMARY\s+KEY\b", RX)
+        If rxIdentity.IsMatch(strSql) Then
             m_hsIdentityTables.Add(strTable)
-            m_dicIdentityColumns(m.Groups(2).Value.Trim("["c, "]"c)) = m.Groups(3).Value.ToUpperInvariant()
-            strSql = Regex.Replace(strSql, ",\s*(CONSTRAINT\s+\S+\s+)?PRIMARY\s+KEY\s*\([^)]*\)", "", RX)
-            strSql = rxIdentity.Replace(strSql, "$1$2 INTEGER PRIMARY KEY AUTOINCREMENT NOT NULL", 1)
+            strSql = rxIdentity.Replace(strSql, "INTEGER PRIMARY KEY AUTOINCREMENT NOT NULL", 1)
         End If
-        Return Regex.Replace(strSql, "([(,]\s*(\[[^\]]+\]|\w+)\s+(N?VARCHAR|N?CHAR|N?TEXT|XML|UNIQUEIDENTIFIER)(\s*\(\s*-?\d+\s*\))?)", "$1 COLLATE NOCASE", RX)
+        Return Regex.Replace(strSql, "([(,]\s*(\[[^\]]+\]|\w+)\s+(NVARCHAR|UNIQUEIDENTIFIER)(\s*\(\s*-?\d+\s*\))?)", "$1 COLLATE NOCASE", RX)
     End Function
 
-    ' Pieces of SQL: string literals ('..' or N'..'), [bracketed names], and code; comments dropped.
+    ' Pieces of SQL: string literals, [bracketed names], and code; -- comments dropped.
     Friend Shared Function Segments(ByVal strSql As String) As List(Of String)
         Dim lst As New List(Of String), sb As New StringBuilder, i = 0
         While i < strSql.Length
             Dim c = strSql(i), c2 = If(i + 1 < strSql.Length, strSql(i + 1), " "c)
-            Dim blnN = (c = "N"c OrElse c = "n"c) AndAlso c2 = "'"c AndAlso (i = 0 OrElse Not (Char.IsLetterOrDigit(strSql(i - 1)) OrElse "_@#$".IndexOf(strSql(i - 1)) >= 0))
             Dim k = -1
-            If c = "'"c OrElse blnN Then
-                k = If(blnN, i + 1, i)
+            If c = "'"c Then
+                k = i
                 Do
                     k = strSql.IndexOf("'"c, k + 1)
                     If k < 0 Then k = strSql.Length - 1 : Exit Do
@@ -127,9 +103,6 @@ Friend Class clsSqlDatabase
             ElseIf c = "-"c AndAlso c2 = "-"c Then
                 k = strSql.IndexOf(vbLf, i) : If k < 0 Then k = strSql.Length
                 i = k : Continue While
-            ElseIf c = "/"c AndAlso c2 = "*"c Then
-                k = strSql.IndexOf("*/", i + 2) : i = If(k < 0, strSql.Length, k + 2)
-                sb.Append(" ") : Continue While
             Else
                 sb.Append(c) : i += 1 : Continue While
             End If
@@ -142,7 +115,7 @@ Friend Class clsSqlDatabase
     End Function
 
     Private Shared Function IsLiteral(ByVal s As String) As Boolean
-        Return s.StartsWith("'") OrElse (s.Length > 1 AndAlso s(1) = "'"c AndAlso (s(0) = "N"c OrElse s(0) = "n"c))
+        Return s.StartsWith("'")
     End Function
 
     Friend Shared Function StripComments(ByVal strSql As String) As String
@@ -150,10 +123,10 @@ Friend Class clsSqlDatabase
     End Function
 
     ' Splits at ';' outside brackets, quotes and parentheses; with blnByKeyword also where a line
-    ' starts a new T-SQL statement (scripts and procedure bodies need no ';').
+    ' starts SET CONTEXT_INFO (the procedure body has no ';').
     Friend Shared Function SplitStatements(ByVal strSql As String, ByVal blnByKeyword As Boolean) As List(Of String)
         Dim lst As New List(Of String), sb As New StringBuilder, intDepth = 0
-        Dim rxStart As New Regex("\G[ \t]*(CREATE|INSERT|ALTER|DROP|USE|PRINT|DECLARE|EXEC|SET\s+(CONTEXT_INFO|NOCOUNT|ANSI_\w+|QUOTED_IDENTIFIER|@))\b", RegexOptions.IgnoreCase)
+        Dim rxStart As New Regex("\G[ \t]*SET\s+CONTEXT_INFO\b", RegexOptions.IgnoreCase)
         For Each s In Segments(strSql)
             If IsLiteral(s) OrElse s.StartsWith("[") Then sb.Append(s) : Continue For
             For i = 0 To s.Length - 1
@@ -176,15 +149,13 @@ Friend Class clsSqlDatabase
 
     ' The T-SQL the programs use, in SQLite's terms.
     Friend Shared Function Translate(ByVal strSql As String) As String
-        strSql = Regex.Replace(strSql, "CONVERT\s*\(\s*DATETIME\s*,\s*N?'([^']*)'\s*(,\s*\d+\s*)?\)",
+        strSql = Regex.Replace(strSql, "CONVERT\s*\(\s*DATETIME\s*,\s*'([^']*)'\s*,\s*102\s*\)",
                                Function(m) "'" & DateTime.Parse(m.Groups(1).Value, CultureInfo.InvariantCulture).ToString(DATE_FORMAT, CultureInfo.InvariantCulture) & "'", RX)
-        strSql = Regex.Replace(strSql, "(\[dbo\]|\bdbo)\s*\.|\b(TEXTIMAGE_)?ON\s+\[PRIMARY\]", "", RX)
-        Dim lst = Segments(strSql), sb As New StringBuilder, strLimit As String = Nothing
+        Dim lst = Segments(strSql), sb As New StringBuilder
         For i = 0 To lst.Count - 1
             Dim s = lst(i)
             If IsLiteral(s) Then
-                Dim intQuote = s.IndexOf("'"c)
-                Dim strValue = If(s.Length >= intQuote + 2 AndAlso s.EndsWith("'"), s.Substring(intQuote + 1, s.Length - intQuote - 2), s.Substring(intQuote + 1)).Replace("''", "'")
+                Dim strValue = If(s.Length >= 2 AndAlso s.EndsWith("'"), s.Substring(1, s.Length - 2), s.Substring(1)).Replace("''", "'")
                 sb.Append("'" & NormalizeText(strValue).Replace("'", "''") & "'")
             ElseIf s.StartsWith("[") Then
                 sb.Append(s)
@@ -192,24 +163,13 @@ Friend Class clsSqlDatabase
                 ' '+' beside a string literal joins strings.
                 If i > 0 AndAlso IsLiteral(lst(i - 1)) Then s = Regex.Replace(s, "^\s*\+", " ||")
                 If i < lst.Count - 1 AndAlso IsLiteral(lst(i + 1)) Then s = Regex.Replace(s, "\+\s*$", "|| ")
-                s = Regex.Replace(s, "@@IDENTITY\b|\bSCOPE_IDENTITY\s*\(\s*\)", "@__identity", RX)
-                s = Regex.Replace(s, "\bCONTEXT_INFO\s*\(\s*\)", "@__context", RX)
-                s = Regex.Replace(s, "\bGETDATE\s*\(\s*\)", "(strftime('%Y-%m-%d %H:%M:%f','now','localtime'))", RX)
-                s = Regex.Replace(s, "\bNEWID\s*\(\s*\)", "(upper(hex(randomblob(4))||'-'||hex(randomblob(2))||'-'||hex(randomblob(2))||'-'||hex(randomblob(2))||'-'||hex(randomblob(6))))", RX)
-                s = Regex.Replace(s, "\bISNULL\s*\(", "IFNULL(", RX)
-                s = Regex.Replace(s, "\bAS\s+VARBINARY\s*(\(\s*(\d+|MAX)\s*\))?", "AS BLOB", RX)
+                s = Regex.Replace(s, "@@IDENTITY\b", "@__identity", RX)
+                s = Regex.Replace(s, "\bAS\s+VARBINARY\s*\(\s*\d+\s*\)", "AS BLOB", RX)
                 s = Regex.Replace(s, "\(\s*MAX\s*\)", "(-1)", RX)
-                s = Regex.Replace(s, "\b(NON)?CLUSTERED\b|\bCOLLATE\s+\w+", "", RX)
-                s = Regex.Replace(s, "\bTOP\s*\(?\s*(\d+)\s*\)?", Function(m)
-                                                                      strLimit = m.Groups(1).Value
-                                                                      Return ""
-                                                                  End Function, RX)
                 sb.Append(s)
             End If
         Next
-        Dim strResult = sb.ToString()
-        If strLimit IsNot Nothing Then strResult &= " LIMIT " & strLimit
-        Return OrderByNoCase(strResult)
+        Return OrderByNoCase(sb.ToString())
     End Function
 
     ' Guid text in one form (upper case, no braces) wherever it comes from.
@@ -229,12 +189,11 @@ Friend Class clsSqlDatabase
             If blnQuote Then Continue For
             If c = "("c Then intDepth += 1
             If c = ")"c Then intDepth -= 1 : If intDepth < 0 Then intEnd = i : Exit For
-            If intDepth = 0 AndAlso s_rxLimit.IsMatch(strSql, i) Then intEnd = i : Exit For
             If c = ","c AndAlso intDepth = 0 Then lstTerms.Add(strSql.Substring(intTerm, i - intTerm)) : intTerm = i + 1
         Next
         lstTerms.Add(strSql.Substring(intTerm, intEnd - intTerm))
         For i = 0 To lstTerms.Count - 1
-            If Not Regex.IsMatch(lstTerms(i), "\bCOLLATE\b", RX) Then lstTerms(i) = Regex.Replace(lstTerms(i), "^(.*?)(\s+(ASC|DESC))?\s*$", "$1 COLLATE NOCASE$2", RX)
+            lstTerms(i) = Regex.Replace(lstTerms(i), "^(.*?)(\s+(ASC|DESC))?\s*$", "$1 COLLATE NOCASE$2", RX)
         Next
         Return strSql.Substring(0, intStart) & " " & String.Join(",", lstTerms.ToArray()) & strSql.Substring(intEnd)
     End Function
