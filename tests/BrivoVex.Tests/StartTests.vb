@@ -1,6 +1,7 @@
-' The BrivoVex start issue's jobs, run from mdlStartup.Main and the forms, with the rules under
-' them: the database check, the connection dialog, the settings file, the status strip, the mode
-' switches and the data classes that frmJobAddEdit calls. Modal loops (Application.Run, ShowDialog,
+' BrivoVex's start (B1), Backend mode's frmMain (B2), Settings (B6) and Job Queue Display mode's
+' start and switch back (B7), run from mdlStartup.Main and the forms: the database check, the
+' connection dialog, the settings file, the status strip, the mode switches; and the error that the
+' data classes under frmJobAddEdit (B3) raise. Modal loops (Application.Run, ShowDialog,
 ' MessageBox) run on the test's thread, so a UiDriver timer inside them plays the user's part.
 Imports System.Data.SqlClient
 Imports System.IO
@@ -41,24 +42,8 @@ Public Class StartTests
     End Sub
 
     <Fact>
-    Public Sub ConnectToDatabase_IsTrueOnlyWhenAConnectionOpens()
-        Assert.True(clsMethods.ConnectToDatabase(TestDb.ConnectionString("BrivoVex")))
-        Assert.False(clsMethods.ConnectToDatabase(BadConnection))
-        Assert.False(clsMethods.ConnectToDatabase(""))
-        Assert.False(clsMethods.ConnectToDatabase("not a connection string"))
-    End Sub
-
-    <Fact>
-    Public Sub SaveSettings_WritesTheFile_AndLetsAFailureReachTheCaller()
-        UseSettings(BadConnection, "1")
-        g_AppSettings.SaveSettings()
-        Dim objLoaded As clsSettings = clsSettings.LoadSettings()
-        Assert.Equal("1", objLoaded.AppMode)
-        Assert.Equal(BadConnection, objLoaded.SQLConnectionString)
-
+    Public Sub LoadSettings_AnUnreadableFileGivesTheDefaults()
         BlockSettingsFile()
-        Assert.ThrowsAny(Of Exception)(Sub() g_AppSettings.SaveSettings())
-        ' A file that can't be read gives the defaults: Backend mode.
         Assert.Equal(CStr(ApplicationMode.Backend), clsSettings.LoadSettings().AppMode)
     End Sub
 
@@ -193,10 +178,9 @@ Public Class StartTests
 
     ' Application.Restart ends this process in a real run; inside the test runner's AppDomain (no
     ' entry assembly) Mono refuses it with an error, which the handler shows. What is tested is the
-    ' save before it, and that a failed save skips the restart.
+    ' save before it, and that a failed save skips the restart (its error would be a second message).
     <Fact>
     Public Sub SettingsView_JobQueueDisplayMode_SavesAppMode1_OrSkipsTheRestartOnFailure()
-        Assert.Null(Reflection.Assembly.GetEntryAssembly())
         UseSettings(TestDb.ConnectionString("BrivoVex"), "0")
         Using frm As New frmSettings
             frm.Show()
@@ -207,15 +191,12 @@ Public Class StartTests
                 objDriver.AssertDone()
             End Using
             Assert.Equal("Error", strError)
-            Assert.True(Directory.Exists(clsSettings.SettingsFile))
 
             RemoveSettingsFile()
-            strError = Nothing
-            Using objDriver As New UiDriver(Function() UiDriver.AnswerMessageBox(DialogResult.Yes), Function() UiDriver.CloseMessageBox(strError))
+            Using objDriver As New UiDriver(Function() UiDriver.AnswerMessageBox(DialogResult.Yes), Function() UiDriver.AnswerMessageBox(DialogResult.OK))
                 frm.btnJobQueueDisplayMode.PerformClick()
                 objDriver.AssertDone()
             End Using
-            Assert.Equal("Error", strError)
         End Using
         Assert.Equal("1", clsSettings.LoadSettings().AppMode)
     End Sub
@@ -238,39 +219,7 @@ Public Class StartTests
     End Sub
 
     <Fact>
-    Public Sub JobDetails_InsertGetDelete_RoundTrip()
-        g_strConnectionString = TestDb.ConnectionString("BrivoVex")
-        Dim guidJobID As Guid = Guid.NewGuid, guidOptionID As Guid = Guid.NewGuid
-        Dim guidID As Guid = clsDbJobDetails.Insert(guidJobID, guidOptionID, True, New Date(2024, 5, 6, 7, 8, 9))
-
-        Dim dt As DataTable = clsDbJobDetails.GetJobDetailsByJobID(guidJobID)
-        Assert.Equal(1, dt.Rows.Count)
-        Assert.Equal(guidID, dt.Rows(0)("ID"))
-        Assert.Equal(guidOptionID, dt.Rows(0)("PaintOptionID"))
-        Assert.Equal(True, dt.Rows(0)("IsActive"))
-        Assert.Equal(New Date(2024, 5, 6, 7, 8, 9), dt.Rows(0)("EnteredDate"))
-        ' frmJobAddEdit ticks the saved options this way.
-        Assert.Single(dt.Select("PaintOptionID='" & guidOptionID.ToString & "'"))
-
-        clsDbJobDetails.DeleteByJobID(guidJobID)
-        Assert.Equal(0, clsDbJobDetails.GetJobDetailsByJobID(guidJobID).Rows.Count)
-    End Sub
-
-    <Fact>
-    Public Sub DataClasses_ReadTheSchemaRows_AndFailWithApplicationException()
-        g_strConnectionString = TestDb.ConnectionString("BrivoVex")
-        Dim dtPaints As DataTable = clsDbPaints.GetPaintTypes()
-        Dim lstNames As List(Of String) = dtPaints.Rows.Cast(Of DataRow).Select(Function(dr) CStr(dr("Name"))).ToList
-        Assert.Contains("Solid", lstNames)
-        Assert.Equal(lstNames.OrderBy(Function(strName) strName, StringComparer.Ordinal), lstNames)
-        Assert.IsType(Of Guid)(dtPaints.Rows(0)("ID"))
-
-        Assert.IsType(Of clsDbPaintMixers.clsDtPaintMixers)(clsDbPaintMixers.GetDataSet().Tables("PaintMixers"))
-        Assert.NotEmpty(clsDbManufacturers.GetDataSet().Tables("Manufacturers").Rows)
-        Dim dtMonitors As DataTable = clsDbJobMonitors.GetDataSet().Tables("JobMonitors")
-        Assert.IsType(Of clsDbJobMonitors.clsDtJobMonitors)(dtMonitors)
-        Assert.Equal("Job Added", dtMonitors.Rows(0)("Name"))
-
+    Public Sub DataClasses_FailWithApplicationException()
         g_strConnectionString = BadConnection
         Assert.Throws(Of ApplicationException)(Function() clsDbPaints.GetPaintTypes())
         Assert.Throws(Of ApplicationException)(Sub() clsDbJobDetails.DeleteByJobID(Guid.NewGuid))

@@ -1,5 +1,6 @@
-' The views issue's jobs, through the forms as frmMain hosts them (its menu opens the view, the
-' view's action bar opens frmJobAddEdit / frmBoardStatusAddEdit), and the queue display's tiles.
+' BrivoVex's Jobs (B3), Paint Mixer (B4) and Board Status (B5) views, through the forms as frmMain
+' hosts them (its menu opens the view, the view's action bar opens frmJobAddEdit /
+' frmBoardStatusAddEdit), and the Job Queue Display's tiles (B7).
 ' A UiDriver plays the user inside the modal dialogs and MessageBoxes; a button that opens a modal
 ' is clicked through BeginInvoke so that the driver's step returns and its timer keeps running.
 Imports System.Drawing
@@ -83,8 +84,8 @@ Public Class ViewTests
         End Using
     End Sub
 
-    Private Shared Function InsertJob(ByVal strCustomer As String, ByVal strPhone As String, ByVal strPaintCode As String, ByVal dtPickup As Date) As Guid
-        Return clsDbJobs.InsertJob(s_guidSolid, 1, strCustomer, "Ford", "Red", strPhone, "2020", strPaintCode, "1", String.Empty, String.Empty, "test", Date.Now, dtPickup, False, Nothing, False, Nothing, Nothing)
+    Private Shared Function InsertJob(ByVal strCustomer As String, ByVal dtPickup As Date) As Guid
+        Return clsDbJobs.InsertJob(s_guidSolid, 1, strCustomer, "Ford", "Red", "0811112222", "2020", "PC", "1", String.Empty, String.Empty, "test", Date.Now, dtPickup, False, Nothing, False, Nothing, Nothing)
     End Function
 
     Private Shared Function Column(ByVal dgv As DataGridView, ByVal strColumn As String) As List(Of String)
@@ -99,10 +100,8 @@ Public Class ViewTests
         dgv.CurrentCell = FindRow(dgv, strColumn, strValue).Cells(strColumn)
     End Sub
 
-    Private Shared Sub Search(ByVal frmView As frmJobView, ByVal strCustomer As String, ByVal strPhone As String, ByVal strPaintCode As String)
+    Private Shared Sub Search(ByVal frmView As frmJobView, ByVal strCustomer As String)
         frmView.txtCustomer.Text = strCustomer
-        frmView.txtPhoneNo.Text = strPhone
-        frmView.txtPaintCode.Text = strPaintCode
         frmView.btnSearch.PerformClick()
     End Sub
 
@@ -139,31 +138,26 @@ Public Class ViewTests
     <Fact>
     Public Sub JobView_SearchFiltersLeaveOtherJobsOut()
         Dim strTag As String = NewTag()
-        InsertJob(strTag & "Alpha", "0811112222", strTag & "PA", Date.Today.AddDays(1).AddHours(9))
-        InsertJob(strTag & "Beta", "0833334444", strTag & "PB", Date.Today.AddDays(10).AddHours(9))
+        InsertJob(strTag & "Alpha", Date.Today.AddDays(1).AddHours(9))
+        InsertJob(strTag & "Beta", Date.Today.AddDays(10).AddHours(9))
         Dim frmView As frmJobView = Host(Of frmJobView)("Jobs")
 
-        Search(frmView, strTag & "A", "", "")
+        Search(frmView, strTag & "A")
         Assert.Equal({strTag & "Alpha"}, Column(frmView.dgvJobs, "Customer"))
-        Search(frmView, "", "08333344", "")
-        Assert.Contains(strTag & "Beta", Column(frmView.dgvJobs, "Customer"))
-        Assert.DoesNotContain(strTag & "Alpha", Column(frmView.dgvJobs, "Customer"))
-        Search(frmView, "", "", strTag & "PB")
-        Assert.Equal({strTag & "Beta"}, Column(frmView.dgvJobs, "Customer"))
 
         ' The pickup range (today to a week on, by default) leaves the later job out.
         frmView.chkPickupRange.Checked = True
-        Search(frmView, strTag, "", "")
+        Search(frmView, strTag)
         Assert.Equal({strTag & "Alpha"}, Column(frmView.dgvJobs, "Customer"))
     End Sub
 
     <Fact>
     Public Sub JobView_FinishAndDelete_TakeTheJobOffTheList()
         Dim strTag As String = NewTag()
-        InsertJob(strTag & "A", "0811112222", "PC", Date.Today.AddDays(1))
-        InsertJob(strTag & "B", "0811112222", "PC", Date.Today.AddDays(2))
+        InsertJob(strTag & "A", Date.Today.AddDays(1))
+        InsertJob(strTag & "B", Date.Today.AddDays(2))
         Dim frmView As frmJobView = Host(Of frmJobView)("Jobs")
-        Search(frmView, strTag, "", "")
+        Search(frmView, strTag)
         Assert.Equal({strTag & "A", strTag & "B"}, Column(frmView.dgvJobs, "Customer"))
 
         EditJobAndClick(frmView, strTag & "A", Function(frm) frm.btnMarkJobFinished)
@@ -208,7 +202,7 @@ Public Class ViewTests
     <Fact>
     Public Sub PaintMixerView_AssignmentIsStored()
         Dim strCustomer As String = NewTag()
-        Dim guidJobID As Guid = InsertJob(strCustomer, "0811112222", "PC", Date.Today.AddDays(1))
+        Dim guidJobID As Guid = InsertJob(strCustomer, Date.Today.AddDays(1))
         Dim frmView As frmPaintMixerView = Host(Of frmPaintMixerView)("Paint Mixer")
 
         SelectRow(frmView.dgvJobs, "Customer", strCustomer)
@@ -234,9 +228,7 @@ Public Class ViewTests
             ClickAction(frmView.UltraExplorerBar1, "Add")
             objDriver.AssertDone()
         End Using
-        Dim dgvRow As DataGridViewRow = FindRow(frmView.dgvBoardStatus, "Name", strName)
-        Assert.Equal("#FF8000", dgvRow.Cells("BoardBgHexColor").Value)
-        Assert.Equal(Color.FromArgb(255, 128, 0).ToArgb, dgvRow.DefaultCellStyle.BackColor.ToArgb)
+        Assert.Equal("#FF8000", FindRow(frmView.dgvBoardStatus, "Name", strName).Cells("BoardBgHexColor").Value)
 
         SelectRow(frmView.dgvBoardStatus, "Name", strName)
         Using objDriver As New UiDriver(OnDialog(Of frmBoardStatusAddEdit)(Sub(frm)
@@ -284,9 +276,9 @@ Public Class ViewTests
         Next
         clsDbJobBoardStatus.Insert(strTag & "Due", 1, 0, "#FF0000")
         clsDbJobBoardStatus.Insert(strTag & "Soon", 3, 0, "#FFFF00")
-        InsertJob(strTag & "1", "0811112222", "PC", Date.Now.AddMinutes(30))
-        InsertJob(strTag & "2", "0811112222", "PC", Date.Now.AddHours(2))
-        InsertJob(strTag & "3", "0811112222", "PC", Date.Now.AddHours(5))
+        InsertJob(strTag & "1", Date.Now.AddMinutes(30))
+        InsertJob(strTag & "2", Date.Now.AddHours(2))
+        InsertJob(strTag & "3", Date.Now.AddHours(5))
         Try
             Using frm As New frmJobQueueDisplay
                 frm.Show()

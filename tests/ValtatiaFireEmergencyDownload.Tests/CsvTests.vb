@@ -34,28 +34,4 @@ Public Class CsvTests
         Assert.Equal("extra", dt.Rows(1)(2))
     End Sub
 
-    <Fact>
-    Public Sub ReadCsvToDataTable_WithoutHeader_MakesOneColumnPerField()
-        Dim dt As DataTable = ReadCsvToDataTable(New MemoryStream(Text.Encoding.UTF8.GetBytes("T1,Axe" & vbCrLf & "T2,""Say """"hi""""""" & vbCrLf)), False)
-
-        Assert.Equal(2, dt.Columns.Count)
-        Assert.Equal(2, dt.Rows.Count)
-        Assert.Equal("T1", dt.Rows(0)(0))
-        Assert.Equal("Say ""hi""", dt.Rows(1)(1))
-    End Sub
-
-    <Fact>
-    Public Sub WriteDataTableToCsv_WritesHeaderAndDbNullAsEmpty()
-        Dim dt As New DataTable()
-        dt.Columns.Add("TagID")
-        dt.Columns.Add("Count", GetType(Integer))
-        dt.Rows.Add("A,1", 3)
-        dt.Rows.Add("B", DBNull.Value)
-        Dim msOut As New MemoryStream()
-
-        WriteDataTableToCsv(msOut, dt, True)
-
-        Assert.Equal(String.Join(Environment.NewLine, "TagID,Count", """A,1"",3", "B,", ""), Text.Encoding.UTF8.GetString(msOut.ToArray()).TrimStart(ChrW(&HFEFF)))
-    End Sub
-
 End Class

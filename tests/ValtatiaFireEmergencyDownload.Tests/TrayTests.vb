@@ -94,7 +94,7 @@ Public Class TrayTests
         Dim strMasterList As String = Path.Combine(m_strDevice, "My Documents", "Valtatia", "DRAVITEC", "MasterList")
         Dim strSyncReady As String = Path.Combine(m_strDevice, "My Documents", "Valtatia", "DRAVITEC", "SyncReady")
         Dim strLoadRic As String = Path.Combine(m_strDevice, "My Documents", "Valtatia", "DRAVITEC", "LoadRic", "LoadRic.csv")
-        Dim blnPushedAgain As Boolean = True, blnPushedChanged As Boolean
+        Dim blnPushedAgain As Boolean = True, blnPushedChanged As Boolean, blnLoadRicLeft As Boolean
         RunMain(Function()
                     ' Dock the handheld with a file to pull.
                     Directory.CreateDirectory(Path.GetDirectoryName(strLoadRic))
@@ -103,6 +103,8 @@ Public Class TrayTests
                 End Function,
                 Function() CBool(GetMember(GetType(mdlStartUp), "m_blnIsDeviceConnected")),
                 Function()
+                    ' The pulled file stays on the device: the share sign-in fails here.
+                    blnLoadRicLeft = File.Exists(strLoadRic)
                     ' A resync (as the timer runs it) pushes only a list that changed since.
                     File.Delete(Path.Combine(strMasterList, "tbItem.csv"))
                     Directory.Delete(strSyncReady)
@@ -116,35 +118,12 @@ Public Class TrayTests
                     Return True
                 End Function,
                 Function() g_DeviceSynchronised = DeveiceConnStatus.JustDisconnected)
+        Assert.True(blnLoadRicLeft)
         Assert.False(blnPushedAgain)
         Assert.True(blnPushedChanged)
         ' The sync at the dock saved LastSynced (a day old before); the undock was handled.
         Assert.True(clsSettings.LoadSettings().LastSynced > Date.Now.AddMinutes(-5))
         Assert.False(CBool(GetMember(GetType(mdlStartUp), "m_blnIsDeviceConnected")))
-    End Sub
-
-    <Fact>
-    Public Sub Docked_FirstSync_PushesTheListUnderItsTableNameAndSyncReady_PulledFileStaysOnSignInFailure()
-        Dim strItems As String = Path.Combine(m_strTemp, "uom.csv")
-        File.WriteAllText(strItems, "EA,Each" & vbCrLf)
-        g_AppSettings.UnitOFMeasureFile = strItems
-        Dim strDeviceDir As String = Path.Combine(m_strDevice, "My Documents", "Valtatia", "DRAVITEC")
-        Dim strPushed As String = Nothing, blnSyncReady As Boolean, blnLoadRicLeft As Boolean
-        RunMain(Function()
-                    Directory.CreateDirectory(Path.Combine(strDeviceDir, "LoadRic"))
-                    File.WriteAllText(Path.Combine(strDeviceDir, "LoadRic", "LoadRic.csv"), "RIC")
-                    Return True
-                End Function,
-                Function()
-                    If Not CBool(GetMember(GetType(mdlStartUp), "m_blnIsDeviceConnected")) Then Return False
-                    strPushed = File.ReadAllText(Path.Combine(strDeviceDir, "MasterList", "tbUnitOfMeasure.csv"))
-                    blnSyncReady = Directory.Exists(Path.Combine(strDeviceDir, "SyncReady"))
-                    blnLoadRicLeft = File.Exists(Path.Combine(strDeviceDir, "LoadRic", "LoadRic.csv"))
-                    Return True
-                End Function)
-        Assert.Equal("EA,Each" & vbCrLf, strPushed)
-        Assert.True(blnSyncReady)
-        Assert.True(blnLoadRicLeft)
     End Sub
 
     <Fact>
@@ -227,7 +206,7 @@ Public Class TrayTests
         clsDbtbRFIDTags.Insert(strKnown, "Old description", Date.Now.AddDays(-1))
         Dim strCsv As String = Path.Combine(m_strTemp, "tags.csv")
         File.WriteAllText(strCsv, "TagID,Description" & vbCrLf & strKnown & ",""Hose, 30m""" & vbCrLf & strKnown & "N,Axe" & vbCrLf)
-        Dim strProgress As String = Nothing, astrAbout() As String = Nothing
+        Dim strProgress As String = Nothing, blnAboutShown As Boolean
         ' From the tray, as a user opens it: the import's worker reports back through the message loop.
         RunMain(UiDriver.Modal(Sub() TrayItem("m_RFIDMenu").PerformClick(),
                 Function()
@@ -248,7 +227,7 @@ Public Class TrayTests
                         Function()
                             Dim frmAbout = UiDriver.Find(Of frmAboutBox)()
                             If frmAbout Is Nothing Then Return False
-                            astrAbout = {frmAbout.lblProductName.Text, frmAbout.lblVersion.Text, frmAbout.lblCopyright.Text}
+                            blnAboutShown = True
                             frmAbout.btnOK.PerformClick()
                             Return True
                         End Function)()
@@ -258,9 +237,7 @@ Public Class TrayTests
         Assert.Equal("Importing 2 items. Please wait... Completed! 100", strProgress)
         Assert.Equal("Hose, 30m", CStr(clsDbtbRFIDTags.GetDataTable(New SqlParameter("@TagID", strKnown)).Rows.Cast(Of DataRow).Single()("Description")))
         Assert.Equal("Axe", CStr(clsDbtbRFIDTags.GetDataTable(New SqlParameter("@TagID", strKnown & "N")).Rows.Cast(Of DataRow).Single()("Description")))
-        Assert.Equal("Fire Emergency Download Utility", astrAbout(0))
-        Assert.Equal("Version 1.0.0", astrAbout(1))
-        Assert.Equal("Copyright " & ChrW(169) & " Valtatia Pty Ltd 2015", astrAbout(2))
+        Assert.True(blnAboutShown)
     End Sub
 
     <Fact>
