@@ -161,27 +161,6 @@ Friend NotInheritable Class clsDbJobDetails
 
 	Friend Class clsDtJobDetailsRowChangeEventArgs
 		Inherits EventArgs
-
-		Private eventRow As clsDrJobDetails
-		Private eventAction As DataRowAction
-
-		Public Sub New(ByVal row As clsDrJobDetails, ByVal action As DataRowAction)
-			MyBase.New()
-			Me.eventRow = row
-			Me.eventAction = action
-		End Sub
-
-		Public ReadOnly Property Row() As clsDrJobDetails
-			Get
-				Return Me.eventRow
-			End Get
-		End Property
-
-		Public ReadOnly Property Action() As DataRowAction
-			Get
-				Return Me.eventAction
-			End Get
-		End Property
 	End Class
 
 #End Region

@@ -82,27 +82,6 @@ Friend NotInheritable Class clsDbPaintDetails
 
 	Friend Class clsDtPaintDetailsRowChangeEventArgs
 		Inherits EventArgs
-
-		Private eventRow As clsDrPaintDetails
-		Private eventAction As DataRowAction
-
-		Public Sub New(ByVal row As clsDrPaintDetails, ByVal action As DataRowAction)
-			MyBase.New()
-			Me.eventRow = row
-			Me.eventAction = action
-		End Sub
-
-		Public ReadOnly Property Row() As clsDrPaintDetails
-			Get
-				Return Me.eventRow
-			End Get
-		End Property
-
-		Public ReadOnly Property Action() As DataRowAction
-			Get
-				Return Me.eventAction
-			End Get
-		End Property
 	End Class
 
 #End Region

@@ -103,27 +103,6 @@ Friend NotInheritable Class clsDbPaints
 
 	Friend Class clsDtPaintsRowChangeEventArgs
 		Inherits EventArgs
-
-		Private eventRow As clsDrPaints
-		Private eventAction As DataRowAction
-
-		Public Sub New(ByVal row As clsDrPaints, ByVal action As DataRowAction)
-			MyBase.New()
-			Me.eventRow = row
-			Me.eventAction = action
-		End Sub
-
-		Public ReadOnly Property Row() As clsDrPaints
-			Get
-				Return Me.eventRow
-			End Get
-		End Property
-
-		Public ReadOnly Property Action() As DataRowAction
-			Get
-				Return Me.eventAction
-			End Get
-		End Property
 	End Class
 
 #End Region

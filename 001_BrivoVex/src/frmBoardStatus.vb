@@ -1,20 +1,9 @@
 Public Class frmBoardStatus
 
-    ''' <summary>Lists the colour bands by time left before pickup, each row on its band's colour.</summary>
+    ''' <summary>Lists the colour bands by time left before pickup.</summary>
     Private Sub LoadBoardStatus()
         dgvBoardStatus.DataSource = clsDbJobBoardStatus.GetBoardStatus
         dgvBoardStatus.Columns("ID").Visible = False
-    End Sub
-
-    ''' <summary>Colours each row after every binding, a sort included.</summary>
-    Private Sub dgvBoardStatus_DataBindingComplete(sender As Object, e As DataGridViewBindingCompleteEventArgs) Handles dgvBoardStatus.DataBindingComplete
-        For Each dgvRow As DataGridViewRow In dgvBoardStatus.Rows
-            Dim strBoardBgHexColor As String = dgvRow.Cells("BoardBgHexColor").Value & ""
-            If strBoardBgHexColor.Length = 0 Then Continue For
-            dgvRow.DefaultCellStyle.BackColor = ColorTranslator.FromHtml(strBoardBgHexColor)
-            ' The colour cell keeps its colour when the row is selected.
-            dgvRow.Cells("BoardBgHexColor").Style.SelectionBackColor = dgvRow.DefaultCellStyle.BackColor
-        Next
     End Sub
 
     ''' <summary>Guid.Empty adds a band; an ID edits or deletes it. The list reloads on OK.</summary>

@@ -30,7 +30,6 @@ Partial Class frmDatabaseConnection
         Me.txtUsername = New System.Windows.Forms.TextBox()
         Me.lblPassword = New System.Windows.Forms.Label()
         Me.txtPassword = New System.Windows.Forms.TextBox()
-        Me.btnTest = New System.Windows.Forms.Button()
         Me.btnSave = New System.Windows.Forms.Button()
         Me.btnCancel = New System.Windows.Forms.Button()
         Me.SuspendLayout()
@@ -100,15 +99,6 @@ Partial Class frmDatabaseConnection
         Me.txtPassword.TabIndex = 7
         Me.txtPassword.UseSystemPasswordChar = True
         '
-        'btnTest
-        '
-        Me.btnTest.Location = New System.Drawing.Point(12, 124)
-        Me.btnTest.Name = "btnTest"
-        Me.btnTest.Size = New System.Drawing.Size(110, 25)
-        Me.btnTest.TabIndex = 8
-        Me.btnTest.Text = "Test Connection"
-        Me.btnTest.UseVisualStyleBackColor = True
-        '
         'btnSave
         '
         Me.btnSave.Location = New System.Drawing.Point(184, 124)
@@ -137,7 +127,6 @@ Partial Class frmDatabaseConnection
         Me.ClientSize = New System.Drawing.Size(352, 161)
         Me.Controls.Add(Me.btnCancel)
         Me.Controls.Add(Me.btnSave)
-        Me.Controls.Add(Me.btnTest)
         Me.Controls.Add(Me.txtPassword)
         Me.Controls.Add(Me.lblPassword)
         Me.Controls.Add(Me.txtUsername)
@@ -164,7 +153,6 @@ Partial Class frmDatabaseConnection
     Friend WithEvents txtUsername As System.Windows.Forms.TextBox
     Friend WithEvents lblPassword As System.Windows.Forms.Label
     Friend WithEvents txtPassword As System.Windows.Forms.TextBox
-    Friend WithEvents btnTest As System.Windows.Forms.Button
     Friend WithEvents btnSave As System.Windows.Forms.Button
     Friend WithEvents btnCancel As System.Windows.Forms.Button
 End Class

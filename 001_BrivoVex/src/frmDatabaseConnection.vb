@@ -72,15 +72,6 @@ Public Class frmDatabaseConnection
         End Try
     End Function
 
-    Private Sub btnTest_Click(sender As Object, e As EventArgs) Handles btnTest.Click
-        Dim strError As String = TestConnection(GetConnectionString())
-        If strError = "" Then
-            MessageBox.Show("Connection succeeded.", "Information")
-        Else
-            MessageBox.Show(strError, "Error")
-        End If
-    End Sub
-
     Private Sub btnSave_Click(sender As Object, e As EventArgs) Handles btnSave.Click
         Dim strConnectionString As String = GetConnectionString()
         Dim strError As String = TestConnection(strConnectionString)

@@ -8,8 +8,6 @@ Public Class frmJobView
         Dim dt As DataTable
         If chkPickupRange.Checked Then
             dt = clsDbJobs.GetJobs(dtpPickupStart.Value.Date, dtpPickupEnd.Value.Date.AddDays(1).AddSeconds(-1), txtCustomer.Text.Trim, txtPhoneNo.Text.Trim, txtPaintCode.Text.Trim, chkIncludeFinished.Checked)
-            ' That overload has no ORDER BY, so the view sorts by pickup time as the other does.
-            dt.DefaultView.Sort = "PickupTime"
         Else
             dt = clsDbJobs.GetJobs(txtCustomer.Text.Trim, txtPhoneNo.Text.Trim, txtPaintCode.Text.Trim, chkIncludeFinished.Checked)
         End If

@@ -6,8 +6,6 @@ Public Class frmPaintMixerView
     Private Sub LoadJobs(ByVal guidJobID As Guid)
         dgvJobs.DataSource = clsDbJobs.GetJobs(String.Empty, String.Empty, String.Empty, False)
         dgvJobs.Columns("ID").Visible = False
-        ' The assigned mixer shows beside the customer.
-        dgvJobs.Columns("PaintMixer").DisplayIndex = 2
         For Each dgvRow As DataGridViewRow In dgvJobs.Rows
             If dgvRow.Cells("ID").Value.Equals(guidJobID) Then dgvJobs.CurrentCell = dgvRow.Cells("Name")
         Next

@@ -5,19 +5,10 @@
 Friend Class clsDsStocktake
     Inherits Global.System.Data.DataSet
 
-    Private dtStocktake As clsDbStocktake.clsDtStocktake
-
     Public Sub New()
         MyBase.New()
         Me.DataSetName = "Stocktake"
-        Me.dtStocktake = New clsDbStocktake.clsDtStocktake()
-        MyBase.Tables.Add(Me.dtStocktake)
+        MyBase.Tables.Add(New clsDbStocktake.clsDtStocktake())
     End Sub
-
-    Public ReadOnly Property Stocktake() As clsDbStocktake.clsDtStocktake
-        Get
-            Return Me.dtStocktake
-        End Get
-    End Property
 
 End Class

@@ -5,19 +5,10 @@
 Friend Class clsDstbRFIDLog
     Inherits Global.System.Data.DataSet
 
-    Private dttbRFIDLog As clsDbtbRFIDLog.clsDttbRFIDLog
-
     Public Sub New()
         MyBase.New()
         Me.DataSetName = "tbRFIDLog"
-        Me.dttbRFIDLog = New clsDbtbRFIDLog.clsDttbRFIDLog()
-        MyBase.Tables.Add(Me.dttbRFIDLog)
+        MyBase.Tables.Add(New clsDbtbRFIDLog.clsDttbRFIDLog())
     End Sub
-
-    Public ReadOnly Property tbRFIDLog() As clsDbtbRFIDLog.clsDttbRFIDLog
-        Get
-            Return Me.dttbRFIDLog
-        End Get
-    End Property
 
 End Class
