@@ -201,25 +201,29 @@ Public Class TrayTests
     End Sub
 
     <Fact>
-    Public Sub RFIDTrackingWindow_ImportItems_InsertsNewTagsAndUpdatesKnownOnes_AndAbout()
+    Public Sub RFIDTrackingWindow_ImportItems_InsertsNewTagsAndUpdatesKnownOnes_ShowsARowError_AndAbout()
         Dim strKnown As String = "IMP" & Guid.NewGuid().ToString("N").Substring(0, 10)
         clsDbtbRFIDTags.Insert(strKnown, "Old description", Date.Now.AddDays(-1))
         Dim strCsv As String = Path.Combine(m_strTemp, "tags.csv")
         File.WriteAllText(strCsv, "TagID,Description" & vbCrLf & strKnown & ",""Hose, 30m""" & vbCrLf & strKnown & "N,Axe" & vbCrLf)
-        Dim strProgress As String = Nothing, blnAboutShown As Boolean
+        Dim strOneColumnCsv As String = Path.Combine(m_strTemp, "tagsonly.csv")
+        File.WriteAllText(strOneColumnCsv, "TagID" & vbCrLf & strKnown & vbCrLf)
+        Dim strProgress As String = Nothing, blnAboutShown As Boolean, strError As String = Nothing, blnEnabled As Boolean
+        ' Mono's own file dialog: type the name and press Open.
+        Dim funChoose = Function(frm As frmRFIDLog, strFile As String) As Func(Of Boolean)
+                            Return Function()
+                                       If Not DirectCast(GetMember(frm.OpenFileDialog1, "form"), Form).Visible Then Return False
+                                       DirectCast(GetMember(frm.OpenFileDialog1, "fileNameComboBox"), Control).Text = strFile
+                                       DirectCast(GetMember(frm.OpenFileDialog1, "openSaveButton"), Button).PerformClick()
+                                       Return True
+                                   End Function
+                        End Function
         ' From the tray, as a user opens it: the import's worker reports back through the message loop.
         RunMain(UiDriver.Modal(Sub() TrayItem("m_RFIDMenu").PerformClick(),
                 Function()
                     Dim frm = UiDriver.Find(Of frmRFIDLog)()
                     If frm Is Nothing Then Return False
-                    UiDriver.Modal(Sub() frm.ImportItemToolStripMenuItem.PerformClick(),
-                        Function()
-                            ' Mono's own file dialog: type the name and press Open.
-                            If Not DirectCast(GetMember(frm.OpenFileDialog1, "form"), Form).Visible Then Return False
-                            DirectCast(GetMember(frm.OpenFileDialog1, "fileNameComboBox"), Control).Text = strCsv
-                            DirectCast(GetMember(frm.OpenFileDialog1, "openSaveButton"), Button).PerformClick()
-                            Return True
-                        End Function)()
+                    UiDriver.Modal(Sub() frm.ImportItemToolStripMenuItem.PerformClick(), funChoose(frm, strCsv))()
                     ' The progress window has come and gone (its worker is quicker than a step).
                     Dim frmStatus = DirectCast(GetMember(frm, "m_WatingStatus"), frmWatingStatus)
                     strProgress = frmStatus.Text & " " & frmStatus.lblStatus.Text & " " & frmStatus.progressBar.Value
@@ -231,10 +235,16 @@ Public Class TrayTests
                             frmAbout.btnOK.PerformClick()
                             Return True
                         End Function)()
+                    ' A row without a description: the worker's error reaches the user and the window stays usable.
+                    UiDriver.Modal(Sub() frm.ImportItemToolStripMenuItem.PerformClick(), funChoose(frm, strOneColumnCsv),
+                                   Function() UiDriver.CloseMessageBox(strError))()
+                    blnEnabled = frm.Enabled
                     frm.Close()
                     Return True
                 End Function))
         Assert.Equal("Importing 2 items. Please wait... Completed! 100", strProgress)
+        Assert.Contains("Cannot find column 1.", strError)
+        Assert.True(blnEnabled)
         Assert.Equal("Hose, 30m", CStr(clsDbtbRFIDTags.GetDataTable(New SqlParameter("@TagID", strKnown)).Rows.Cast(Of DataRow).Single()("Description")))
         Assert.Equal("Axe", CStr(clsDbtbRFIDTags.GetDataTable(New SqlParameter("@TagID", strKnown & "N")).Rows.Cast(Of DataRow).Single()("Description")))
         Assert.True(blnAboutShown)
