@@ -20,6 +20,9 @@ Public Class TrayTests
     Public Sub New()
         If File.Exists(clsSettings.SettingsFile) Then m_abytSavedSettings = File.ReadAllBytes(clsSettings.SettingsFile)
         Directory.CreateDirectory(m_strTemp)
+        ' Mono's file dialog opens on the desktop folder when the folder it last used (an earlier
+        ' test's, gone now) is missing, and stops on a message box when that is missing too.
+        Directory.CreateDirectory(Environment.GetFolderPath(Environment.SpecialFolder.Desktop))
         m_strDevice = Path.Combine(m_strTemp, "device")
         Environment.SetEnvironmentVariable("RAPI_DEVICE_DIR", m_strDevice)
         ' Main loads Images\Cyrofen.ico from the working folder, which is the exe's.
