@@ -65,7 +65,7 @@ Public Class TrayTests
                                  objDriver.AssertDone()
                              End Using
                          Finally
-                             ' The program leaves its tray icon to the process's end; the test runner goes on.
+                             ' A failed step ends Main without the tray's Exit, which is what hides the icon.
                              DirectCast(GetMember(GetType(mdlStartUp), "m_NotifyIcon"), NotifyIcon).Visible = False
                          End Try
                      End Sub)
