@@ -70,6 +70,13 @@ Public Class frmBoardStatusAddEdit
             Dim strBoardBgHexColor As String
 
             strName = txtName.Text
+            ' For Mono: its NumericUpDown can take the user's first edit for its own text change
+            ' and keep the old Value. Setting the shown text again makes Value read what was typed.
+            For Each nud As NumericUpDown In {numRemainingHours, numRemainingMinutes}
+                Dim strTyped As String = nud.Text
+                nud.Text = ""
+                nud.Text = strTyped
+            Next
             strRemainHours = numRemainingHours.Value
             strRemainMinutes = numRemainingMinutes.Value
 

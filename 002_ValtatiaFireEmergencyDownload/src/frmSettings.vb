@@ -136,6 +136,12 @@ Public Class frmSettings
         ' spaces is saved altered.
         g_strBulkLoadPass = txtBulkLoadPass.Text.Trim
 
+        ' For Mono: its NumericUpDown can take the user's first edit for its own text change and
+        ' keep the old Value (a stored 0 shows the designer's "0"). Setting the shown text again
+        ' makes Value read what was typed.
+        Dim strTyped As String = numSchedule.Text
+        numSchedule.Text = ""
+        numSchedule.Text = strTyped
         g_intSyncDataInMinutes = numSchedule.Value
         g_intShowFileDateDelayInSeconds = numShowFileDateDelay.Value
 

@@ -221,8 +221,9 @@ Public Class ViewTests
         Dim strShown As String = Nothing
         Using objDriver As New UiDriver(OnDialog(Of frmBoardStatusAddEdit)(Sub(frm)
                                                                             frm.txtName.Text = strName
-                                                                            frm.numRemainingHours.Value = 2
-                                                                            frm.numRemainingMinutes.Value = 15
+                                                                            ' Typed as text: Mono once lost the first edit over the shown 0.
+                                                                            frm.numRemainingHours.Text = "2"
+                                                                            frm.numRemainingMinutes.Text = "15"
                                                                             frm.txtBoardBgColor.BackColor = Color.FromArgb(255, 128, 0)
                                                                         End Sub, Function(frm) frm.btnSave), Answer(DialogResult.OK))
             ClickAction(frmView.UltraExplorerBar1, "Add")

@@ -349,6 +349,7 @@ Public Class TrayTests
         Dim strItems As String = Path.Combine(m_strTemp, "items-after.csv")
         File.WriteAllText(strItems, "ITEM1,Hose" & vbCrLf)
         g_AppSettings.RFIDAntenna1TransmitPowerIndex = 0
+        g_AppSettings.SyncDataInMinutes = 0
         Dim tlReader As New TcpListener(IPAddress.Loopback, 5084)
         tlReader.Start()
         Dim strLoaded As String = Nothing, strSaved As String = Nothing, astrCalibrateTags() As String = Nothing
@@ -404,6 +405,8 @@ Public Class TrayTests
                                          Return True
                                      End Function)()
                                  frm.txtRFIDLogFolder.Text = "rfid-after"
+                                 ' Typed over the stored 0: Mono once kept the old Value.
+                                 frm.numSchedule.Text = "5"
                                  Using objDriver As New UiDriver(Function() UiDriver.CloseMessageBox(strSaved))
                                      frm.btnSave.PerformClick()
                                      objDriver.AssertDone()
@@ -420,6 +423,7 @@ Public Class TrayTests
         Dim objSaved As clsSettings = clsSettings.LoadSettings()
         Assert.Equal(strItems, objSaved.ItemFile)
         Assert.Equal("rfid-after", objSaved.RFIDLogFolder)
+        Assert.Equal(5, objSaved.SyncDataInMinutes)
         Assert.Equal("127.0.0.1", objSaved.RFIDDeviceHost)
         Assert.Equal(2, objSaved.RFIDAntenna1TransmitPowerIndex)
         Assert.NotEqual(0, objSaved.RFIDAntenna1TransmitPower)
