@@ -221,7 +221,7 @@ Public Class ViewTests
         Dim strShown As String = Nothing
         Using objDriver As New UiDriver(OnDialog(Of frmBoardStatusAddEdit)(Sub(frm)
                                                                             frm.txtName.Text = strName
-                                                                            ' Typed as text: Mono once lost the first edit over the shown 0.
+                                                                            ' Typed as text over the shown 0, an edit Mono's NumericUpDown can miss.
                                                                             frm.numRemainingHours.Text = "2"
                                                                             frm.numRemainingMinutes.Text = "15"
                                                                             frm.txtBoardBgColor.BackColor = Color.FromArgb(255, 128, 0)

@@ -212,21 +212,12 @@ Public Class TrayTests
         Dim strOneColumnCsv As String = Path.Combine(m_strTemp, "tagsonly.csv")
         File.WriteAllText(strOneColumnCsv, "TagID" & vbCrLf & strKnown & vbCrLf)
         Dim strProgress As String = Nothing, blnAboutShown As Boolean, strError As String = Nothing, blnEnabled As Boolean
-        ' Mono's own file dialog: type the name and press Open.
-        Dim funChoose = Function(frm As frmRFIDLog, strFile As String) As Func(Of Boolean)
-                            Return Function()
-                                       If Not DirectCast(GetMember(frm.OpenFileDialog1, "form"), Form).Visible Then Return False
-                                       DirectCast(GetMember(frm.OpenFileDialog1, "fileNameComboBox"), Control).Text = strFile
-                                       DirectCast(GetMember(frm.OpenFileDialog1, "openSaveButton"), Button).PerformClick()
-                                       Return True
-                                   End Function
-                        End Function
         ' From the tray, as a user opens it: the import's worker reports back through the message loop.
         RunMain(UiDriver.Modal(Sub() TrayItem("m_RFIDMenu").PerformClick(),
                 Function()
                     Dim frm = UiDriver.Find(Of frmRFIDLog)()
                     If frm Is Nothing Then Return False
-                    UiDriver.Modal(Sub() frm.ImportItemToolStripMenuItem.PerformClick(), funChoose(frm, strCsv))()
+                    UiDriver.Modal(Sub() frm.ImportItemToolStripMenuItem.PerformClick(), UiDriver.ChooseFile(frm.OpenFileDialog1, strCsv))()
                     ' The progress window has come and gone (its worker is quicker than a step).
                     Dim frmStatus = DirectCast(GetMember(frm, "m_WatingStatus"), frmWatingStatus)
                     strProgress = frmStatus.Text & " " & frmStatus.lblStatus.Text & " " & frmStatus.progressBar.Value
@@ -239,7 +230,7 @@ Public Class TrayTests
                             Return True
                         End Function)()
                     ' A row without a description: the worker's error reaches the user and the window stays usable.
-                    UiDriver.Modal(Sub() frm.ImportItemToolStripMenuItem.PerformClick(), funChoose(frm, strOneColumnCsv),
+                    UiDriver.Modal(Sub() frm.ImportItemToolStripMenuItem.PerformClick(), UiDriver.ChooseFile(frm.OpenFileDialog1, strOneColumnCsv),
                                    Function() UiDriver.CloseMessageBox(strError))()
                     blnEnabled = frm.Enabled
                     frm.Close()
@@ -397,15 +388,9 @@ Public Class TrayTests
                                  End Using
                                  ' Browse for the item list in Mono's own file dialog.
                                  frm.tabControlMain.SelectedTab = frm.tabGeneral
-                                 UiDriver.Modal(Sub() frm.btnBrowseItem.PerformClick(),
-                                     Function()
-                                         If Not DirectCast(GetMember(frm.OpenFileDialog1, "form"), Form).Visible Then Return False
-                                         DirectCast(GetMember(frm.OpenFileDialog1, "fileNameComboBox"), Control).Text = strItems
-                                         DirectCast(GetMember(frm.OpenFileDialog1, "openSaveButton"), Button).PerformClick()
-                                         Return True
-                                     End Function)()
+                                 UiDriver.Modal(Sub() frm.btnBrowseItem.PerformClick(), UiDriver.ChooseFile(frm.OpenFileDialog1, strItems))()
                                  frm.txtRFIDLogFolder.Text = "rfid-after"
-                                 ' Typed over the stored 0: Mono once kept the old Value.
+                                 ' Typed over the stored 0, an edit Mono's NumericUpDown can miss.
                                  frm.numSchedule.Text = "5"
                                  Using objDriver As New UiDriver(Function() UiDriver.CloseMessageBox(strSaved))
                                      frm.btnSave.PerformClick()

@@ -131,6 +131,16 @@ Friend Class UiDriver
         Return Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(frm) frm.Visible)
     End Function
 
+    ' A step in Mono's own file dialog: type the file's name and press Open.
+    Friend Shared Function ChooseFile(ByVal dlg As FileDialog, ByVal strFile As String) As Func(Of Boolean)
+        Return Function()
+                   If Not DirectCast(GetMember(dlg, "form"), Form).Visible Then Return False
+                   DirectCast(GetMember(dlg, "fileNameComboBox"), Control).Text = strFile
+                   DirectCast(GetMember(dlg, "openSaveButton"), Button).PerformClick()
+                   Return True
+               End Function
+    End Function
+
     ' Mono's MessageBox is a form of its own; its text is the message.
     Friend Shared Function CloseMessageBox(ByRef strMessage As String) As Boolean
         Dim frm As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.Visible AndAlso f.GetType.Name = "MessageBoxForm")
