@@ -1,4 +1,5 @@
 Imports System.Data.SqlClient
+Imports System.Text.RegularExpressions
 
 Partial Friend NotInheritable Class clsDbJobs
 
@@ -545,6 +546,13 @@ Partial Friend NotInheritable Class clsDbJobs
             ' semicolons, hyphens and parentheses all fail, so an expression such as
             ' "ISNULL([PickupTime], 0)" is refused.
             If Not (Char.IsLetterOrDigit(lchrChar) OrElse Char.IsWhiteSpace(lchrChar) OrElse "[],._".IndexOf(lchrChar) >= 0) Then
+                Return False
+            End If
+        Next
+        ' Each comma-separated key must be a single name, optionally qualified with periods,
+        ' followed by nothing but an optional ASC or DESC.
+        For Each lstrKey As String In strOrderBy.Split(","c)
+            If Not Regex.IsMatch(lstrKey, "^\s*(\[[^\[\]]+\]|\w+)(\.(\[[^\[\]]+\]|\w+))*(\s+(ASC|DESC))?\s*\z", RegexOptions.IgnoreCase) Then
                 Return False
             End If
         Next
