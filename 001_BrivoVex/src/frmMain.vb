@@ -10,7 +10,7 @@ Public Class frmMain
 
     Private Sub UltraExplorerBar1_ItemClick(sender As Object, e As Infragistics.Win.UltraWinExplorerBar.ItemEventArgs) Handles UltraExplorerBar1.ItemClick
         ' Only one view is hosted at a time, so the previous one is closed before the next opens.
-        If m_frm IsNot Nothing Then
+        If m_frm IsNot Nothing AndAlso e.Item.Key <> "Close" Then
             m_frm.Close()
         End If
         ' Cases must match the item keys set in the designer; an unmatched key opens nothing.
