@@ -139,7 +139,12 @@ Public Class RfidFX7500
             ' CUInt throws if the port string is not numeric. Calling Open again while a reader
             ' exists does nothing.
             m_rrReader = New RFIDReader(m_strReaderHost, CUInt(m_strReaderPort), 2000)
-            m_rrReader.Connect()
+            Try
+                m_rrReader.Connect()
+            Catch
+                m_rrReader = Nothing
+                Throw
+            End Try
 
             AddHandler m_rrReader.Events.ReadNotify, AddressOf OnRead
             AddHandler m_rrReader.Events.StatusNotify, AddressOf OnStatus
@@ -160,17 +165,17 @@ Public Class RfidFX7500
                     m_rrReader.Events.AttachTagDataWithReadEvent = False
                 Catch ex As Exception
                 End Try
-
-                RemoveHandler m_rrReader.Events.ReadNotify, AddressOf OnRead
-                RemoveHandler m_rrReader.Events.StatusNotify, AddressOf OnStatus
-
-                Try
-                    m_rrReader.Disconnect()
-                Catch ex As Exception
-                End Try
-                ' Clearing the reader lets a later Open create a new connection.
-                m_rrReader = Nothing
             End If
+
+            RemoveHandler m_rrReader.Events.ReadNotify, AddressOf OnRead
+            RemoveHandler m_rrReader.Events.StatusNotify, AddressOf OnStatus
+
+            Try
+                m_rrReader.Disconnect()
+            Catch ex As Exception
+            End Try
+            ' Clearing the reader lets a later Open create a new connection.
+            m_rrReader = Nothing
         End If
     End Sub
 
@@ -344,6 +349,7 @@ Public Class RfidFX7500
         If Not (m_blnDisposed) Then
             If (disposing) Then
                 Me.Close()
+                m_tTagTimer.Dispose()
             End If
         End If
 
