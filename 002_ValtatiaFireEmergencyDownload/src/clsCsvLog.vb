@@ -86,7 +86,7 @@ Public Class clsCsvLog
             strResult = strResult.Replace("""", """""")
         End If
 
-        If strData.Contains(",") Then
+        If strData.Contains(",") OrElse strData.Contains(vbCr) OrElse strData.Contains(vbLf) Then
             blnEnclose = True
         End If
 
