@@ -3972,7 +3972,7 @@ Friend NotInheritable Class clsDbStocktake
 
     ''' <summary>
     ''' Lists one day's counts for export. Only the date part of dtDateTime is used: the range runs
-    ''' from 00:00:00 to 23:59:59 of that day. BinID and ItemID are ordered ascending, in that
+    ''' from 00:00:00 of that day up to, but not including, the next midnight. BinID and ItemID are ordered ascending, in that
     ''' order. There is no Try block, so database errors reach the caller as SqlException rather
     ''' than ApplicationException.
     ''' </summary>
@@ -3986,7 +3986,7 @@ Friend NotInheritable Class clsDbStocktake
         ' as text with Format, not passed as a parameter.
         strSQL = "SELECT RecordNo, StockroomID, BinID as [Bin Identification], ItemID as [Item Identification], ItemDesc as [Item Description], 'EA' as [Unit Of Measure], 'Y' as [Active Indicator], Qty as [Count]   " & _
                   "FROM Stocktake " & _
-                  " WHERE (CreatedDate BETWEEN CONVERT(DATETIME, '" & Format(dtDateTime, "yyyy-MM-dd") & " 00:00:00', 102) AND CONVERT(DATETIME, '" & Format(dtDateTime, "yyyy-MM-dd") & " 23:59:59', 102)) " & _
+                  " WHERE (CreatedDate >= CONVERT(DATETIME, '" & Format(dtDateTime, "yyyy-MM-dd") & " 00:00:00', 102) AND CreatedDate < CONVERT(DATETIME, '" & Format(dtDateTime.AddDays(1), "yyyy-MM-dd") & " 00:00:00', 102)) " & _
                   "ORDER BY BinID ASC,  ItemID ASC"
 
 
@@ -4019,7 +4019,7 @@ Friend NotInheritable Class clsDbStocktake
         strSQL = "SELECT RecordNo " & _
                   "FROM Stocktake " & _
                   "WHERE ItemID = @ItemID and BinID=@BinID  " & _
-                  "AND CreatedDate BETWEEN CONVERT(DATETIME, '" & Format(dtCreatedDate, "yyyy-MM-dd") & " 00:00:00', 102) AND CONVERT(DATETIME, '" & Format(dtCreatedDate, "yyyy-MM-dd") & " 23:59:59', 102)"
+                  "AND CreatedDate >= CONVERT(DATETIME, '" & Format(dtCreatedDate, "yyyy-MM-dd") & " 00:00:00', 102) AND CreatedDate < CONVERT(DATETIME, '" & Format(dtCreatedDate.AddDays(1), "yyyy-MM-dd") & " 00:00:00', 102)"
 
         Dim guidID As Guid
         Using scConnection As New SqlClient.SqlConnection(g_strConnectionString)
