@@ -3039,10 +3039,11 @@ Friend NotInheritable Class clsDbtbRFIDLog
     End Function
 
     ''' <summary>
-    ''' Checks a sort expression before it is pasted into the SQL text. Only letters, digits,
-    ''' underscore, whitespace, square brackets, commas and dots are accepted. "[EventTimestamp]
-    ''' DESC, TagID" passes, "LEN(TagID)" fails on the parentheses and "TagID;" fails on the
-    ''' semicolon. Nothing and the empty string pass unchanged, and every caller then appends them
+    ''' Checks a sort expression before it is pasted into the SQL text. It must be a comma-separated
+    ''' list of column names, plain or in square brackets and optionally dotted, each optionally
+    ''' followed by ASC or DESC. "[EventTimestamp] DESC, TagID" passes, "LEN(TagID)" fails on the
+    ''' parentheses, "TagID;" on the semicolon and "TagID DROP" on the word after the column.
+    ''' Nothing and the empty string pass unchanged, and every caller then appends them
     ''' after ORDER BY. The caller must therefore supply at least one column, or the server rejects
     ''' the bare ORDER BY.
     ''' </summary>
@@ -3050,7 +3051,9 @@ Friend NotInheritable Class clsDbtbRFIDLog
         ' AndAlso skips IsMatch for Nothing, because Regex.IsMatch throws ArgumentNullException on
         ' a null input. In .NET, \w also accepts non-ASCII letters and digits, not just A to Z and
         ' 0 to 9.
-        If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "^[\w\s\[\],\.]*$") Then
+        Dim strName As String = "(?:\w+|\[[\w\s]+\])"
+        Dim strItem As String = strName & "(?:\." & strName & ")*(?:\s+(?:ASC|DESC))?"
+        If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "^\s*(?:" & strItem & "(?:\s*,\s*" & strItem & ")*)?\s*$", RegexOptions.IgnoreCase) Then
             Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
         End If
 
