@@ -3518,6 +3518,25 @@ Friend NotInheritable Class clsDbtbRFIDTags
                 Throw New ArgumentException("Invalid sort clause: " & strOrderBy)
             End If
         Next
+        ' Each comma-separated item is one column reference, optionally followed by ASC or DESC.
+        For Each strItem As String In strOrderBy.Split(","c)
+            Dim aTokens() As String = strItem.Split(New Char() {" "c}, StringSplitOptions.RemoveEmptyEntries)
+            If aTokens.Length = 0 OrElse aTokens.Length > 2 OrElse _
+                (aTokens.Length = 2 AndAlso Not (String.Equals(aTokens(1), "ASC", StringComparison.OrdinalIgnoreCase) OrElse _
+                                                 String.Equals(aTokens(1), "DESC", StringComparison.OrdinalIgnoreCase))) Then
+                Throw New ArgumentException("Invalid sort clause: " & strOrderBy)
+            End If
+            ' Brackets may only enclose a whole name part, so nothing can follow a closing bracket.
+            For Each strPart As String In aTokens(0).Split("."c)
+                Dim strName As String = strPart
+                If strName.Length > 2 AndAlso strName.StartsWith("[") AndAlso strName.EndsWith("]") Then
+                    strName = strName.Substring(1, strName.Length - 2)
+                End If
+                If strName.IndexOfAny(New Char() {"["c, "]"c}) >= 0 Then
+                    Throw New ArgumentException("Invalid sort clause: " & strOrderBy)
+                End If
+            Next
+        Next
     End Sub
 
     Private Shared Sub CheckParameterName(ByVal strParameterName As String)
