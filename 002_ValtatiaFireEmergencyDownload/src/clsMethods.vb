@@ -47,16 +47,20 @@ ByRef Token As IntPtr) As Boolean
             Dim Result = LogonUser(strUser, strDomain, strPass, 9, 0, tokenHandle) ' Gets token handler
             If Result Then 'If logon succeeds
                 Dim newId As New WindowsIdentity(tokenHandle) ' Gets new Windows Identity from token
-                ' The write stays inside this block so the file is created under the impersonated
-                ' identity.
-                Using impersonatedUser = newId.Impersonate() ' impersonates the user
-                    Using strwrt As New Global.System.IO.StreamWriter(strOutputFilePath)
-                        strwrt.Write(strCSVContent)
-                        strwrt.Close()
-                    End Using
+                Try
+                    ' The write stays inside this block so the file is created under the impersonated
+                    ' identity.
+                    Using impersonatedUser = newId.Impersonate() ' impersonates the user
+                        Using strwrt As New Global.System.IO.StreamWriter(strOutputFilePath)
+                            strwrt.Write(strCSVContent)
+                            strwrt.Close()
+                        End Using
 
-                End Using
-                CloseHandle(tokenHandle) 'Closes the new token handle
+                    End Using
+                Finally
+                    newId.Dispose()
+                    CloseHandle(tokenHandle) 'Closes the new token handle
+                End Try
             Else
                 Throw New Exception("Unable to login into Bulk Load Shared Folder")
             End If
@@ -84,7 +88,7 @@ ByRef Token As IntPtr) As Boolean
                 Dim strConnection As String = ""
                 ' Jet treats the folder as the database and the file name as the table. HDR=Yes
                 ' takes column names from the first row.
-                strConnection = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & System.IO.Path.GetDirectoryName(strSrcFilePath) & ";Extended Properties=""text;HDR=" & strHDR & ";FMT=Delimited(,)"""
+                strConnection = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & System.IO.Path.GetDirectoryName(strSrcFilePath) & ";Extended Properties=""text;HDR=" & strHDR & ";FMT=Delimited(" & strDelimited & ")"""
 
                 strSql = "SELECT * FROM  [" & System.IO.Path.GetFileName(strSrcFilePath) & "]"
 
