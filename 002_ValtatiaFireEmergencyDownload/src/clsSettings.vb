@@ -113,7 +113,7 @@ Public Class clsSettings
     End Property
 
     ''' <summary>
-    ''' Any exception is swallowed, so the caller cannot tell whether the save happened.
+    ''' Any exception is passed on to the caller, so a failed save is not reported as done.
     ''' </summary>
     Public Sub SaveSettings()
         Try
@@ -130,6 +130,7 @@ Public Class clsSettings
                 str.Close()
             End Using
         Catch ex As Exception
+            Throw
         End Try
     End Sub
 
@@ -195,7 +196,7 @@ Public Class clsSettings
             ' write.
             If infoThemeFile.Directory.Exists = False Then infoThemeFile.Directory.Create()
             If infoThemeFile.Exists Then
-                Using str As New FileStream(infoThemeFile.FullName, IO.FileMode.Open)
+                Using str As New FileStream(infoThemeFile.FullName, IO.FileMode.Open, IO.FileAccess.Read)
                     Dim ser As New System.Xml.Serialization.XmlSerializer(GetType(clsSettings))
                     LoadSettings = DirectCast(ser.Deserialize(str), clsSettings)
                     str.Close()
