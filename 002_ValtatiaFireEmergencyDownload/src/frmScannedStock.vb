@@ -176,12 +176,13 @@ Public Class frmScannedStock
             ' Export uses the data set from the last search, not the picker's current date. If no
             ' search has loaded data yet, this throws and the general handler below reports it.
             Dim dtOffStockrooms As DataTable = m_dsStockTake.Tables(0).DefaultView.ToTable(True, "StockroomID")
+            Dim nextRow As New Dictionary(Of Worksheet, Integer)
 
             For Each dr As DataRow In dtOffStockrooms.Rows
                 Dim strStockroom As String = dr("StockroomID")
                 Dim sheet As Worksheet = sheetWHC
-                ' Each stockroom starts writing at zero-based row 11, which is worksheet row 12 of
-                ' the template.
+                ' Each sheet starts writing at zero-based row 11, which is worksheet row 12 of
+                ' the template. A later stockroom on the same sheet continues below the earlier one.
                 index = 11
                 ' FM goes to the first sheet and BA to the second. Any other ID stays on the first
                 ' sheet.
@@ -191,6 +192,7 @@ Public Class frmScannedStock
                     Case "BA"
                         sheet = sheetBankstown
                 End Select
+                If nextRow.ContainsKey(sheet) Then index = nextRow(sheet)
 
 
                 ' Single quotes are doubled for the DataTable.Select filter syntax.
@@ -232,6 +234,7 @@ Public Class frmScannedStock
 
                 Next
 
+                nextRow(sheet) = index
             Next
             book.Save(strSavefileName)
             MessageBox.Show("Saved Successfully!")
@@ -240,6 +243,7 @@ Public Class frmScannedStock
 
             If ex.Message.Contains("it is being used by another process.") Then
             End If
+            MessageBox.Show(ex.Message)
         Catch ex As Exception
             MsgBox(ex.ToString())
         End Try
