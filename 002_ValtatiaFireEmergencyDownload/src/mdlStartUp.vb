@@ -26,8 +26,9 @@ Partial Module mdlStartUp
             ' The reader is stopped while the password and settings dialogs are open.
             DisableRFIDReader()
             If adminPass.ShowDialog() = Windows.Forms.DialogResult.OK Then
-                Dim objSetupForm As frmSettings = New frmSettings
-                objSetupForm.ShowDialog()
+                Using objSetupForm As frmSettings = New frmSettings
+                    objSetupForm.ShowDialog()
+                End Using
             End If
             ' Runs whether or not the password was accepted, and reads antenna and power settings
             ' again from g_AppSettings.
@@ -95,18 +96,21 @@ Partial Module mdlStartUp
                     ' share use the bulk-load account.
                     If clsMethods.LogonUser(g_strBulkLoadUser, g_strBulkLoadDomain, g_strBulkLoadPass, clsMethods.LOGON32_LOGON_NEW_CREDENTIALS, clsMethods.LOGON32_PROVIDER_DEFAULT, safeTokenHandle) Then
 
-                        Dim newID As New System.Security.Principal.WindowsIdentity(safeTokenHandle)
-                        ' Impersonation ends when this Using block exits, even when the copy
-                        ' throws.
-                        Using newID.Impersonate()
-                            ' The device file is deleted only after the copy returns without an
-                            ' exception, so a failed copy leaves it on the device for the next
-                            ' sync.
-                            x_rapi.CopyFileFromDevice(strTargetFile, strSourceFile)
-                            x_rapi.DeleteDeviceFile(strSourceFile)
-                        End Using
-
-                        clsMethods.CloseHandle(safeTokenHandle)
+                        Try
+                            Using newID As New System.Security.Principal.WindowsIdentity(safeTokenHandle)
+                                ' Impersonation ends when this Using block exits, even when the copy
+                                ' throws.
+                                Using newID.Impersonate()
+                                    ' The device file is deleted only after the copy returns without an
+                                    ' exception, so a failed copy leaves it on the device for the next
+                                    ' sync.
+                                    x_rapi.CopyFileFromDevice(strTargetFile, strSourceFile)
+                                    x_rapi.DeleteDeviceFile(strSourceFile)
+                                End Using
+                            End Using
+                        Finally
+                            clsMethods.CloseHandle(safeTokenHandle)
+                        End Try
                     Else
                         Throw New Exception("Unable to login into Bulk Load Shared Folder")
                     End If
@@ -123,12 +127,16 @@ Partial Module mdlStartUp
 
                     If clsMethods.LogonUser(g_strBulkLoadUser, g_strBulkLoadDomain, g_strBulkLoadPass, clsMethods.LOGON32_LOGON_NEW_CREDENTIALS, clsMethods.LOGON32_PROVIDER_DEFAULT, safeTokenHandle) Then
 
-                        Dim newID As New System.Security.Principal.WindowsIdentity(safeTokenHandle)
-                        Using newID.Impersonate()
-                            x_rapi.CopyFileFromDevice(strTargetFile, strSourceFile)
-                            x_rapi.DeleteDeviceFile(strSourceFile)
-                        End Using
-                        clsMethods.CloseHandle(safeTokenHandle)
+                        Try
+                            Using newID As New System.Security.Principal.WindowsIdentity(safeTokenHandle)
+                                Using newID.Impersonate()
+                                    x_rapi.CopyFileFromDevice(strTargetFile, strSourceFile)
+                                    x_rapi.DeleteDeviceFile(strSourceFile)
+                                End Using
+                            End Using
+                        Finally
+                            clsMethods.CloseHandle(safeTokenHandle)
+                        End Try
                     Else
                         Throw New Exception("Unable to login into Bulk Load Shared Folder")
                     End If
@@ -141,23 +149,27 @@ Partial Module mdlStartUp
                 If objFileList.Count > 0 Then
                     Dim safeTokenHandle As IntPtr = New IntPtr(0)
                     If clsMethods.LogonUser(g_strBulkLoadUser, g_strBulkLoadDomain, g_strBulkLoadPass, clsMethods.LOGON32_LOGON_NEW_CREDENTIALS, clsMethods.LOGON32_PROVIDER_DEFAULT, safeTokenHandle) Then
-                        Dim newID As New System.Security.Principal.WindowsIdentity(safeTokenHandle)
-                        Using newID.Impersonate()
-                            For i As Integer = 0 To objFileList.Count - 1
-                                Dim objFile As OpenNETCF.Desktop.Communication.FileInformation = objFileList.Item(i)
-                                ' Stocktake files keep the device file name on the share, unlike
-                                ' the other three kinds, which get a timestamp appended.
-                                Dim strTargetFile As String = g_strBulkLoadStocktakeFolder & "\" & objFile.FileName
+                        Try
+                            Using newID As New System.Security.Principal.WindowsIdentity(safeTokenHandle)
+                                Using newID.Impersonate()
+                                    For i As Integer = 0 To objFileList.Count - 1
+                                        Dim objFile As OpenNETCF.Desktop.Communication.FileInformation = objFileList.Item(i)
+                                        ' Stocktake files keep the device file name on the share, unlike
+                                        ' the other three kinds, which get a timestamp appended.
+                                        Dim strTargetFile As String = g_strBulkLoadStocktakeFolder & "\" & objFile.FileName
 
-                                strSourceFile = g_strDeviceStocktakeDir & "\" & objFile.FileName
-                                ' If any copy throws, the loop stops and the files not yet handled
-                                ' stay on the device.
-                                x_rapi.CopyFileFromDevice(strTargetFile, strSourceFile)
+                                        strSourceFile = g_strDeviceStocktakeDir & "\" & objFile.FileName
+                                        ' If any copy throws, the loop stops and the files not yet handled
+                                        ' stay on the device.
+                                        x_rapi.CopyFileFromDevice(strTargetFile, strSourceFile)
 
-                                x_rapi.DeleteDeviceFile(strSourceFile)
-                            Next
-                        End Using
-                        clsMethods.CloseHandle(safeTokenHandle)
+                                        x_rapi.DeleteDeviceFile(strSourceFile)
+                                    Next
+                                End Using
+                            End Using
+                        Finally
+                            clsMethods.CloseHandle(safeTokenHandle)
+                        End Try
                     Else
                         Throw New Exception("Unable to login into Bulk Load Shared Folder")
                     End If
@@ -169,21 +181,25 @@ Partial Module mdlStartUp
                 If objFileList.Count > 0 Then
                     Dim safeTokenHandle As IntPtr = New IntPtr(0)
                     If clsMethods.LogonUser(g_strBulkLoadUser, g_strBulkLoadDomain, g_strBulkLoadPass, clsMethods.LOGON32_LOGON_NEW_CREDENTIALS, clsMethods.LOGON32_PROVIDER_DEFAULT, safeTokenHandle) Then
-                        Dim newID As New System.Security.Principal.WindowsIdentity(safeTokenHandle)
-                        Using newID.Impersonate()
-                            For i As Integer = 0 To objFileList.Count - 1
-                                Dim objFile As OpenNETCF.Desktop.Communication.FileInformation = objFileList.Item(i)
-                                ' Replace removes every case-sensitive ".csv" in the name, so
-                                ' "AST01.csv" becomes "AST01_" plus the stamp plus ".csv".
-                                Dim strTargetFile As String = g_strBulkLoadAssetFolder & "\" & objFile.FileName.Replace(".csv", "") & "_" & Date.Now.ToString("ddMMyyyhhmmssfff") & ".csv"
-                                strSourceFile = g_strDeviceAssetDir & "\" & objFile.FileName
-                                ' True allows replacing an existing file of the same name on the
-                                ' share.
-                                x_rapi.CopyFileFromDevice(strTargetFile, strSourceFile, True)
-                                x_rapi.DeleteDeviceFile(strSourceFile)
-                            Next
-                        End Using
-                        clsMethods.CloseHandle(safeTokenHandle)
+                        Try
+                            Using newID As New System.Security.Principal.WindowsIdentity(safeTokenHandle)
+                                Using newID.Impersonate()
+                                    For i As Integer = 0 To objFileList.Count - 1
+                                        Dim objFile As OpenNETCF.Desktop.Communication.FileInformation = objFileList.Item(i)
+                                        ' Replace removes every case-sensitive ".csv" in the name, so
+                                        ' "AST01.csv" becomes "AST01_" plus the stamp plus ".csv".
+                                        Dim strTargetFile As String = g_strBulkLoadAssetFolder & "\" & objFile.FileName.Replace(".csv", "") & "_" & Date.Now.ToString("ddMMyyyhhmmssfff") & ".csv"
+                                        strSourceFile = g_strDeviceAssetDir & "\" & objFile.FileName
+                                        ' True allows replacing an existing file of the same name on the
+                                        ' share.
+                                        x_rapi.CopyFileFromDevice(strTargetFile, strSourceFile, True)
+                                        x_rapi.DeleteDeviceFile(strSourceFile)
+                                    Next
+                                End Using
+                            End Using
+                        Finally
+                            clsMethods.CloseHandle(safeTokenHandle)
+                        End Try
                     Else
                         Throw New Exception("Unable to login into Asset Shared Folder")
                     End If
@@ -284,7 +300,7 @@ Partial Module mdlStartUp
     Private Sub x_Activesync_Disconnect() Handles x_Activesync.Disconnect
         Try
             m_blnIsDeviceConnected = False
-            x_rapi.Dispose()
+            x_rapi.Disconnect()
             Application.DoEvents()
             ' In ProgramStart state the status is left unchanged.
             If g_DeviceSynchronised = DeveiceConnStatus.ProgramStart Then
@@ -392,6 +408,7 @@ Partial Module mdlStartUp
         If Not m_rrRFID Is Nothing Then
             m_rrRFID.Close()
             m_rrRFID.Dispose()
+            m_rrRFID = Nothing
         End If
     End Sub
 

@@ -28,9 +28,13 @@ Namespace OpenNETCF.Desktop.Communication
             m_blnConnected = True
         End Sub
 
-        ' Ends the connection only; Connect may be called again at the next dock.
-        Public Sub Dispose() Implements IDisposable.Dispose
+        ' Ends the connection; Connect may be called again at the next dock.
+        Public Sub Disconnect()
             m_blnConnected = False
+        End Sub
+
+        Public Sub Dispose() Implements IDisposable.Dispose
+            Disconnect()
         End Sub
 
         Public Function DeviceFileExists(ByVal strDeviceFile As String) As Boolean
