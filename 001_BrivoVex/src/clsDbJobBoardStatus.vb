@@ -778,8 +778,8 @@ Friend NotInheritable Class clsDbJobBoardStatus
 			' caller wrapped in ApplicationException with this method's prefix, and the check's
 			' message is its inner exception.
 			ValidateOrderBy(strOrderBy)
-			' strOrderBy is spliced into the SQL text as written. Only the character check above
-			' stands between it and the server.
+			' strOrderBy is spliced into the SQL text as written. Only the check above stands
+			' between it and the server.
 			Dim strSQL As String = "SELECT [ID], [Name], [RemainHours], [RemainMinutes], [BoardBgHexColor] FROM [JobBoardStatus] ORDER BY " & strOrderBy
 
 			Using scConnection As New SqlConnection(g_strConnectionString)
@@ -2990,12 +2990,14 @@ Friend NotInheritable Class clsDbJobBoardStatus
 	''' Rejects sort expressions containing anything other than column names, brackets, spaces, commas and dots.
 	''' </summary>
 	Private Shared Sub ValidateOrderBy(ByVal strOrderBy As String)
-		' The pattern allows only letters, digits, underscore, whitespace, square brackets, commas
-		' and dots. So "RemainHours DESC, [Name]" passes, while a quote, semicolon, dash,
-		' parenthesis or '@' throws before any SQL is built. Nothing skips the check, and so does
-		' an empty string, because '*' also matches zero characters. Column names are not checked
-		' against the table, so an unknown column only fails at the server.
-		If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "^[\w\s\[\],\.]*$") Then
+		' The pattern allows only a comma-separated list of column names, each optionally in
+		' brackets, dotted and followed by ASC or DESC. So "RemainHours DESC, [Name]" passes, while
+		' a quote, semicolon, dash, parenthesis, '@' or a further word such as "Name DROP" throws
+		' before any SQL is built. Nothing skips the check, and so does an empty string, because the
+		' list is optional. Column names are not checked against the table, so an unknown column
+		' only fails at the server.
+		Const strTerm As String = "\[?\w+\]?(\.\[?\w+\]?)*(\s+(ASC|DESC))?"
+		If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "^\s*(" & strTerm & "(\s*,\s*" & strTerm & ")*)?\s*$", RegexOptions.IgnoreCase) Then
 			Throw New System.ApplicationException("Invalid sort expression: " & strOrderBy)
 		End If
 	End Sub

@@ -9,7 +9,8 @@ Partial Friend NotInheritable Class clsDbJobs
   ''' Throws ArgumentException if any character is not a letter, digit, whitespace, underscore,
   ''' square bracket, comma or period. Semicolons, quotes, dashes and parentheses are therefore
   ''' refused, while "[Priority] DESC, [PickupTime]" passes. Letters follow Char rules, so non-ASCII
-  ''' letters also pass. Nothing is returned unchanged.
+  ''' letters also pass. Each key must then pass IsSafeOrderByClause, so a further word such as
+  ''' "Priority DROP" throws too. Nothing is returned unchanged.
   ''' </summary>
   Private Shared Function CheckOrderBy(
       ByVal strOrderBy As String
@@ -22,6 +23,7 @@ Partial Friend NotInheritable Class clsDbJobs
           Throw New ArgumentException("Invalid ORDER BY clause: " & strOrderBy)
         End If
       Next
+      If Not IsSafeOrderByClause(strOrderBy) Then Throw New ArgumentException("Invalid ORDER BY clause: " & strOrderBy)
     End If
     Return strOrderBy
   End Function

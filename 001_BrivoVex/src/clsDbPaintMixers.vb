@@ -2,15 +2,16 @@ Friend NotInheritable Class clsDbPaintMixers
 
    ''' <summary>
    ''' Checks an ORDER BY fragment before it is pasted into the SQL text unchanged, because column
-   ''' names and sort directions can't be sent as parameters. Only letters, digits, underscore,
-   ''' square brackets, whitespace, commas and dots pass. For example, "[LastName] DESC,
-   ''' [FirstName]" is accepted, while any expression containing a quote, semicolon, hyphen or
-   ''' parenthesis throws.
+   ''' names and sort directions can't be sent as parameters. Only a comma-separated list of column
+   ''' names, each optionally in brackets, dotted and followed by ASC or DESC, passes. For example,
+   ''' "[LastName] DESC, [FirstName]" is accepted, while any expression containing a quote,
+   ''' semicolon, hyphen, parenthesis or a further word such as "LastName DROP" throws.
    ''' </summary>
    Private Shared Function SafeOrderBy(ByVal strOrderBy As String) As String
       ' Null or empty skips the check and is returned unchanged. The Sort callers would then end
       ' their statement with a bare "ORDER BY ", so they need a non-empty expression.
-      If Not String.IsNullOrEmpty(strOrderBy) AndAlso Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, "^[\w\[\]\s,\.]+$") Then
+      Const strTerm As String = "\[?\w+\]?(\.\[?\w+\]?)*(\s+(ASC|DESC))?"
+      If Not String.IsNullOrEmpty(strOrderBy) AndAlso Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, "^\s*" & strTerm & "(\s*,\s*" & strTerm & ")*\s*$", System.Text.RegularExpressions.RegexOptions.IgnoreCase) Then
          ' This throw happens inside the calling method's Try, so the caller receives it wrapped
          ' again in that method's own ApplicationException.
          Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
