@@ -133,8 +133,8 @@ Module mdlCSV
     End Sub
 
     ''' <summary>
-    ''' A field containing a quote or a comma is wrapped in quotes, with inner quotes doubled. For
-    ''' example, say "hi" becomes "say ""hi""".
+    ''' A field containing a quote, a comma or a line break is wrapped in quotes, with inner quotes
+    ''' doubled. For example, say "hi" becomes "say ""hi""".
     ''' </summary>
     Private Function EscapeCsvEntry(strData As String) As String
         Dim blnRequiresQuotes As Boolean = False
@@ -147,7 +147,7 @@ Module mdlCSV
         End If
 
         'Check for other items that would require quotes
-        If strData.Contains(",") Then
+        If strData.Contains(",") OrElse strData.Contains(vbCr) OrElse strData.Contains(vbLf) Then
             blnRequiresQuotes = True
         End If
 
