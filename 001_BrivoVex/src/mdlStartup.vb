@@ -47,6 +47,7 @@ Module mdlStartup
                 Else
                     Dim frm As New frmDatabaseConnection
                     Dim result = frm.ShowDialog
+                    frm.Dispose()
                     If (result = DialogResult.Yes) Then
 
                     Else

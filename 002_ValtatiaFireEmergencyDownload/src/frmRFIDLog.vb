@@ -129,8 +129,9 @@ Public Class frmRFIDLog
     End Sub
 
     Private Sub AboutToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles AboutToolStripMenuItem.Click
-        Dim frmAboutBox As New frmAboutBox
-        frmAboutBox.ShowDialog()
+        Using frmAboutBox As New frmAboutBox
+            frmAboutBox.ShowDialog()
+        End Using
     End Sub
 
     Private Sub frmRFIDLog_Load(sender As Object, e As EventArgs) Handles MyBase.Load

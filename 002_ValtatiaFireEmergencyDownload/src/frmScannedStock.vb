@@ -276,8 +276,9 @@ Public Class frmScannedStock
 #Region "About Box for the application"
 
     Private Sub AboutToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles AboutToolStripMenuItem.Click
-        Dim AboutBox As New frmAboutBox()
-        AboutBox.ShowDialog()
+        Using AboutBox As New frmAboutBox()
+            AboutBox.ShowDialog()
+        End Using
     End Sub
 
     Private Sub frmScannedStock_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load

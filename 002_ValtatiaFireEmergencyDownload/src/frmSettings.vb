@@ -372,8 +372,9 @@ Public Class frmSettings
 
     Private Sub btnDatabase_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDatabase.Click
         ' Opens modally, so the settings form waits until database setup closes.
-        Dim objDB As New frmDatabaseConnection
-        objDB.ShowDialog()
+        Using objDB As New frmDatabaseConnection
+            objDB.ShowDialog()
+        End Using
     End Sub
 
     Private Sub btnRFIDCalibrateAnt1_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnRFIDCalibrateAnt1.Click
