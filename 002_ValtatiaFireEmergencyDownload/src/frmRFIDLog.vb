@@ -99,6 +99,7 @@ Public Class frmRFIDLog
         Catch ex As System.IO.IOException
             If ex.Message.Contains("it is being used by another process.") Then
             End If
+            MessageBox.Show(ex.Message)
         Catch ex As Exception
             MsgBox(ex.ToString)
         End Try
