@@ -250,6 +250,9 @@ Public Class TrayTests
         clsDbStocktake.Insert("FM1-" & strKey, "FMITEM", "Foam 20l", "3", "FM", Date.Now)
         clsDbStocktake.Insert("FM2-" & strKey, "FMGONE", "Deleted row", "9", "FM", Date.Now)
         clsDbStocktake.Insert("BA1-" & strKey, "BAITEM", "Blanket", "7", "BA", Date.Now)
+        ' A count in the day's last second, and a stockroom that shares the first sheet with FM.
+        clsDbStocktake.Insert("FM3-" & strKey, "FMLATE", "Late count", "1", "FM", Date.Today.AddMilliseconds(86399500))
+        clsDbStocktake.Insert("ZZ1-" & strKey, "ZZITEM", "Other room", "2", "ZZ", Date.Now)
         Dim strXls As String = Path.Combine(m_strTemp, "stock.xls")
         Dim intShown As Integer, strSaved As String = Nothing
         Dim funMine = Function(frm As frmScannedStock) frm.dgItem.Rows.Cast(Of Infragistics.Win.UltraWinGrid.UltraGridRow).Where(Function(r) CStr(r.Cells("Bin Identification").Value).EndsWith(strKey)).ToList()
@@ -272,7 +275,7 @@ Public Class TrayTests
                     frm.Close()
                     Return True
                 End Function)
-        Assert.Equal(3, intShown)
+        Assert.Equal(5, intShown)
         Assert.Empty(clsDbStocktake.GetStock(Date.Today).Tables(0).Select("[Bin Identification]='FM2-" & strKey & "'"))
         Assert.Contains("Saved Successfully!", strSaved)
         Using fs As New FileStream(strXls, FileMode.Open, FileAccess.Read)
@@ -289,6 +292,8 @@ Public Class TrayTests
             Assert.Equal("FOAM 20L", rowFM.GetCell(5).StringCellValue)
             Assert.Equal("3", rowFM.GetCell(9).ToString())
             Assert.Null(funRow(0, "FM2-" & strKey))
+            Assert.NotNull(funRow(0, "FM3-" & strKey))
+            Assert.Equal("ZZITEM", funRow(0, "ZZ1-" & strKey).GetCell(2).StringCellValue)
             Assert.Null(funRow(0, "BA1-" & strKey))
             Assert.Equal("BAITEM", funRow(1, "BA1-" & strKey).GetCell(2).StringCellValue)
             Assert.Equal("Bin Identification", wb.GetSheetAt(0).GetRow(10).GetCell(1).StringCellValue)
