@@ -78,7 +78,7 @@ Public Class StartTests
     Public Sub Start_WithNoDatabase_SavingAWorkingConnection_OpensFrmMainWithTheStatusStrip()
         UseSettings(BadConnection, "0")
         Dim scsbTest As New SqlConnectionStringBuilder(TestDb.ConnectionString("BrivoVex"))
-        Dim strServer As String = Nothing, strDatabase As String = Nothing, strDatabaseLater As String = Nothing, blnJobsView As Boolean
+        Dim strServer As String = Nothing, strDatabase As String = Nothing, strDatabaseLater As String = Nothing, blnJobsView As Boolean, blnViewKept As Boolean
         Using objDriver As New UiDriver(
             Function()
                 Dim frm = UiDriver.Find(Of frmDatabaseConnection)()
@@ -104,6 +104,14 @@ Public Class StartTests
                 Dim frm = UiDriver.Find(Of frmMain)()
                 If frm.tstripDatabase.Text <> "OtherDb" Then Return False
                 strDatabaseLater = frm.tstripDatabase.Text
+                ' Close, answered No below, must leave the hosted view as it was.
+                frm.BeginInvoke(New MethodInvoker(Sub() frm.UltraExplorerBar1.PerformClick(frm.UltraExplorerBar1.Groups(0).Items("Close"))))
+                Return True
+            End Function,
+            Function() UiDriver.AnswerMessageBox(DialogResult.No),
+            Function()
+                Dim frm = UiDriver.Find(Of frmMain)()
+                blnViewKept = frm.SplitContainer1.Panel2.Controls.OfType(Of frmJobView)().Any(Function(frmView) frmView.Visible)
                 frm.Close()
                 Return True
             End Function)
@@ -114,6 +122,7 @@ Public Class StartTests
         Assert.Equal("BrivoVex", strDatabase)
         Assert.Equal("OtherDb", strDatabaseLater)
         Assert.True(blnJobsView)
+        Assert.True(blnViewKept)
         Assert.True(clsMethods.ConnectToDatabase(clsSettings.LoadSettings().SQLConnectionString))
     End Sub
 
