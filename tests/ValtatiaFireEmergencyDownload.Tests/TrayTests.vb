@@ -135,7 +135,7 @@ Public Class TrayTests
         g_AppSettings.RFIDEnableTracking = True
         Dim tlReader As New TcpListener(IPAddress.Loopback, 5084)
         tlReader.Start()
-        Dim tcReader As TcpClient = Nothing
+        Dim tcReader As TcpClient = Nothing, tcReconnected As TcpClient = Nothing
         Dim strCsv As String = Path.Combine(g_AppSettings.RFIDLogFolder, "RFIDLog_" & Date.Now.ToString("yyyyMM") & ".csv")
         Try
             RunMain(Function()
@@ -146,16 +146,41 @@ Public Class TrayTests
                         tcReader.GetStream().Write(abyt, 0, abyt.Length)
                         Return True
                     End Function,
-                    Function() File.Exists(strCsv) AndAlso File.ReadAllLines(strCsv).Length >= 4)
+                    Function() File.Exists(strCsv) AndAlso File.ReadAllLines(strCsv).Length >= 4,
+                    UiDriver.Modal(Sub() TrayItem("m_settingsMenu").PerformClick(),
+                    Function()
+                        Dim frm = UiDriver.Find(Of frmAdminPass)()
+                        If frm Is Nothing Then Return False
+                        frm.txtPassword.Text = g_AdminPassword
+                        frm.btnOK.PerformClick()
+                        Return True
+                    End Function,
+                    Function()
+                        Dim frm = UiDriver.Find(Of frmSettings)()
+                        If frm Is Nothing Then Return False
+                        frm.btnExitProgram.PerformClick()
+                        Return True
+                    End Function),
+                    Function()
+                        ' The settings round trip opens a new reader, whose tag list starts empty:
+                        ' the same read on the same antenna is logged again.
+                        If Not tlReader.Pending() Then Return False
+                        tcReconnected = tlReader.AcceptTcpClient()
+                        Dim abyt() As Byte = Text.Encoding.ASCII.GetBytes(strTag & ",2,-44" & vbLf)
+                        tcReconnected.GetStream().Write(abyt, 0, abyt.Length)
+                        Return True
+                    End Function,
+                    Function() File.ReadAllLines(strCsv).Length >= 5)
             Threading.Thread.Sleep(500)
             Dim astrLines() As String = File.ReadAllLines(strCsv)
             Assert.Equal("EventTimestamp,TagID,AntennaID,RSSI", astrLines(0))
-            Assert.Equal(New String() {strTag & ",1,-50", strTag & ",2,-45", strTag & "B,1,-60"},
+            Assert.Equal(New String() {strTag & ",1,-50", strTag & ",2,-45", strTag & "B,1,-60", strTag & ",2,-44"},
                          astrLines.Skip(1).Select(Function(s) s.Substring(s.IndexOf(","c) + 1)).ToArray())
             Dim dt As DataTable = clsDbtbRFIDLog.GetDataTableSort("EventTimestamp", New SqlParameter("@TagID", strTag))
-            Assert.Equal(New String() {"1", "2"}, dt.Rows.Cast(Of DataRow).Select(Function(dr) CStr(dr("AntennaID"))).ToArray())
+            Assert.Equal(New String() {"1", "2", "2"}, dt.Rows.Cast(Of DataRow).Select(Function(dr) CStr(dr("AntennaID"))).ToArray())
         Finally
             If tcReader IsNot Nothing Then tcReader.Close()
+            If tcReconnected IsNot Nothing Then tcReconnected.Close()
             tlReader.Stop()
             UiThread.Run(Sub() CallMember(GetType(mdlStartUp), "DisableRFIDReader"))
         End Try
