@@ -1,7 +1,7 @@
-' BrivoVex's start (B1), Backend mode's frmMain (B2), Settings (B6) and Job Queue Display mode's
-' start and switch back (B7), run from mdlStartup.Main and the forms: the database check, the
+' BrivoVex's start, Backend mode's frmMain, Settings and Job Queue Display mode's
+' start and switch back, run from mdlStartup.Main and the forms: the database check, the
 ' connection dialog, the settings file, the status strip, the mode switches; and the error that the
-' data classes under frmJobAddEdit (B3) raise. Modal loops (Application.Run, ShowDialog,
+' data classes under frmJobAddEdit raise. Modal loops (Application.Run, ShowDialog,
 ' MessageBox) run on the test's thread, so a UiDriver timer inside them plays the user's part.
 Imports System.Data.SqlClient
 Imports System.IO

@@ -1,6 +1,6 @@
-' BrivoVex's Jobs (B3), Paint Mixer (B4) and Board Status (B5) views, through the forms as frmMain
+' BrivoVex's Jobs, Paint Mixer and Board Status views, through the forms as frmMain
 ' hosts them (its menu opens the view, the view's action bar opens frmJobAddEdit /
-' frmBoardStatusAddEdit), and the Job Queue Display's tiles (B7).
+' frmBoardStatusAddEdit), and the Job Queue Display's tiles.
 ' A UiDriver plays the user inside the modal dialogs and MessageBoxes; a button that opens a modal
 ' is clicked through BeginInvoke so that the driver's step returns and its timer keeps running.
 Imports System.Drawing
