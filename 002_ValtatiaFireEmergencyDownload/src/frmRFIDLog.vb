@@ -92,13 +92,10 @@ Public Class frmRFIDLog
     End Sub
 
     Private Sub ExportToExcel(strFileName As String)
-        Dim strTestResultPath As String = strFileName
         Try
-            UltraGridExcelExporter1.Export(dgItem, strTestResultPath)
+            UltraGridExcelExporter1.Export(dgItem, strFileName)
             MessageBox.Show("Saved Successfully!")
         Catch ex As System.IO.IOException
-            If ex.Message.Contains("it is being used by another process.") Then
-            End If
             MessageBox.Show(ex.Message)
         Catch ex As Exception
             MsgBox(ex.ToString)

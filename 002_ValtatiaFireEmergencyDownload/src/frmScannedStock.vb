@@ -159,7 +159,6 @@ Public Class frmScannedStock
     End Function
 
     Private Sub ExportToExcel(ByVal strFileName As String)
-        Dim strSavefileName As String = strFileName
         Dim index As Integer = 11
         Try
             Dim book As New Workbook()
@@ -229,20 +228,16 @@ Public Class frmScannedStock
                     SetMergeCellValue(sheet, index, 7, index, 8, "")
                     SetMergeCellValue(sheet, index, 9, index, 10, strCount)
                     SetCellValue(row.Cells(11), "")
-                    ' Only the increment matters here; the result of Math.Max is discarded.
-                    Math.Max(Threading.Interlocked.Increment(index), index - 1)
+                    index += 1
 
                 Next
 
                 nextRow(sheet) = index
             Next
-            book.Save(strSavefileName)
+            book.Save(strFileName)
             MessageBox.Show("Saved Successfully!")
 
         Catch ex As IOException
-
-            If ex.Message.Contains("it is being used by another process.") Then
-            End If
             MessageBox.Show(ex.Message)
         Catch ex As Exception
             MsgBox(ex.ToString())
