@@ -68,15 +68,15 @@ Public Class frmRFIDLog
     ''' left-aligned and not shrunk to fit.
     ''' </summary>
     Private Sub SetMergeCellValue(ByRef sheetOne As Worksheet, intStartRow As Integer, intStartCol As Integer, intEndRow As Integer, intEndCol As Integer, value As Object)
-        Dim rngExpiry As WorksheetMergedCellsRegion = sheetOne.MergedCellsRegions.Add(intStartRow, intStartCol, intEndRow, intEndCol)
-        rngExpiry.Value = value
-        rngExpiry.CellFormat.ShrinkToFit = ExcelDefaultableBoolean.False
-        rngExpiry.CellFormat.VerticalAlignment = VerticalCellAlignment.Center
-        rngExpiry.CellFormat.Alignment = HorizontalCellAlignment.Left
-        rngExpiry.CellFormat.TopBorderStyle = CellBorderLineStyle.Thin
-        rngExpiry.CellFormat.BottomBorderStyle = CellBorderLineStyle.Thin
-        rngExpiry.CellFormat.LeftBorderStyle = CellBorderLineStyle.Thin
-        rngExpiry.CellFormat.RightBorderStyle = CellBorderLineStyle.Thin
+        Dim rngMerged As WorksheetMergedCellsRegion = sheetOne.MergedCellsRegions.Add(intStartRow, intStartCol, intEndRow, intEndCol)
+        rngMerged.Value = value
+        rngMerged.CellFormat.ShrinkToFit = ExcelDefaultableBoolean.False
+        rngMerged.CellFormat.VerticalAlignment = VerticalCellAlignment.Center
+        rngMerged.CellFormat.Alignment = HorizontalCellAlignment.Left
+        rngMerged.CellFormat.TopBorderStyle = CellBorderLineStyle.Thin
+        rngMerged.CellFormat.BottomBorderStyle = CellBorderLineStyle.Thin
+        rngMerged.CellFormat.LeftBorderStyle = CellBorderLineStyle.Thin
+        rngMerged.CellFormat.RightBorderStyle = CellBorderLineStyle.Thin
     End Sub
 
     Private Sub ExportExcel()
