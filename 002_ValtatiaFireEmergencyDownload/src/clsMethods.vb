@@ -42,9 +42,9 @@ ByRef Token As IntPtr) As Boolean
 
         Try
             Dim tokenHandle As New IntPtr(0) ' Initializes token handle to zero
-            ' Logon type 9 (new credentials) keeps the local identity and uses these credentials
+            ' New-credentials logon keeps the local identity and uses these credentials
             ' only for network access, such as the shared folder.
-            Dim Result = LogonUser(strUser, strDomain, strPass, 9, 0, tokenHandle) ' Gets token handler
+            Dim Result = LogonUser(strUser, strDomain, strPass, LOGON32_LOGON_NEW_CREDENTIALS, LOGON32_PROVIDER_DEFAULT, tokenHandle) ' Gets token handler
             If Result Then 'If logon succeeds
                 Dim newId As New WindowsIdentity(tokenHandle) ' Gets new Windows Identity from token
                 Try
