@@ -118,12 +118,12 @@ Public Class clsSettings
     Public Sub SaveSettings()
         Try
             Dim ser As System.Xml.Serialization.XmlSerializer
-            Dim infoThemeFile As System.IO.FileInfo = New FileInfo(SettingsFile)
+            Dim infoSettingsFile As System.IO.FileInfo = New FileInfo(SettingsFile)
             ' Creates the folder first so opening the stream does not fail on a first run.
-            If infoThemeFile.Directory.Exists = False Then infoThemeFile.Directory.Create()
+            If infoSettingsFile.Directory.Exists = False Then infoSettingsFile.Directory.Create()
             ' Create truncates an existing file before serializing, so a failure mid-write can
             ' leave it incomplete.
-            Using str As New FileStream(infoThemeFile.FullName, IO.FileMode.Create)
+            Using str As New FileStream(infoSettingsFile.FullName, IO.FileMode.Create)
                 ser = New System.Xml.Serialization.XmlSerializer(GetType(clsSettings))
                 ser.Serialize(str, Me)
                 str.Flush()
@@ -140,9 +140,9 @@ Public Class clsSettings
     Public Shared Sub SaveSettings(ByVal objSettings As clsSettings)
         Try
             Dim ser As System.Xml.Serialization.XmlSerializer
-            Dim infoThemeFile As System.IO.FileInfo = New FileInfo(SettingsFile)
-            If infoThemeFile.Directory.Exists = False Then infoThemeFile.Directory.Create()
-            Using str As New FileStream(infoThemeFile.FullName, IO.FileMode.Create)
+            Dim infoSettingsFile As System.IO.FileInfo = New FileInfo(SettingsFile)
+            If infoSettingsFile.Directory.Exists = False Then infoSettingsFile.Directory.Create()
+            Using str As New FileStream(infoSettingsFile.FullName, IO.FileMode.Create)
                 ser = New System.Xml.Serialization.XmlSerializer(GetType(clsSettings))
                 ser.Serialize(str, objSettings)
                 str.Flush()
@@ -158,9 +158,9 @@ Public Class clsSettings
     Public Sub SaveSettings(ByVal strPath As String)
         Try
             Dim ser As System.Xml.Serialization.XmlSerializer
-            Dim infoThemeFile As System.IO.FileInfo = New FileInfo(strPath)
-            If infoThemeFile.Directory.Exists = False Then infoThemeFile.Directory.Create()
-            Using str As New FileStream(infoThemeFile.FullName, IO.FileMode.Create)
+            Dim infoSettingsFile As System.IO.FileInfo = New FileInfo(strPath)
+            If infoSettingsFile.Directory.Exists = False Then infoSettingsFile.Directory.Create()
+            Using str As New FileStream(infoSettingsFile.FullName, IO.FileMode.Create)
                 ser = New System.Xml.Serialization.XmlSerializer(GetType(clsSettings))
                 ser.Serialize(str, Me)
                 str.Flush()
@@ -173,9 +173,9 @@ Public Class clsSettings
     Public Shared Sub SaveSettings(ByVal objSettings As clsSettings, ByVal strPath As String)
         Try
             Dim ser As System.Xml.Serialization.XmlSerializer
-            Dim infoThemeFile As System.IO.FileInfo = New FileInfo(strPath)
-            If infoThemeFile.Directory.Exists = False Then infoThemeFile.Directory.Create()
-            Using str As New FileStream(infoThemeFile.FullName, IO.FileMode.Create)
+            Dim infoSettingsFile As System.IO.FileInfo = New FileInfo(strPath)
+            If infoSettingsFile.Directory.Exists = False Then infoSettingsFile.Directory.Create()
+            Using str As New FileStream(infoSettingsFile.FullName, IO.FileMode.Create)
                 ser = New System.Xml.Serialization.XmlSerializer(GetType(clsSettings))
                 ser.Serialize(str, objSettings)
                 str.Flush()
@@ -191,12 +191,12 @@ Public Class clsSettings
     ''' </summary>
     Public Shared Function LoadSettings() As clsSettings
         Try
-            Dim infoThemeFile As System.IO.FileInfo = New System.IO.FileInfo(SettingsFile)
+            Dim infoSettingsFile As System.IO.FileInfo = New System.IO.FileInfo(SettingsFile)
             ' Creates the folder even though this only reads, so a later save has somewhere to
             ' write.
-            If infoThemeFile.Directory.Exists = False Then infoThemeFile.Directory.Create()
-            If infoThemeFile.Exists Then
-                Using str As New FileStream(infoThemeFile.FullName, IO.FileMode.Open, IO.FileAccess.Read)
+            If infoSettingsFile.Directory.Exists = False Then infoSettingsFile.Directory.Create()
+            If infoSettingsFile.Exists Then
+                Using str As New FileStream(infoSettingsFile.FullName, IO.FileMode.Open, IO.FileAccess.Read)
                     Dim ser As New System.Xml.Serialization.XmlSerializer(GetType(clsSettings))
                     LoadSettings = DirectCast(ser.Deserialize(str), clsSettings)
                     str.Close()
@@ -216,10 +216,10 @@ Public Class clsSettings
     ''' </summary>
     Public Shared Function LoadSettings(ByVal strPath As String) As clsSettings
         Try
-            Dim infoThemeFile As System.IO.FileInfo = New System.IO.FileInfo(strPath)
-            If infoThemeFile.Directory.Exists = False Then infoThemeFile.Directory.Create()
-            If infoThemeFile.Exists Then
-                Using str As New FileStream(infoThemeFile.FullName, IO.FileMode.Open)
+            Dim infoSettingsFile As System.IO.FileInfo = New System.IO.FileInfo(strPath)
+            If infoSettingsFile.Directory.Exists = False Then infoSettingsFile.Directory.Create()
+            If infoSettingsFile.Exists Then
+                Using str As New FileStream(infoSettingsFile.FullName, IO.FileMode.Open)
                     Dim ser As New System.Xml.Serialization.XmlSerializer(GetType(clsSettings))
                     LoadSettings = DirectCast(ser.Deserialize(str), clsSettings)
                     str.Close()
