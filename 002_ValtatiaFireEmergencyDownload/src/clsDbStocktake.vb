@@ -533,7 +533,7 @@ Friend NotInheritable Class clsDbStocktake
         ' parse; the resulting SqlException comes back wrapped in an ApplicationException.
         Try
             ' Extract the parameter names for the update SQL command
-            Dim htParams As New List(Of String)
+            Dim lstParams As New List(Of String)
             For Each spParam As SqlParameter In aspParams
                 ' The parameter name serves as both the column name and the parameter reference in
                 ' the SQL, so it must start with '@'. The check runs before any SQL is built.
@@ -541,12 +541,12 @@ Friend NotInheritable Class clsDbStocktake
                 ' TrimStart removes only leading '@' characters, so "@Qty" becomes "[Qty] = @Qty".
                 ' Only names of existing columns work; any other name fails at execution with an
                 ' invalid-column SqlException.
-                htParams.Add("[" + spParam.ParameterName.TrimStart(CType("@", Char)) + "] = " + spParam.ParameterName)
+                lstParams.Add("[" + spParam.ParameterName.TrimStart(CType("@", Char)) + "] = " + spParam.ParameterName)
             Next spParam
 
             ' Create the SQL update command
             strSQL = "UPDATE [Stocktake] " & _
-                "SET " + String.Join(", ", htParams.ToArray()) + " " & _
+                "SET " + String.Join(", ", lstParams.ToArray()) + " " & _
                 "WHERE [RecordNo] = @RecordNo"
 
             ' Connect to the database
@@ -656,16 +656,16 @@ Friend NotInheritable Class clsDbStocktake
         ' empty-list failure are the same as in the self-connecting ParamArray overload.
         Try
             ' Extract the parameter names for the update SQL command
-            Dim htParams As New List(Of String)
+            Dim lstParams As New List(Of String)
             For Each spParam As SqlParameter In aspParams
                 If Not spParam.ParameterName.StartsWith("@") Then Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " + spParam.ParameterName)
                 ' Example: "@ItemDesc" becomes "[ItemDesc] = @ItemDesc" in the SET list.
-                htParams.Add("[" + spParam.ParameterName.TrimStart(CType("@", Char)) + "] = " + spParam.ParameterName)
+                lstParams.Add("[" + spParam.ParameterName.TrimStart(CType("@", Char)) + "] = " + spParam.ParameterName)
             Next spParam
 
             ' Create the SQL update command
             strSQL = "UPDATE [Stocktake] " & _
-                "SET " + String.Join(", ", htParams.ToArray()) + " " & _
+                "SET " + String.Join(", ", lstParams.ToArray()) + " " & _
                 "WHERE [RecordNo] = @RecordNo"
 
             ' Create the command object
@@ -760,15 +760,15 @@ Friend NotInheritable Class clsDbStocktake
         ' SqlParameter objects on every call.
         Try
             ' Extract the parameter names for the update SQL command
-            Dim htParams As New List(Of String)
+            Dim lstParams As New List(Of String)
             For Each spParam As SqlParameter In aspParams
                 If Not spParam.ParameterName.StartsWith("@") Then Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " + spParam.ParameterName)
-                htParams.Add("[" + spParam.ParameterName.TrimStart(CType("@", Char)) + "] = " + spParam.ParameterName)
+                lstParams.Add("[" + spParam.ParameterName.TrimStart(CType("@", Char)) + "] = " + spParam.ParameterName)
             Next spParam
 
             ' Create the SQL update command
             strSQL = "UPDATE [Stocktake] " & _
-                "SET " + String.Join(", ", htParams.ToArray()) + " " & _
+                "SET " + String.Join(", ", lstParams.ToArray()) + " " & _
                 "WHERE [RecordNo] = @RecordNo"
 
             ' Create the command object
@@ -865,7 +865,7 @@ Friend NotInheritable Class clsDbStocktake
         ' whole table is returned.
         Try
             ' Extract the parameter names for the SQL command
-            Dim htParams As New List(Of String)
+            Dim lstParams As New List(Of String)
             Dim strSQL As String
             Dim spParam As SqlParameter
             strSQL = "SELECT [RecordNo], [BinID], [ItemID], [ItemDesc], [Qty], [StockroomID], [CreatedDate] FROM [Stocktake]"
@@ -874,10 +874,10 @@ Friend NotInheritable Class clsDbStocktake
                 ' Trim removes '@' from both ends, so "@ItemID" maps to the column [ItemID]. A
                 ' parameter holding DBNull still gets '=', which under SQL Server's default null
                 ' comparison matches no row.
-                htParams.Add("[" + spParam.ParameterName.Trim(CType("@", Char)) + "] = " + spParam.ParameterName)
+                lstParams.Add("[" + spParam.ParameterName.Trim(CType("@", Char)) + "] = " + spParam.ParameterName)
             Next
             ' The WHERE clause is added only when at least one parameter was given.
-            If htParams.Count > 0 Then strSQL += " WHERE " + Join(htParams.ToArray(), " AND ")
+            If lstParams.Count > 0 Then strSQL += " WHERE " + Join(lstParams.ToArray(), " AND ")
 
             ' Connect to the database
             Using scConnection As New SqlClient.SqlConnection(g_strConnectionString)
@@ -933,7 +933,7 @@ Friend NotInheritable Class clsDbStocktake
         ' descriptions that contain "bolt". A value without % or _ behaves like equality.
         Try
             ' Extract the parameter names for the SQL select command
-            Dim htParams As New List(Of String)
+            Dim lstParams As New List(Of String)
             Dim strSQL As String
             Dim spParam As SqlParameter
             strSQL = "SELECT [RecordNo], [BinID], [ItemID], [ItemDesc], [Qty], [StockroomID], [CreatedDate] FROM [Stocktake]"
@@ -945,13 +945,13 @@ Friend NotInheritable Class clsDbStocktake
                 If TypeOf spParam.Value Is String Then
                     ' Example: @BinID = "A%" gives "[BinID] LIKE @BinID" and matches every bin
                     ' starting with A.
-                    htParams.Add("[" + spParam.ParameterName.Trim(CType("@", Char)) + "] LIKE " + spParam.ParameterName)
+                    lstParams.Add("[" + spParam.ParameterName.Trim(CType("@", Char)) + "] LIKE " + spParam.ParameterName)
                 Else
-                    htParams.Add("[" + spParam.ParameterName.Trim(CType("@", Char)) + "] = " + spParam.ParameterName)
+                    lstParams.Add("[" + spParam.ParameterName.Trim(CType("@", Char)) + "] = " + spParam.ParameterName)
                 End If
             Next
             ' The LIKE and '=' terms are combined with AND, so a row must satisfy all of them.
-            If htParams.Count > 0 Then strSQL += " WHERE " + Join(htParams.ToArray(), " AND ")
+            If lstParams.Count > 0 Then strSQL += " WHERE " + Join(lstParams.ToArray(), " AND ")
 
             ' Connect to the database
             Using scConnection As New SqlClient.SqlConnection(g_strConnectionString)
@@ -1147,16 +1147,16 @@ Friend NotInheritable Class clsDbStocktake
         ' returned. With no parameters the whole table is returned.
         Try
             ' Extract the parameter names for the SQL command
-            Dim htParams As New List(Of String)
+            Dim lstParams As New List(Of String)
             Dim strSQL As String
             Dim spParam As SqlParameter
             strSQL = "SELECT [RecordNo], [BinID], [ItemID], [ItemDesc], [Qty], [StockroomID], [CreatedDate] FROM [Stocktake]"
             For Each spParam In aspParams
                 If Not spParam.ParameterName.StartsWith("@") Then Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " + spParam.ParameterName)
-                htParams.Add("[" + spParam.ParameterName.Trim(CType("@", Char)) + "] = " + spParam.ParameterName)
+                lstParams.Add("[" + spParam.ParameterName.Trim(CType("@", Char)) + "] = " + spParam.ParameterName)
             Next
             ' With an empty aspParams the statement stays a plain SELECT of all rows.
-            If htParams.Count > 0 Then strSQL += " WHERE " + Join(htParams.ToArray(), " AND ")
+            If lstParams.Count > 0 Then strSQL += " WHERE " + Join(lstParams.ToArray(), " AND ")
 
             ' Connect to the database
             Using scConnection As New SqlClient.SqlConnection(g_strConnectionString)
@@ -1203,15 +1203,15 @@ Friend NotInheritable Class clsDbStocktake
         ' must not be empty.
         Try
             ' Extract the parameter names for the SQL command
-            Dim htParams As New List(Of String)
+            Dim lstParams As New List(Of String)
             Dim strSQL As String
             Dim spParam As SqlParameter
             strSQL = "SELECT [RecordNo], [BinID], [ItemID], [ItemDesc], [Qty], [StockroomID], [CreatedDate] FROM [Stocktake]"
             For Each spParam In aspParams
                 If Not spParam.ParameterName.StartsWith("@") Then Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " + spParam.ParameterName)
-                htParams.Add("[" + spParam.ParameterName.Trim(CType("@", Char)) + "] = " + spParam.ParameterName)
+                lstParams.Add("[" + spParam.ParameterName.Trim(CType("@", Char)) + "] = " + spParam.ParameterName)
             Next
-            If htParams.Count > 0 Then strSQL += " WHERE " + Join(htParams.ToArray(), " AND ")
+            If lstParams.Count > 0 Then strSQL += " WHERE " + Join(lstParams.ToArray(), " AND ")
             ' ORDER BY follows the WHERE clause; with no parameters the whole table is sorted.
             strSQL += " ORDER BY " + strOrderBy
 
@@ -1258,19 +1258,19 @@ Friend NotInheritable Class clsDbStocktake
         ' Every matching row is returned.
         Try
             ' Extract the parameter names for the SQL select command
-            Dim htParams As New List(Of String)
+            Dim lstParams As New List(Of String)
             Dim strSQL As String
             Dim spParam As SqlParameter
             strSQL = "SELECT [RecordNo], [BinID], [ItemID], [ItemDesc], [Qty], [StockroomID], [CreatedDate] FROM [Stocktake]"
             For Each spParam In aspParams
                 If Not spParam.ParameterName.StartsWith("@") Then Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " + spParam.ParameterName)
                 If TypeOf spParam.Value Is String Then
-                    htParams.Add("[" + spParam.ParameterName.Trim(CType("@", Char)) + "] LIKE " + spParam.ParameterName)
+                    lstParams.Add("[" + spParam.ParameterName.Trim(CType("@", Char)) + "] LIKE " + spParam.ParameterName)
                 Else
-                    htParams.Add("[" + spParam.ParameterName.Trim(CType("@", Char)) + "] = " + spParam.ParameterName)
+                    lstParams.Add("[" + spParam.ParameterName.Trim(CType("@", Char)) + "] = " + spParam.ParameterName)
                 End If
             Next
-            If htParams.Count > 0 Then strSQL += " WHERE " + Join(htParams.ToArray(), " AND ")
+            If lstParams.Count > 0 Then strSQL += " WHERE " + Join(lstParams.ToArray(), " AND ")
 
             ' Connect to the database
             Using scConnection As New SqlClient.SqlConnection(g_strConnectionString)
@@ -1314,19 +1314,19 @@ Friend NotInheritable Class clsDbStocktake
         ' LIKE filter as in GetDataTableLike, then sorted by the raw SQL text in strOrderBy.
         Try
             ' Extract the parameter names for the SQL command
-            Dim htParams As New List(Of String)
+            Dim lstParams As New List(Of String)
             Dim strSQL As String
             Dim spParam As SqlParameter
             strSQL = "SELECT [RecordNo], [BinID], [ItemID], [ItemDesc], [Qty], [StockroomID], [CreatedDate] FROM [Stocktake]"
             For Each spParam In aspParams
                 If Not spParam.ParameterName.StartsWith("@") Then Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " + spParam.ParameterName)
                 If TypeOf spParam.Value Is String Then
-                    htParams.Add("[" + spParam.ParameterName.Trim(CType("@", Char)) + "] LIKE " + spParam.ParameterName)
+                    lstParams.Add("[" + spParam.ParameterName.Trim(CType("@", Char)) + "] LIKE " + spParam.ParameterName)
                 Else
-                    htParams.Add("[" + spParam.ParameterName.Trim(CType("@", Char)) + "] = " + spParam.ParameterName)
+                    lstParams.Add("[" + spParam.ParameterName.Trim(CType("@", Char)) + "] = " + spParam.ParameterName)
                 End If
             Next
-            If htParams.Count > 0 Then strSQL += " WHERE " + Join(htParams.ToArray(), " AND ")
+            If lstParams.Count > 0 Then strSQL += " WHERE " + Join(lstParams.ToArray(), " AND ")
             ' An empty strOrderBy leaves a bare ORDER BY, and the query fails to parse.
             strSQL += " ORDER BY " + strOrderBy
 
@@ -1553,15 +1553,15 @@ Friend NotInheritable Class clsDbStocktake
         ' clsDsStocktake instead of a bare table.
         Try
             ' Extract the parameter names for the SQL command
-            Dim htParams As New List(Of String)
+            Dim lstParams As New List(Of String)
             Dim strSQL As String
             Dim spParam As SqlParameter
             strSQL = "SELECT [RecordNo], [BinID], [ItemID], [ItemDesc], [Qty], [StockroomID], [CreatedDate] FROM [Stocktake]"
             For Each spParam In aspParams
                 If Not spParam.ParameterName.StartsWith("@") Then Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " + spParam.ParameterName)
-                htParams.Add("[" + spParam.ParameterName.Trim(CType("@", Char)) + "] = " + spParam.ParameterName)
+                lstParams.Add("[" + spParam.ParameterName.Trim(CType("@", Char)) + "] = " + spParam.ParameterName)
             Next
-            If htParams.Count > 0 Then strSQL += " WHERE " + Join(htParams.ToArray(), " AND ")
+            If lstParams.Count > 0 Then strSQL += " WHERE " + Join(lstParams.ToArray(), " AND ")
 
             ' Connect to the database
             Using scConnection As New SqlClient.SqlConnection(g_strConnectionString)
@@ -1605,15 +1605,15 @@ Friend NotInheritable Class clsDbStocktake
         ' Equality filter, then the caller's ORDER BY text appended after the WHERE clause.
         Try
             ' Extract the parameter names for the SQL command
-            Dim htParams As New List(Of String)
+            Dim lstParams As New List(Of String)
             Dim strSQL As String
             Dim spParam As SqlParameter
             strSQL = "SELECT [RecordNo], [BinID], [ItemID], [ItemDesc], [Qty], [StockroomID], [CreatedDate] FROM [Stocktake]"
             For Each spParam In aspParams
                 If Not spParam.ParameterName.StartsWith("@") Then Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " + spParam.ParameterName)
-                htParams.Add("[" + spParam.ParameterName.Trim(CType("@", Char)) + "] = " + spParam.ParameterName)
+                lstParams.Add("[" + spParam.ParameterName.Trim(CType("@", Char)) + "] = " + spParam.ParameterName)
             Next
-            If htParams.Count > 0 Then strSQL += " WHERE " + Join(htParams.ToArray(), " AND ")
+            If lstParams.Count > 0 Then strSQL += " WHERE " + Join(lstParams.ToArray(), " AND ")
             strSQL += " ORDER BY " + strOrderBy
 
             ' Connect to the database
@@ -1659,19 +1659,19 @@ Friend NotInheritable Class clsDbStocktake
         ' "Stocktake" table.
         Try
             ' Extract the parameter names for the SQL select command
-            Dim htParams As New List(Of String)
+            Dim lstParams As New List(Of String)
             Dim strSQL As String
             Dim spParam As SqlParameter
             strSQL = "SELECT [RecordNo], [BinID], [ItemID], [ItemDesc], [Qty], [StockroomID], [CreatedDate] FROM [Stocktake]"
             For Each spParam In aspParams
                 If Not spParam.ParameterName.StartsWith("@") Then Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " + spParam.ParameterName)
                 If TypeOf spParam.Value Is String Then
-                    htParams.Add("[" + spParam.ParameterName.Trim(CType("@", Char)) + "] LIKE " + spParam.ParameterName)
+                    lstParams.Add("[" + spParam.ParameterName.Trim(CType("@", Char)) + "] LIKE " + spParam.ParameterName)
                 Else
-                    htParams.Add("[" + spParam.ParameterName.Trim(CType("@", Char)) + "] = " + spParam.ParameterName)
+                    lstParams.Add("[" + spParam.ParameterName.Trim(CType("@", Char)) + "] = " + spParam.ParameterName)
                 End If
             Next
-            If htParams.Count > 0 Then strSQL += " WHERE " + Join(htParams.ToArray(), " AND ")
+            If lstParams.Count > 0 Then strSQL += " WHERE " + Join(lstParams.ToArray(), " AND ")
 
             ' Connect to the database
             Using scConnection As New SqlClient.SqlConnection(g_strConnectionString)
@@ -1716,19 +1716,19 @@ Friend NotInheritable Class clsDbStocktake
         ' another call.
         Try
             ' Extract the parameter names for the SQL command
-            Dim htParams As New List(Of String)
+            Dim lstParams As New List(Of String)
             Dim strSQL As String
             Dim spParam As SqlParameter
             strSQL = "SELECT [RecordNo], [BinID], [ItemID], [ItemDesc], [Qty], [StockroomID], [CreatedDate] FROM [Stocktake]"
             For Each spParam In aspParams
                 If Not spParam.ParameterName.StartsWith("@") Then Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " + spParam.ParameterName)
                 If TypeOf spParam.Value Is String Then
-                    htParams.Add("[" + spParam.ParameterName.Trim(CType("@", Char)) + "] LIKE " + spParam.ParameterName)
+                    lstParams.Add("[" + spParam.ParameterName.Trim(CType("@", Char)) + "] LIKE " + spParam.ParameterName)
                 Else
-                    htParams.Add("[" + spParam.ParameterName.Trim(CType("@", Char)) + "] = " + spParam.ParameterName)
+                    lstParams.Add("[" + spParam.ParameterName.Trim(CType("@", Char)) + "] = " + spParam.ParameterName)
                 End If
             Next
-            If htParams.Count > 0 Then strSQL += " WHERE " + Join(htParams.ToArray(), " AND ")
+            If lstParams.Count > 0 Then strSQL += " WHERE " + Join(lstParams.ToArray(), " AND ")
             strSQL += " ORDER BY " + strOrderBy
 
             ' Connect to the database
@@ -1912,15 +1912,15 @@ Friend NotInheritable Class clsDbStocktake
         ' as a clsDsStocktake.
         Try
             ' Extract the parameter names for the SQL command
-            Dim htParams As New List(Of String)
+            Dim lstParams As New List(Of String)
             Dim strSQL As String
             Dim spParam As SqlParameter
             strSQL = "SELECT [RecordNo], [BinID], [ItemID], [ItemDesc], [Qty], [StockroomID], [CreatedDate] FROM [Stocktake]"
             For Each spParam In aspParams
                 If Not spParam.ParameterName.StartsWith("@") Then Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " + spParam.ParameterName)
-                htParams.Add("[" + spParam.ParameterName.Trim(CType("@", Char)) + "] = " + spParam.ParameterName)
+                lstParams.Add("[" + spParam.ParameterName.Trim(CType("@", Char)) + "] = " + spParam.ParameterName)
             Next
-            If htParams.Count > 0 Then strSQL += " WHERE " + Join(htParams.ToArray(), " AND ")
+            If lstParams.Count > 0 Then strSQL += " WHERE " + Join(lstParams.ToArray(), " AND ")
 
             ' Connect to the database
             Using scConnection As New SqlClient.SqlConnection(g_strConnectionString)
@@ -1964,19 +1964,19 @@ Friend NotInheritable Class clsDbStocktake
         ' Same as GetDataSetLike: string values use LIKE and need caller-supplied wildcards.
         Try
             ' Extract the parameter names for the SQL command
-            Dim htParams As New List(Of String)
+            Dim lstParams As New List(Of String)
             Dim strSQL As String
             Dim spParam As SqlParameter
             strSQL = "SELECT [RecordNo], [BinID], [ItemID], [ItemDesc], [Qty], [StockroomID], [CreatedDate] FROM [Stocktake]"
             For Each spParam In aspParams
                 If Not spParam.ParameterName.StartsWith("@") Then Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " + spParam.ParameterName)
                 If TypeOf spParam.Value Is String Then
-                    htParams.Add("[" + spParam.ParameterName.Trim(CType("@", Char)) + "] LIKE " + spParam.ParameterName)
+                    lstParams.Add("[" + spParam.ParameterName.Trim(CType("@", Char)) + "] LIKE " + spParam.ParameterName)
                 Else
-                    htParams.Add("[" + spParam.ParameterName.Trim(CType("@", Char)) + "] = " + spParam.ParameterName)
+                    lstParams.Add("[" + spParam.ParameterName.Trim(CType("@", Char)) + "] = " + spParam.ParameterName)
                 End If
             Next
-            If htParams.Count > 0 Then strSQL += " WHERE " + Join(htParams.ToArray(), " AND ")
+            If lstParams.Count > 0 Then strSQL += " WHERE " + Join(lstParams.ToArray(), " AND ")
 
             ' Connect to the database
             Using scConnection As New SqlClient.SqlConnection(g_strConnectionString)
@@ -2069,15 +2069,15 @@ Friend NotInheritable Class clsDbStocktake
         ' Nothing.
         Try
             ' Extract the parameter names for the SQL select command
-            Dim htParams As New List(Of String)
+            Dim lstParams As New List(Of String)
             Dim strSQL As String
             Dim spParam As SqlParameter
             strSQL = "SELECT [RecordNo], [BinID], [ItemID], [ItemDesc], [Qty], [StockroomID], [CreatedDate] FROM [Stocktake]"
             For Each spParam In aspParams
                 If Not spParam.ParameterName.StartsWith("@") Then Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " + spParam.ParameterName)
-                htParams.Add("[" + spParam.ParameterName.Trim(CType("@", Char)) + "] = " + spParam.ParameterName)
+                lstParams.Add("[" + spParam.ParameterName.Trim(CType("@", Char)) + "] = " + spParam.ParameterName)
             Next
-            If htParams.Count > 0 Then strSQL += " WHERE " + Join(htParams.ToArray(), " AND ")
+            If lstParams.Count > 0 Then strSQL += " WHERE " + Join(lstParams.ToArray(), " AND ")
 
             ' Create the command object
             Using scCommand As New SqlClient.SqlCommand(strSQL, scConnection)
@@ -2119,19 +2119,19 @@ Friend NotInheritable Class clsDbStocktake
         ' LIKE filter on the caller's connection. The first matching row is returned, or Nothing.
         Try
             ' Extract the parameter names for the SQL select command
-            Dim htParams As New List(Of String)
+            Dim lstParams As New List(Of String)
             Dim strSQL As String
             Dim spParam As SqlParameter
             strSQL = "SELECT [RecordNo], [BinID], [ItemID], [ItemDesc], [Qty], [StockroomID], [CreatedDate] FROM [Stocktake]"
             For Each spParam In aspParams
                 If Not spParam.ParameterName.StartsWith("@") Then Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " + spParam.ParameterName)
                 If TypeOf spParam.Value Is String Then
-                    htParams.Add("[" + spParam.ParameterName.Trim(CType("@", Char)) + "] LIKE " + spParam.ParameterName)
+                    lstParams.Add("[" + spParam.ParameterName.Trim(CType("@", Char)) + "] LIKE " + spParam.ParameterName)
                 Else
-                    htParams.Add("[" + spParam.ParameterName.Trim(CType("@", Char)) + "] = " + spParam.ParameterName)
+                    lstParams.Add("[" + spParam.ParameterName.Trim(CType("@", Char)) + "] = " + spParam.ParameterName)
                 End If
             Next
-            If htParams.Count > 0 Then strSQL += " WHERE " + Join(htParams.ToArray(), " AND ")
+            If lstParams.Count > 0 Then strSQL += " WHERE " + Join(lstParams.ToArray(), " AND ")
 
             ' Create the command object
             Using scCommand As New SqlClient.SqlCommand(strSQL, scConnection)
@@ -2282,15 +2282,15 @@ Friend NotInheritable Class clsDbStocktake
         ' Equality filter on the caller's connection; with no parameters every row is returned.
         Try
             ' Extract the parameter names for the SQL select command
-            Dim htParams As New List(Of String)
+            Dim lstParams As New List(Of String)
             Dim strSQL As String
             Dim spParam As SqlParameter
             strSQL = "SELECT [RecordNo], [BinID], [ItemID], [ItemDesc], [Qty], [StockroomID], [CreatedDate] FROM [Stocktake]"
             For Each spParam In aspParams
                 If Not spParam.ParameterName.StartsWith("@") Then Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " + spParam.ParameterName)
-                htParams.Add("[" + spParam.ParameterName.Trim(CType("@", Char)) + "] = " + spParam.ParameterName)
+                lstParams.Add("[" + spParam.ParameterName.Trim(CType("@", Char)) + "] = " + spParam.ParameterName)
             Next
-            If htParams.Count > 0 Then strSQL += " WHERE " + Join(htParams.ToArray(), " AND ")
+            If lstParams.Count > 0 Then strSQL += " WHERE " + Join(lstParams.ToArray(), " AND ")
 
             ' Create the command object
             Using scCommand As New SqlClient.SqlCommand(strSQL, scConnection)
@@ -2324,15 +2324,15 @@ Friend NotInheritable Class clsDbStocktake
         ' Equality filter plus the caller's ORDER BY text, on the caller's connection.
         Try
             ' Extract the parameter names for the SQL select command
-            Dim htParams As New List(Of String)
+            Dim lstParams As New List(Of String)
             Dim strSQL As String
             Dim spParam As SqlParameter
             strSQL = "SELECT [RecordNo], [BinID], [ItemID], [ItemDesc], [Qty], [StockroomID], [CreatedDate] FROM [Stocktake]"
             For Each spParam In aspParams
                 If Not spParam.ParameterName.StartsWith("@") Then Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " + spParam.ParameterName)
-                htParams.Add("[" + spParam.ParameterName.Trim(CType("@", Char)) + "] = " + spParam.ParameterName)
+                lstParams.Add("[" + spParam.ParameterName.Trim(CType("@", Char)) + "] = " + spParam.ParameterName)
             Next
-            If htParams.Count > 0 Then strSQL += " WHERE " + Join(htParams.ToArray(), " AND ")
+            If lstParams.Count > 0 Then strSQL += " WHERE " + Join(lstParams.ToArray(), " AND ")
             strSQL += " ORDER BY " + strOrderBy
 
             ' Create the command object
@@ -2367,19 +2367,19 @@ Friend NotInheritable Class clsDbStocktake
         ' LIKE filter for string values and '=' for the rest, on the caller's connection.
         Try
             ' Extract the parameter names for the SQL select command
-            Dim htParams As New List(Of String)
+            Dim lstParams As New List(Of String)
             Dim strSQL As String
             Dim spParam As SqlParameter
             strSQL = "SELECT [RecordNo], [BinID], [ItemID], [ItemDesc], [Qty], [StockroomID], [CreatedDate] FROM [Stocktake]"
             For Each spParam In aspParams
                 If Not spParam.ParameterName.StartsWith("@") Then Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " + spParam.ParameterName)
                 If TypeOf spParam.Value Is String Then
-                    htParams.Add("[" + spParam.ParameterName.Trim(CType("@", Char)) + "] LIKE " + spParam.ParameterName)
+                    lstParams.Add("[" + spParam.ParameterName.Trim(CType("@", Char)) + "] LIKE " + spParam.ParameterName)
                 Else
-                    htParams.Add("[" + spParam.ParameterName.Trim(CType("@", Char)) + "] = " + spParam.ParameterName)
+                    lstParams.Add("[" + spParam.ParameterName.Trim(CType("@", Char)) + "] = " + spParam.ParameterName)
                 End If
             Next
-            If htParams.Count > 0 Then strSQL += " WHERE " + Join(htParams.ToArray(), " AND ")
+            If lstParams.Count > 0 Then strSQL += " WHERE " + Join(lstParams.ToArray(), " AND ")
 
             ' Create the command object
             Using scCommand As New SqlClient.SqlCommand(strSQL, scConnection)
@@ -2413,19 +2413,19 @@ Friend NotInheritable Class clsDbStocktake
         ' LIKE filter plus the caller's ORDER BY text, on the caller's connection.
         Try
             ' Extract the parameter names for the SQL select command
-            Dim htParams As New List(Of String)
+            Dim lstParams As New List(Of String)
             Dim strSQL As String
             Dim spParam As SqlParameter
             strSQL = "SELECT [RecordNo], [BinID], [ItemID], [ItemDesc], [Qty], [StockroomID], [CreatedDate] FROM [Stocktake]"
             For Each spParam In aspParams
                 If Not spParam.ParameterName.StartsWith("@") Then Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " + spParam.ParameterName)
                 If TypeOf spParam.Value Is String Then
-                    htParams.Add("[" + spParam.ParameterName.Trim(CType("@", Char)) + "] LIKE " + spParam.ParameterName)
+                    lstParams.Add("[" + spParam.ParameterName.Trim(CType("@", Char)) + "] LIKE " + spParam.ParameterName)
                 Else
-                    htParams.Add("[" + spParam.ParameterName.Trim(CType("@", Char)) + "] = " + spParam.ParameterName)
+                    lstParams.Add("[" + spParam.ParameterName.Trim(CType("@", Char)) + "] = " + spParam.ParameterName)
                 End If
             Next
-            If htParams.Count > 0 Then strSQL += " WHERE " + Join(htParams.ToArray(), " AND ")
+            If lstParams.Count > 0 Then strSQL += " WHERE " + Join(lstParams.ToArray(), " AND ")
             strSQL += " ORDER BY " + strOrderBy
 
             ' Create the command object
@@ -2598,15 +2598,15 @@ Friend NotInheritable Class clsDbStocktake
         ' Equality filter into a clsDsStocktake, on the caller's connection.
         Try
             ' Extract the parameter names for the SQL command
-            Dim htParams As New List(Of String)
+            Dim lstParams As New List(Of String)
             Dim strSQL As String
             Dim spParam As SqlParameter
             strSQL = "SELECT [RecordNo], [BinID], [ItemID], [ItemDesc], [Qty], [StockroomID], [CreatedDate] FROM [Stocktake]"
             For Each spParam In aspParams
                 If Not spParam.ParameterName.StartsWith("@") Then Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " + spParam.ParameterName)
-                htParams.Add("[" + spParam.ParameterName.Trim(CType("@", Char)) + "] = " + spParam.ParameterName)
+                lstParams.Add("[" + spParam.ParameterName.Trim(CType("@", Char)) + "] = " + spParam.ParameterName)
             Next
-            If htParams.Count > 0 Then strSQL += " WHERE " + Join(htParams.ToArray(), " AND ")
+            If lstParams.Count > 0 Then strSQL += " WHERE " + Join(lstParams.ToArray(), " AND ")
 
             ' Create the command object
             Using scCommand As New SqlClient.SqlCommand(strSQL, scConnection)
@@ -2640,15 +2640,15 @@ Friend NotInheritable Class clsDbStocktake
         ' Equality filter and ORDER BY text into a clsDsStocktake, on the caller's connection.
         Try
             ' Extract the parameter names for the SQL command
-            Dim htParams As New List(Of String)
+            Dim lstParams As New List(Of String)
             Dim strSQL As String
             Dim spParam As SqlParameter
             strSQL = "SELECT [RecordNo], [BinID], [ItemID], [ItemDesc], [Qty], [StockroomID], [CreatedDate] FROM [Stocktake]"
             For Each spParam In aspParams
                 If Not spParam.ParameterName.StartsWith("@") Then Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " + spParam.ParameterName)
-                htParams.Add("[" + spParam.ParameterName.Trim(CType("@", Char)) + "] = " + spParam.ParameterName)
+                lstParams.Add("[" + spParam.ParameterName.Trim(CType("@", Char)) + "] = " + spParam.ParameterName)
             Next
-            If htParams.Count > 0 Then strSQL += " WHERE " + Join(htParams.ToArray(), " AND ")
+            If lstParams.Count > 0 Then strSQL += " WHERE " + Join(lstParams.ToArray(), " AND ")
             strSQL += " ORDER BY " + strOrderBy
 
             ' Create the command object
@@ -2683,19 +2683,19 @@ Friend NotInheritable Class clsDbStocktake
         ' LIKE filter into a clsDsStocktake, on the caller's connection.
         Try
             ' Extract the parameter names for the SQL select command
-            Dim htParams As New List(Of String)
+            Dim lstParams As New List(Of String)
             Dim strSQL As String
             Dim spParam As SqlParameter
             strSQL = "SELECT [RecordNo], [BinID], [ItemID], [ItemDesc], [Qty], [StockroomID], [CreatedDate] FROM [Stocktake]"
             For Each spParam In aspParams
                 If Not spParam.ParameterName.StartsWith("@") Then Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " + spParam.ParameterName)
                 If TypeOf spParam.Value Is String Then
-                    htParams.Add("[" + spParam.ParameterName.Trim(CType("@", Char)) + "] LIKE " + spParam.ParameterName)
+                    lstParams.Add("[" + spParam.ParameterName.Trim(CType("@", Char)) + "] LIKE " + spParam.ParameterName)
                 Else
-                    htParams.Add("[" + spParam.ParameterName.Trim(CType("@", Char)) + "] = " + spParam.ParameterName)
+                    lstParams.Add("[" + spParam.ParameterName.Trim(CType("@", Char)) + "] = " + spParam.ParameterName)
                 End If
             Next
-            If htParams.Count > 0 Then strSQL += " WHERE " + Join(htParams.ToArray(), " AND ")
+            If lstParams.Count > 0 Then strSQL += " WHERE " + Join(lstParams.ToArray(), " AND ")
 
             ' Create the command object
             Using scCommand As New SqlClient.SqlCommand(strSQL, scConnection)
@@ -2729,19 +2729,19 @@ Friend NotInheritable Class clsDbStocktake
         ' LIKE filter and ORDER BY text into a clsDsStocktake, on the caller's connection.
         Try
             ' Extract the parameter names for the SQL command
-            Dim htParams As New List(Of String)
+            Dim lstParams As New List(Of String)
             Dim strSQL As String
             Dim spParam As SqlParameter
             strSQL = "SELECT [RecordNo], [BinID], [ItemID], [ItemDesc], [Qty], [StockroomID], [CreatedDate] FROM [Stocktake]"
             For Each spParam In aspParams
                 If Not spParam.ParameterName.StartsWith("@") Then Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " + spParam.ParameterName)
                 If TypeOf spParam.Value Is String Then
-                    htParams.Add("[" + spParam.ParameterName.Trim(CType("@", Char)) + "] LIKE " + spParam.ParameterName)
+                    lstParams.Add("[" + spParam.ParameterName.Trim(CType("@", Char)) + "] LIKE " + spParam.ParameterName)
                 Else
-                    htParams.Add("[" + spParam.ParameterName.Trim(CType("@", Char)) + "] = " + spParam.ParameterName)
+                    lstParams.Add("[" + spParam.ParameterName.Trim(CType("@", Char)) + "] = " + spParam.ParameterName)
                 End If
             Next
-            If htParams.Count > 0 Then strSQL += " WHERE " + Join(htParams.ToArray(), " AND ")
+            If lstParams.Count > 0 Then strSQL += " WHERE " + Join(lstParams.ToArray(), " AND ")
             strSQL += " ORDER BY " + strOrderBy
 
             ' Create the command object
@@ -2881,15 +2881,15 @@ Friend NotInheritable Class clsDbStocktake
         ' Same as GetDataSet(scConnection, ParamArray) apart from the error message.
         Try
             ' Extract the parameter names for the SQL command
-            Dim htParams As New List(Of String)
+            Dim lstParams As New List(Of String)
             Dim strSQL As String
             Dim spParam As SqlParameter
             strSQL = "SELECT [RecordNo], [BinID], [ItemID], [ItemDesc], [Qty], [StockroomID], [CreatedDate] FROM [Stocktake]"
             For Each spParam In aspParams
                 If Not spParam.ParameterName.StartsWith("@") Then Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " + spParam.ParameterName)
-                htParams.Add("[" + spParam.ParameterName.Trim(CType("@", Char)) + "] = " + spParam.ParameterName)
+                lstParams.Add("[" + spParam.ParameterName.Trim(CType("@", Char)) + "] = " + spParam.ParameterName)
             Next
-            If htParams.Count > 0 Then strSQL += " WHERE " + Join(htParams.ToArray(), " AND ")
+            If lstParams.Count > 0 Then strSQL += " WHERE " + Join(lstParams.ToArray(), " AND ")
 
             ' Create the command object
             Using scCommand As New SqlClient.SqlCommand(strSQL, scConnection)
@@ -2923,19 +2923,19 @@ Friend NotInheritable Class clsDbStocktake
         ' Same as GetDataSetLike(scConnection, ParamArray) apart from the error message.
         Try
             ' Extract the parameter names for the SQL command
-            Dim htParams As New List(Of String)
+            Dim lstParams As New List(Of String)
             Dim strSQL As String
             Dim spParam As SqlParameter
             strSQL = "SELECT [RecordNo], [BinID], [ItemID], [ItemDesc], [Qty], [StockroomID], [CreatedDate] FROM [Stocktake]"
             For Each spParam In aspParams
                 If Not spParam.ParameterName.StartsWith("@") Then Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " + spParam.ParameterName)
                 If TypeOf spParam.Value Is String Then
-                    htParams.Add("[" + spParam.ParameterName.Trim(CType("@", Char)) + "] LIKE " + spParam.ParameterName)
+                    lstParams.Add("[" + spParam.ParameterName.Trim(CType("@", Char)) + "] LIKE " + spParam.ParameterName)
                 Else
-                    htParams.Add("[" + spParam.ParameterName.Trim(CType("@", Char)) + "] = " + spParam.ParameterName)
+                    lstParams.Add("[" + spParam.ParameterName.Trim(CType("@", Char)) + "] = " + spParam.ParameterName)
                 End If
             Next
-            If htParams.Count > 0 Then strSQL += " WHERE " + Join(htParams.ToArray(), " AND ")
+            If lstParams.Count > 0 Then strSQL += " WHERE " + Join(lstParams.ToArray(), " AND ")
 
             ' Create the command object
             Using scCommand As New SqlClient.SqlCommand(strSQL, scConnection)
@@ -3014,15 +3014,15 @@ Friend NotInheritable Class clsDbStocktake
         ' Equality filter inside stTransaction. The first matching row is returned, or Nothing.
         Try
             ' Extract the parameter names for the SQL select command
-            Dim htParams As New List(Of String)
+            Dim lstParams As New List(Of String)
             Dim strSQL As String
             Dim spParam As SqlParameter
             strSQL = "SELECT [RecordNo], [BinID], [ItemID], [ItemDesc], [Qty], [StockroomID], [CreatedDate] FROM [Stocktake]"
             For Each spParam In aspParams
                 If Not spParam.ParameterName.StartsWith("@") Then Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " + spParam.ParameterName)
-                htParams.Add("[" + spParam.ParameterName.Trim(CType("@", Char)) + "] = " + spParam.ParameterName)
+                lstParams.Add("[" + spParam.ParameterName.Trim(CType("@", Char)) + "] = " + spParam.ParameterName)
             Next
-            If htParams.Count > 0 Then strSQL += " WHERE " + Join(htParams.ToArray(), " AND ")
+            If lstParams.Count > 0 Then strSQL += " WHERE " + Join(lstParams.ToArray(), " AND ")
 
             ' Create the command object
             Using scCommand As New SqlClient.SqlCommand(strSQL, scConnection, stTransaction)
@@ -3064,19 +3064,19 @@ Friend NotInheritable Class clsDbStocktake
         ' LIKE filter inside stTransaction. The first matching row is returned, or Nothing.
         Try
             ' Extract the parameter names for the SQL select command
-            Dim htParams As New List(Of String)
+            Dim lstParams As New List(Of String)
             Dim strSQL As String
             Dim spParam As SqlParameter
             strSQL = "SELECT [RecordNo], [BinID], [ItemID], [ItemDesc], [Qty], [StockroomID], [CreatedDate] FROM [Stocktake]"
             For Each spParam In aspParams
                 If Not spParam.ParameterName.StartsWith("@") Then Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " + spParam.ParameterName)
                 If TypeOf spParam.Value Is String Then
-                    htParams.Add("[" + spParam.ParameterName.Trim(CType("@", Char)) + "] LIKE " + spParam.ParameterName)
+                    lstParams.Add("[" + spParam.ParameterName.Trim(CType("@", Char)) + "] LIKE " + spParam.ParameterName)
                 Else
-                    htParams.Add("[" + spParam.ParameterName.Trim(CType("@", Char)) + "] = " + spParam.ParameterName)
+                    lstParams.Add("[" + spParam.ParameterName.Trim(CType("@", Char)) + "] = " + spParam.ParameterName)
                 End If
             Next
-            If htParams.Count > 0 Then strSQL += " WHERE " + Join(htParams.ToArray(), " AND ")
+            If lstParams.Count > 0 Then strSQL += " WHERE " + Join(lstParams.ToArray(), " AND ")
 
             ' Create the command object
             Using scCommand As New SqlClient.SqlCommand(strSQL, scConnection, stTransaction)
@@ -3225,15 +3225,15 @@ Friend NotInheritable Class clsDbStocktake
         ' Equality filter inside stTransaction; with no parameters every row is returned.
         Try
             ' Extract the parameter names for the SQL select command
-            Dim htParams As New List(Of String)
+            Dim lstParams As New List(Of String)
             Dim strSQL As String
             Dim spParam As SqlParameter
             strSQL = "SELECT [RecordNo], [BinID], [ItemID], [ItemDesc], [Qty], [StockroomID], [CreatedDate] FROM [Stocktake]"
             For Each spParam In aspParams
                 If Not spParam.ParameterName.StartsWith("@") Then Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " + spParam.ParameterName)
-                htParams.Add("[" + spParam.ParameterName.Trim(CType("@", Char)) + "] = " + spParam.ParameterName)
+                lstParams.Add("[" + spParam.ParameterName.Trim(CType("@", Char)) + "] = " + spParam.ParameterName)
             Next
-            If htParams.Count > 0 Then strSQL += " WHERE " + Join(htParams.ToArray(), " AND ")
+            If lstParams.Count > 0 Then strSQL += " WHERE " + Join(lstParams.ToArray(), " AND ")
 
             ' Create the command object
             Using scCommand As New SqlClient.SqlCommand(strSQL, scConnection, stTransaction)
@@ -3267,15 +3267,15 @@ Friend NotInheritable Class clsDbStocktake
         ' Equality filter plus ORDER BY text, inside stTransaction.
         Try
             ' Extract the parameter names for the SQL select command
-            Dim htParams As New List(Of String)
+            Dim lstParams As New List(Of String)
             Dim strSQL As String
             Dim spParam As SqlParameter
             strSQL = "SELECT [RecordNo], [BinID], [ItemID], [ItemDesc], [Qty], [StockroomID], [CreatedDate] FROM [Stocktake]"
             For Each spParam In aspParams
                 If Not spParam.ParameterName.StartsWith("@") Then Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " + spParam.ParameterName)
-                htParams.Add("[" + spParam.ParameterName.Trim(CType("@", Char)) + "] = " + spParam.ParameterName)
+                lstParams.Add("[" + spParam.ParameterName.Trim(CType("@", Char)) + "] = " + spParam.ParameterName)
             Next
-            If htParams.Count > 0 Then strSQL += " WHERE " + Join(htParams.ToArray(), " AND ")
+            If lstParams.Count > 0 Then strSQL += " WHERE " + Join(lstParams.ToArray(), " AND ")
             strSQL += " ORDER BY " + strOrderBy
 
             ' Create the command object
@@ -3310,19 +3310,19 @@ Friend NotInheritable Class clsDbStocktake
         ' LIKE filter for string values, inside stTransaction.
         Try
             ' Extract the parameter names for the SQL select command
-            Dim htParams As New List(Of String)
+            Dim lstParams As New List(Of String)
             Dim strSQL As String
             Dim spParam As SqlParameter
             strSQL = "SELECT [RecordNo], [BinID], [ItemID], [ItemDesc], [Qty], [StockroomID], [CreatedDate] FROM [Stocktake]"
             For Each spParam In aspParams
                 If Not spParam.ParameterName.StartsWith("@") Then Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " + spParam.ParameterName)
                 If TypeOf spParam.Value Is String Then
-                    htParams.Add("[" + spParam.ParameterName.Trim(CType("@", Char)) + "] LIKE " + spParam.ParameterName)
+                    lstParams.Add("[" + spParam.ParameterName.Trim(CType("@", Char)) + "] LIKE " + spParam.ParameterName)
                 Else
-                    htParams.Add("[" + spParam.ParameterName.Trim(CType("@", Char)) + "] = " + spParam.ParameterName)
+                    lstParams.Add("[" + spParam.ParameterName.Trim(CType("@", Char)) + "] = " + spParam.ParameterName)
                 End If
             Next
-            If htParams.Count > 0 Then strSQL += " WHERE " + Join(htParams.ToArray(), " AND ")
+            If lstParams.Count > 0 Then strSQL += " WHERE " + Join(lstParams.ToArray(), " AND ")
 
             ' Create the command object
             Using scCommand As New SqlClient.SqlCommand(strSQL, scConnection, stTransaction)
@@ -3356,19 +3356,19 @@ Friend NotInheritable Class clsDbStocktake
         ' LIKE filter plus ORDER BY text, inside stTransaction.
         Try
             ' Extract the parameter names for the SQL select command
-            Dim htParams As New List(Of String)
+            Dim lstParams As New List(Of String)
             Dim strSQL As String
             Dim spParam As SqlParameter
             strSQL = "SELECT [RecordNo], [BinID], [ItemID], [ItemDesc], [Qty], [StockroomID], [CreatedDate] FROM [Stocktake]"
             For Each spParam In aspParams
                 If Not spParam.ParameterName.StartsWith("@") Then Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " + spParam.ParameterName)
                 If TypeOf spParam.Value Is String Then
-                    htParams.Add("[" + spParam.ParameterName.Trim(CType("@", Char)) + "] LIKE " + spParam.ParameterName)
+                    lstParams.Add("[" + spParam.ParameterName.Trim(CType("@", Char)) + "] LIKE " + spParam.ParameterName)
                 Else
-                    htParams.Add("[" + spParam.ParameterName.Trim(CType("@", Char)) + "] = " + spParam.ParameterName)
+                    lstParams.Add("[" + spParam.ParameterName.Trim(CType("@", Char)) + "] = " + spParam.ParameterName)
                 End If
             Next
-            If htParams.Count > 0 Then strSQL += " WHERE " + Join(htParams.ToArray(), " AND ")
+            If lstParams.Count > 0 Then strSQL += " WHERE " + Join(lstParams.ToArray(), " AND ")
             strSQL += " ORDER BY " + strOrderBy
 
             ' Create the command object
@@ -3539,15 +3539,15 @@ Friend NotInheritable Class clsDbStocktake
         ' Equality filter into a clsDsStocktake, inside stTransaction.
         Try
             ' Extract the parameter names for the SQL command
-            Dim htParams As New List(Of String)
+            Dim lstParams As New List(Of String)
             Dim strSQL As String
             Dim spParam As SqlParameter
             strSQL = "SELECT [RecordNo], [BinID], [ItemID], [ItemDesc], [Qty], [StockroomID], [CreatedDate] FROM [Stocktake]"
             For Each spParam In aspParams
                 If Not spParam.ParameterName.StartsWith("@") Then Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " + spParam.ParameterName)
-                htParams.Add("[" + spParam.ParameterName.Trim(CType("@", Char)) + "] = " + spParam.ParameterName)
+                lstParams.Add("[" + spParam.ParameterName.Trim(CType("@", Char)) + "] = " + spParam.ParameterName)
             Next
-            If htParams.Count > 0 Then strSQL += " WHERE " + Join(htParams.ToArray(), " AND ")
+            If lstParams.Count > 0 Then strSQL += " WHERE " + Join(lstParams.ToArray(), " AND ")
 
             ' Create the command object
             Using scCommand As New SqlClient.SqlCommand(strSQL, scConnection, stTransaction)
@@ -3581,15 +3581,15 @@ Friend NotInheritable Class clsDbStocktake
         ' Equality filter and ORDER BY text into a clsDsStocktake, inside stTransaction.
         Try
             ' Extract the parameter names for the SQL command
-            Dim htParams As New List(Of String)
+            Dim lstParams As New List(Of String)
             Dim strSQL As String
             Dim spParam As SqlParameter
             strSQL = "SELECT [RecordNo], [BinID], [ItemID], [ItemDesc], [Qty], [StockroomID], [CreatedDate] FROM [Stocktake]"
             For Each spParam In aspParams
                 If Not spParam.ParameterName.StartsWith("@") Then Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " + spParam.ParameterName)
-                htParams.Add("[" + spParam.ParameterName.Trim(CType("@", Char)) + "] = " + spParam.ParameterName)
+                lstParams.Add("[" + spParam.ParameterName.Trim(CType("@", Char)) + "] = " + spParam.ParameterName)
             Next
-            If htParams.Count > 0 Then strSQL += " WHERE " + Join(htParams.ToArray(), " AND ")
+            If lstParams.Count > 0 Then strSQL += " WHERE " + Join(lstParams.ToArray(), " AND ")
             strSQL += " ORDER BY " + strOrderBy
 
             ' Create the command object
@@ -3624,19 +3624,19 @@ Friend NotInheritable Class clsDbStocktake
         ' LIKE filter into a clsDsStocktake, inside stTransaction.
         Try
             ' Extract the parameter names for the SQL select command
-            Dim htParams As New List(Of String)
+            Dim lstParams As New List(Of String)
             Dim strSQL As String
             Dim spParam As SqlParameter
             strSQL = "SELECT [RecordNo], [BinID], [ItemID], [ItemDesc], [Qty], [StockroomID], [CreatedDate] FROM [Stocktake]"
             For Each spParam In aspParams
                 If Not spParam.ParameterName.StartsWith("@") Then Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " + spParam.ParameterName)
                 If TypeOf spParam.Value Is String Then
-                    htParams.Add("[" + spParam.ParameterName.Trim(CType("@", Char)) + "] LIKE " + spParam.ParameterName)
+                    lstParams.Add("[" + spParam.ParameterName.Trim(CType("@", Char)) + "] LIKE " + spParam.ParameterName)
                 Else
-                    htParams.Add("[" + spParam.ParameterName.Trim(CType("@", Char)) + "] = " + spParam.ParameterName)
+                    lstParams.Add("[" + spParam.ParameterName.Trim(CType("@", Char)) + "] = " + spParam.ParameterName)
                 End If
             Next
-            If htParams.Count > 0 Then strSQL += " WHERE " + Join(htParams.ToArray(), " AND ")
+            If lstParams.Count > 0 Then strSQL += " WHERE " + Join(lstParams.ToArray(), " AND ")
 
             ' Create the command object
             Using scCommand As New SqlClient.SqlCommand(strSQL, scConnection, stTransaction)
@@ -3670,19 +3670,19 @@ Friend NotInheritable Class clsDbStocktake
         ' LIKE filter and ORDER BY text into a clsDsStocktake, inside stTransaction.
         Try
             ' Extract the parameter names for the SQL command
-            Dim htParams As New List(Of String)
+            Dim lstParams As New List(Of String)
             Dim strSQL As String
             Dim spParam As SqlParameter
             strSQL = "SELECT [RecordNo], [BinID], [ItemID], [ItemDesc], [Qty], [StockroomID], [CreatedDate] FROM [Stocktake]"
             For Each spParam In aspParams
                 If Not spParam.ParameterName.StartsWith("@") Then Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " + spParam.ParameterName)
                 If TypeOf spParam.Value Is String Then
-                    htParams.Add("[" + spParam.ParameterName.Trim(CType("@", Char)) + "] LIKE " + spParam.ParameterName)
+                    lstParams.Add("[" + spParam.ParameterName.Trim(CType("@", Char)) + "] LIKE " + spParam.ParameterName)
                 Else
-                    htParams.Add("[" + spParam.ParameterName.Trim(CType("@", Char)) + "] = " + spParam.ParameterName)
+                    lstParams.Add("[" + spParam.ParameterName.Trim(CType("@", Char)) + "] = " + spParam.ParameterName)
                 End If
             Next
-            If htParams.Count > 0 Then strSQL += " WHERE " + Join(htParams.ToArray(), " AND ")
+            If lstParams.Count > 0 Then strSQL += " WHERE " + Join(lstParams.ToArray(), " AND ")
             strSQL += " ORDER BY " + strOrderBy
 
             ' Create the command object
@@ -3789,15 +3789,15 @@ Friend NotInheritable Class clsDbStocktake
         ' message.
         Try
             ' Extract the parameter names for the SQL command
-            Dim htParams As New List(Of String)
+            Dim lstParams As New List(Of String)
             Dim strSQL As String
             Dim spParam As SqlParameter
             strSQL = "SELECT [RecordNo], [BinID], [ItemID], [ItemDesc], [Qty], [StockroomID], [CreatedDate] FROM [Stocktake]"
             For Each spParam In aspParams
                 If Not spParam.ParameterName.StartsWith("@") Then Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " + spParam.ParameterName)
-                htParams.Add("[" + spParam.ParameterName.Trim(CType("@", Char)) + "] = " + spParam.ParameterName)
+                lstParams.Add("[" + spParam.ParameterName.Trim(CType("@", Char)) + "] = " + spParam.ParameterName)
             Next
-            If htParams.Count > 0 Then strSQL += " WHERE " + Join(htParams.ToArray(), " AND ")
+            If lstParams.Count > 0 Then strSQL += " WHERE " + Join(lstParams.ToArray(), " AND ")
 
             ' Create the command object
             Using scCommand As New SqlClient.SqlCommand(strSQL, scConnection, stTransaction)
@@ -3832,19 +3832,19 @@ Friend NotInheritable Class clsDbStocktake
         ' message.
         Try
             ' Extract the parameter names for the SQL command
-            Dim htParams As New List(Of String)
+            Dim lstParams As New List(Of String)
             Dim strSQL As String
             Dim spParam As SqlParameter
             strSQL = "SELECT [RecordNo], [BinID], [ItemID], [ItemDesc], [Qty], [StockroomID], [CreatedDate] FROM [Stocktake]"
             For Each spParam In aspParams
                 If Not spParam.ParameterName.StartsWith("@") Then Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " + spParam.ParameterName)
                 If TypeOf spParam.Value Is String Then
-                    htParams.Add("[" + spParam.ParameterName.Trim(CType("@", Char)) + "] LIKE " + spParam.ParameterName)
+                    lstParams.Add("[" + spParam.ParameterName.Trim(CType("@", Char)) + "] LIKE " + spParam.ParameterName)
                 Else
-                    htParams.Add("[" + spParam.ParameterName.Trim(CType("@", Char)) + "] = " + spParam.ParameterName)
+                    lstParams.Add("[" + spParam.ParameterName.Trim(CType("@", Char)) + "] = " + spParam.ParameterName)
                 End If
             Next
-            If htParams.Count > 0 Then strSQL += " WHERE " + Join(htParams.ToArray(), " AND ")
+            If lstParams.Count > 0 Then strSQL += " WHERE " + Join(lstParams.ToArray(), " AND ")
 
             ' Create the command object
             Using scCommand As New SqlClient.SqlCommand(strSQL, scConnection, stTransaction)
