@@ -31,9 +31,9 @@ Public Class clsSettings
     Public Sub SaveSettings()
         Dim infoSettingsFile As New FileInfo(SettingsFile)
         If infoSettingsFile.Directory.Exists = False Then infoSettingsFile.Directory.Create()
-        Using str As New FileStream(infoSettingsFile.FullName, IO.FileMode.Create)
+        Using fsSettings As New FileStream(infoSettingsFile.FullName, IO.FileMode.Create)
             Dim ser As New System.Xml.Serialization.XmlSerializer(GetType(clsSettings))
-            ser.Serialize(str, Me)
+            ser.Serialize(fsSettings, Me)
         End Using
     End Sub
 
@@ -43,9 +43,9 @@ Public Class clsSettings
     Public Shared Function LoadSettings() As clsSettings
         Try
             If File.Exists(SettingsFile) Then
-                Using str As New FileStream(SettingsFile, IO.FileMode.Open, IO.FileAccess.Read)
+                Using fsSettings As New FileStream(SettingsFile, IO.FileMode.Open, IO.FileAccess.Read)
                     Dim ser As New System.Xml.Serialization.XmlSerializer(GetType(clsSettings))
-                    Return DirectCast(ser.Deserialize(str), clsSettings)
+                    Return DirectCast(ser.Deserialize(fsSettings), clsSettings)
                 End Using
             End If
         Catch ex As Exception

@@ -123,11 +123,11 @@ Public Class clsSettings
             If infoSettingsFile.Directory.Exists = False Then infoSettingsFile.Directory.Create()
             ' Create truncates an existing file before serializing, so a failure mid-write can
             ' leave it incomplete.
-            Using str As New FileStream(infoSettingsFile.FullName, IO.FileMode.Create)
+            Using fsSettings As New FileStream(infoSettingsFile.FullName, IO.FileMode.Create)
                 ser = New System.Xml.Serialization.XmlSerializer(GetType(clsSettings))
-                ser.Serialize(str, Me)
-                str.Flush()
-                str.Close()
+                ser.Serialize(fsSettings, Me)
+                fsSettings.Flush()
+                fsSettings.Close()
             End Using
         Catch ex As Exception
             Throw
@@ -142,11 +142,11 @@ Public Class clsSettings
             Dim ser As System.Xml.Serialization.XmlSerializer
             Dim infoSettingsFile As System.IO.FileInfo = New FileInfo(SettingsFile)
             If infoSettingsFile.Directory.Exists = False Then infoSettingsFile.Directory.Create()
-            Using str As New FileStream(infoSettingsFile.FullName, IO.FileMode.Create)
+            Using fsSettings As New FileStream(infoSettingsFile.FullName, IO.FileMode.Create)
                 ser = New System.Xml.Serialization.XmlSerializer(GetType(clsSettings))
-                ser.Serialize(str, objSettings)
-                str.Flush()
-                str.Close()
+                ser.Serialize(fsSettings, objSettings)
+                fsSettings.Flush()
+                fsSettings.Close()
             End Using
         Catch ex As Exception
         End Try
@@ -160,11 +160,11 @@ Public Class clsSettings
             Dim ser As System.Xml.Serialization.XmlSerializer
             Dim infoSettingsFile As System.IO.FileInfo = New FileInfo(strPath)
             If infoSettingsFile.Directory.Exists = False Then infoSettingsFile.Directory.Create()
-            Using str As New FileStream(infoSettingsFile.FullName, IO.FileMode.Create)
+            Using fsSettings As New FileStream(infoSettingsFile.FullName, IO.FileMode.Create)
                 ser = New System.Xml.Serialization.XmlSerializer(GetType(clsSettings))
-                ser.Serialize(str, Me)
-                str.Flush()
-                str.Close()
+                ser.Serialize(fsSettings, Me)
+                fsSettings.Flush()
+                fsSettings.Close()
             End Using
         Catch ex As Exception
         End Try
@@ -175,11 +175,11 @@ Public Class clsSettings
             Dim ser As System.Xml.Serialization.XmlSerializer
             Dim infoSettingsFile As System.IO.FileInfo = New FileInfo(strPath)
             If infoSettingsFile.Directory.Exists = False Then infoSettingsFile.Directory.Create()
-            Using str As New FileStream(infoSettingsFile.FullName, IO.FileMode.Create)
+            Using fsSettings As New FileStream(infoSettingsFile.FullName, IO.FileMode.Create)
                 ser = New System.Xml.Serialization.XmlSerializer(GetType(clsSettings))
-                ser.Serialize(str, objSettings)
-                str.Flush()
-                str.Close()
+                ser.Serialize(fsSettings, objSettings)
+                fsSettings.Flush()
+                fsSettings.Close()
             End Using
         Catch ex As Exception
         End Try
@@ -196,10 +196,10 @@ Public Class clsSettings
             ' write.
             If infoSettingsFile.Directory.Exists = False Then infoSettingsFile.Directory.Create()
             If infoSettingsFile.Exists Then
-                Using str As New FileStream(infoSettingsFile.FullName, IO.FileMode.Open, IO.FileAccess.Read)
+                Using fsSettings As New FileStream(infoSettingsFile.FullName, IO.FileMode.Open, IO.FileAccess.Read)
                     Dim ser As New System.Xml.Serialization.XmlSerializer(GetType(clsSettings))
-                    LoadSettings = DirectCast(ser.Deserialize(str), clsSettings)
-                    str.Close()
+                    LoadSettings = DirectCast(ser.Deserialize(fsSettings), clsSettings)
+                    fsSettings.Close()
                 End Using
             Else
                 ' A first run with no file yields defaults without creating the file.
@@ -219,10 +219,10 @@ Public Class clsSettings
             Dim infoSettingsFile As System.IO.FileInfo = New System.IO.FileInfo(strPath)
             If infoSettingsFile.Directory.Exists = False Then infoSettingsFile.Directory.Create()
             If infoSettingsFile.Exists Then
-                Using str As New FileStream(infoSettingsFile.FullName, IO.FileMode.Open)
+                Using fsSettings As New FileStream(infoSettingsFile.FullName, IO.FileMode.Open)
                     Dim ser As New System.Xml.Serialization.XmlSerializer(GetType(clsSettings))
-                    LoadSettings = DirectCast(ser.Deserialize(str), clsSettings)
-                    str.Close()
+                    LoadSettings = DirectCast(ser.Deserialize(fsSettings), clsSettings)
+                    fsSettings.Close()
                 End Using
             Else
                 LoadSettings = New clsSettings
