@@ -36,8 +36,8 @@ Public Class frmScannedStock
     ''' </summary>
     Private Sub dgItem_AfterRowsDeleted(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles dgItem.AfterRowsDeleted
         If Not m_lstGuidDeletedID Is Nothing Then
-            For Each guids As Guid In m_lstGuidDeletedID
-                clsDbStocktake.Delete(guids)
+            For Each guidRecordNo As Guid In m_lstGuidDeletedID
+                clsDbStocktake.Delete(guidRecordNo)
             Next
         End If
     End Sub
@@ -299,8 +299,8 @@ Public Class frmScannedStock
 #Region "function of the application"
     Private Sub LoadData()
         Try
-            Dim strDate As Date = dtpStartDate.Value
-            m_dsStockTake = clsDbStocktake.GetStock(strDate)
+            Dim dtmDate As Date = dtpStartDate.Value
+            m_dsStockTake = clsDbStocktake.GetStock(dtmDate)
             dgItem.DataSource = m_dsStockTake
             dgItem.DataBind()
 

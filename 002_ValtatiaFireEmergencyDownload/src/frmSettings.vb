@@ -382,13 +382,13 @@ Public Class frmSettings
         Try
             ' Calibration starts from index 0 unless a power value is already present, in which
             ' case the stored index is passed in.
-            Dim lngTransmitPowerIndex As Integer = 0
+            Dim intTransmitPowerIndex As Integer = 0
             ' The label text is converted implicitly to Integer, and a non-numeric label throws
             ' into the Catch below.
-            If txtRFIDAntTransmitPower1.Text <> "" Then lngTransmitPowerIndex = lblRFIDAntTransmitPowerIndex1.Text
+            If txtRFIDAntTransmitPower1.Text <> "" Then intTransmitPowerIndex = lblRFIDAntTransmitPowerIndex1.Text
 
             ' The 1 tells the calibration form which antenna it is tuning.
-            Using frmRFID As New frmRFIDCalibrate(lngTransmitPowerIndex, 1)
+            Using frmRFID As New frmRFIDCalibrate(intTransmitPowerIndex, 1)
                 ' Only an OK result copies values back, so a cancelled calibration keeps the
                 ' previous power and index.
                 If frmRFID.ShowDialog = Windows.Forms.DialogResult.OK Then
@@ -408,15 +408,15 @@ Public Class frmSettings
 
     Private Sub btnRFIDCalibrateAnt2_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnRFIDCalibrateAnt2.Click
         Try
-            Dim lngTransmitPowerIndex As Integer = 0
+            Dim intTransmitPowerIndex As Integer = 0
 
             ' Same rule as antenna 1: use the stored index only when a power value exists,
             ' otherwise start at 0.
-            If txtRFIDAntTransmitPower2.Text <> "" Then lngTransmitPowerIndex = lblRFIDAntTransmitPowerIndex2.Text
+            If txtRFIDAntTransmitPower2.Text <> "" Then intTransmitPowerIndex = lblRFIDAntTransmitPowerIndex2.Text
 
             ' The 2 selects the second antenna, and Using disposes the calibration form whatever
             ' the result.
-            Using frmRFID As New frmRFIDCalibrate(lngTransmitPowerIndex, 2)
+            Using frmRFID As New frmRFIDCalibrate(intTransmitPowerIndex, 2)
                 If frmRFID.ShowDialog = Windows.Forms.DialogResult.OK Then
                     txtRFIDAntTransmitPower2.Text = frmRFID.TransmitPower
                     lblRFIDAntTransmitPowerIndex2.Text = frmRFID.TransmitPowerIndex

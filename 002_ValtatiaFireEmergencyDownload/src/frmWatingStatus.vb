@@ -1,14 +1,14 @@
 Imports System.ComponentModel
 
 Public Class frmWatingStatus
-    Private m_bgWorkerSyncData As BackgroundWorker = Nothing
+    Private m_bgWorker As BackgroundWorker = Nothing
 
     ''' <summary>
-    ''' bgWorkerSyncData must not be Nothing, because Cancel calls CancelAsync on it.
+    ''' bgWorker must not be Nothing, because Cancel calls CancelAsync on it.
     ''' </summary>
-    Public Sub New(ByVal strFormTitle As String, ByVal bgWorkerSyncData As BackgroundWorker)
+    Public Sub New(ByVal strFormTitle As String, ByVal bgWorker As BackgroundWorker)
         InitializeComponent()
-        m_bgWorkerSyncData = bgWorkerSyncData
+        m_bgWorker = bgWorker
         Text = strFormTitle
     End Sub
 
@@ -26,7 +26,7 @@ Public Class frmWatingStatus
         If (MessageBox.Show("Are you sure you want to stop it?", "Confirm...", MessageBoxButtons.YesNo) = Windows.Forms.DialogResult.Yes) Then
             ' CancelAsync only raises CancellationPending; the worker must check it and stop
             ' itself.
-            m_bgWorkerSyncData.CancelAsync()
+            m_bgWorker.CancelAsync()
             Me.Close()
             MyBase.Dispose()
         End If

@@ -90,7 +90,7 @@ Module mdlCSV
 
             'Write all the data
             For intRow = 0 To dtData.Rows.Count - 1
-                Dim intCellValue As List(Of String) = New List(Of String)()
+                Dim lstCellValues As List(Of String) = New List(Of String)()
 
                 drRow = dtData.Rows(intRow)
                 'For the next row, create the list of return values
@@ -98,15 +98,15 @@ Module mdlCSV
                     ' DBNull cells are written as empty fields, and other values are converted
                     ' with CStr.
                     If drRow.IsNull(intCol) Then
-                        intCellValue.Add("")
+                        lstCellValues.Add("")
                     Else
-                        intCellValue.Add(CStr(drRow(intCol)))
+                        lstCellValues.Add(CStr(drRow(intCol)))
                     End If
 
                 Next
 
                 'Write the line.
-                WriteCsvLine(swCsvOutput, intCellValue)
+                WriteCsvLine(swCsvOutput, lstCellValues)
             Next
 
             swCsvOutput.Flush()

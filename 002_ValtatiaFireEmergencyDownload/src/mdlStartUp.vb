@@ -89,15 +89,15 @@ Partial Module mdlStartUp
                     ' The timestamp in the target name keeps a file from this sync from replacing
                     ' an earlier LoadRic file on the share.
                     Dim strTargetFile As String = g_strBulkLoadRICFolder & "\LoadRic_" & Date.Now.ToString("ddMMyyyhhmmssfff") & ".csv"
-                    Dim safeTokenHandle As IntPtr = New IntPtr(0)
+                    Dim tokenHandle As IntPtr = New IntPtr(0)
 
                     ' LOGON32_LOGON_NEW_CREDENTIALS applies these credentials only to outbound
                     ' network access, so device reads go through RAPI as usual while writes to the
                     ' share use the bulk-load account.
-                    If clsMethods.LogonUser(g_strBulkLoadUser, g_strBulkLoadDomain, g_strBulkLoadPass, clsMethods.LOGON32_LOGON_NEW_CREDENTIALS, clsMethods.LOGON32_PROVIDER_DEFAULT, safeTokenHandle) Then
+                    If clsMethods.LogonUser(g_strBulkLoadUser, g_strBulkLoadDomain, g_strBulkLoadPass, clsMethods.LOGON32_LOGON_NEW_CREDENTIALS, clsMethods.LOGON32_PROVIDER_DEFAULT, tokenHandle) Then
 
                         Try
-                            Using newID As New System.Security.Principal.WindowsIdentity(safeTokenHandle)
+                            Using newID As New System.Security.Principal.WindowsIdentity(tokenHandle)
                                 ' Impersonation ends when this Using block exits, even when the copy
                                 ' throws.
                                 Using newID.Impersonate()
@@ -109,7 +109,7 @@ Partial Module mdlStartUp
                                 End Using
                             End Using
                         Finally
-                            clsMethods.CloseHandle(safeTokenHandle)
+                            clsMethods.CloseHandle(tokenHandle)
                         End Try
                     Else
                         Throw New Exception("Unable to login into Bulk Load Shared Folder")
@@ -123,19 +123,19 @@ Partial Module mdlStartUp
                 strSourceFile = g_strDeviceLoadReceiptDir & "\LoadReceipt.csv"
                 If x_rapi.DeviceFileExists(strSourceFile) Then
                     Dim strTargetFile As String = g_strBulkLoadReceiptFolder & "\LoadReceipt_" & Date.Now.ToString("ddMMyyyhhmmssfff") & ".csv"
-                    Dim safeTokenHandle As IntPtr = New IntPtr(0)
+                    Dim tokenHandle As IntPtr = New IntPtr(0)
 
-                    If clsMethods.LogonUser(g_strBulkLoadUser, g_strBulkLoadDomain, g_strBulkLoadPass, clsMethods.LOGON32_LOGON_NEW_CREDENTIALS, clsMethods.LOGON32_PROVIDER_DEFAULT, safeTokenHandle) Then
+                    If clsMethods.LogonUser(g_strBulkLoadUser, g_strBulkLoadDomain, g_strBulkLoadPass, clsMethods.LOGON32_LOGON_NEW_CREDENTIALS, clsMethods.LOGON32_PROVIDER_DEFAULT, tokenHandle) Then
 
                         Try
-                            Using newID As New System.Security.Principal.WindowsIdentity(safeTokenHandle)
+                            Using newID As New System.Security.Principal.WindowsIdentity(tokenHandle)
                                 Using newID.Impersonate()
                                     x_rapi.CopyFileFromDevice(strTargetFile, strSourceFile)
                                     x_rapi.DeleteDeviceFile(strSourceFile)
                                 End Using
                             End Using
                         Finally
-                            clsMethods.CloseHandle(safeTokenHandle)
+                            clsMethods.CloseHandle(tokenHandle)
                         End Try
                     Else
                         Throw New Exception("Unable to login into Bulk Load Shared Folder")
@@ -147,10 +147,10 @@ Partial Module mdlStartUp
             Try
                 Dim objFileList As OpenNETCF.Desktop.Communication.FileList = x_rapi.EnumFiles(g_strDeviceStocktakeDir & "\*.csv")
                 If objFileList.Count > 0 Then
-                    Dim safeTokenHandle As IntPtr = New IntPtr(0)
-                    If clsMethods.LogonUser(g_strBulkLoadUser, g_strBulkLoadDomain, g_strBulkLoadPass, clsMethods.LOGON32_LOGON_NEW_CREDENTIALS, clsMethods.LOGON32_PROVIDER_DEFAULT, safeTokenHandle) Then
+                    Dim tokenHandle As IntPtr = New IntPtr(0)
+                    If clsMethods.LogonUser(g_strBulkLoadUser, g_strBulkLoadDomain, g_strBulkLoadPass, clsMethods.LOGON32_LOGON_NEW_CREDENTIALS, clsMethods.LOGON32_PROVIDER_DEFAULT, tokenHandle) Then
                         Try
-                            Using newID As New System.Security.Principal.WindowsIdentity(safeTokenHandle)
+                            Using newID As New System.Security.Principal.WindowsIdentity(tokenHandle)
                                 Using newID.Impersonate()
                                     For i As Integer = 0 To objFileList.Count - 1
                                         Dim objFile As OpenNETCF.Desktop.Communication.FileInformation = objFileList.Item(i)
@@ -168,7 +168,7 @@ Partial Module mdlStartUp
                                 End Using
                             End Using
                         Finally
-                            clsMethods.CloseHandle(safeTokenHandle)
+                            clsMethods.CloseHandle(tokenHandle)
                         End Try
                     Else
                         Throw New Exception("Unable to login into Bulk Load Shared Folder")
@@ -179,10 +179,10 @@ Partial Module mdlStartUp
             Try
                 Dim objFileList As OpenNETCF.Desktop.Communication.FileList = x_rapi.EnumFiles(g_strDeviceAssetDir & "\*.csv")
                 If objFileList.Count > 0 Then
-                    Dim safeTokenHandle As IntPtr = New IntPtr(0)
-                    If clsMethods.LogonUser(g_strBulkLoadUser, g_strBulkLoadDomain, g_strBulkLoadPass, clsMethods.LOGON32_LOGON_NEW_CREDENTIALS, clsMethods.LOGON32_PROVIDER_DEFAULT, safeTokenHandle) Then
+                    Dim tokenHandle As IntPtr = New IntPtr(0)
+                    If clsMethods.LogonUser(g_strBulkLoadUser, g_strBulkLoadDomain, g_strBulkLoadPass, clsMethods.LOGON32_LOGON_NEW_CREDENTIALS, clsMethods.LOGON32_PROVIDER_DEFAULT, tokenHandle) Then
                         Try
-                            Using newID As New System.Security.Principal.WindowsIdentity(safeTokenHandle)
+                            Using newID As New System.Security.Principal.WindowsIdentity(tokenHandle)
                                 Using newID.Impersonate()
                                     For i As Integer = 0 To objFileList.Count - 1
                                         Dim objFile As OpenNETCF.Desktop.Communication.FileInformation = objFileList.Item(i)
@@ -198,7 +198,7 @@ Partial Module mdlStartUp
                                 End Using
                             End Using
                         Finally
-                            clsMethods.CloseHandle(safeTokenHandle)
+                            clsMethods.CloseHandle(tokenHandle)
                         End Try
                     Else
                         Throw New Exception("Unable to login into Asset Shared Folder")
@@ -284,7 +284,7 @@ Partial Module mdlStartUp
 
     End Sub
 
-    Private Sub m_activesync_Active() Handles x_Activesync.Active
+    Private Sub x_Activesync_Active() Handles x_Activesync.Active
         x_rapi.Connect()
         Application.DoEvents()
         ' Held False while SyncData runs, because its DoEvents calls can dispatch a timer tick and
