@@ -81,7 +81,7 @@ ByRef Token As IntPtr) As Boolean
         If blnHasHeaderRow Then strHDR = "Yes"
 
         Try
-            Dim strFileExtn As String = System.IO.Path.GetExtension(strSrcFilePath).ToString().ToLower()
+            Dim strFileExtn As String = System.IO.Path.GetExtension(strSrcFilePath).ToLower()
             ' Any other extension returns an empty CSVData table with no columns and no error.
             If (strFileExtn.Trim().ToLower() = ".csv") Then
 

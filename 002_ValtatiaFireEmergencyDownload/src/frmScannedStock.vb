@@ -161,11 +161,9 @@ Public Class frmScannedStock
     Private Sub ExportToExcel(ByVal strFileName As String)
         Dim index As Integer = 11
         Try
-            Dim book As New Workbook()
-
-            ' The template replaces the new workbook. Its Templates folder must sit under the
-            ' application path.
-            book = Workbook.Load(Path.Combine(Path.Combine(mdlDeclaration.GetAppPath, "Templates"), "InventoryCyclicStockCountForm.xls"))
+            ' The template is the workbook. Its Templates folder must sit under the application
+            ' path.
+            Dim book As Workbook = Workbook.Load(Path.Combine(Path.Combine(mdlDeclaration.GetAppPath, "Templates"), "InventoryCyclicStockCountForm.xls"))
             ' Matches the .xls filter offered in the save dialog.
             book.SetCurrentFormat(WorkbookFormat.Excel97To2003)
 

@@ -19,13 +19,10 @@ Public Class frmSettings
         txtAssetFile.Text = g_AppSettings.AssetFile
         txtAssetLocationFile.Text = g_AppSettings.AssetLocationFile
         txtAssetStatusFile.Text = g_AppSettings.AssetStatusFile
-        txtAssetFile.Text = g_AppSettings.AssetFile
-        txtAssetStatusFile.Text = g_AppSettings.AssetStatusFile
         txtAssetWorkAreaFile.Text = g_AppSettings.AssetWorkAreaFile
         txtAssetCriticalFactorFile.Text = g_AppSettings.AssetCriticalFactorFile
         txtAssetCostCenterFile.Text = g_AppSettings.AssetCostCenterFile
         txtAssetCodeFile.Text = g_AppSettings.AssetCodeFile
-        txtAssetLocationFile.Text = g_AppSettings.AssetLocationFile
         txtAssetGroupCodeFile.Text = g_AppSettings.AssetGroupCodeFile
         txtAssetManufacturerFile.Text = g_AppSettings.AssetManufacturerFile
         txtAssetModelFile.Text = g_AppSettings.AssetModelFile

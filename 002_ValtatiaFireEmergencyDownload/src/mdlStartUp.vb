@@ -395,7 +395,7 @@ Partial Module mdlStartUp
             ' With neither antenna enabled this gives an empty array.
             ReDim antennas(lstAntenna.Count - 1)
             For i As Integer = 0 To lstAntenna.Count - 1
-                antennas(i) = UShort.Parse(lstAntenna(i).ToString)
+                antennas(i) = CUShort(lstAntenna(i))
             Next
 
             Dim antennaInfo As New Symbol.RFID3.AntennaInfo
