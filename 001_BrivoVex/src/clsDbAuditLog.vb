@@ -3104,7 +3104,7 @@ Friend NotInheritable Class clsDbAuditLog
   ''' </summary>
   Friend Shared Function GetAuditLog(strTableName As String, guidRecordID As Guid) As DataTable
     Try
-      Dim lstWhere As New List(Of String), strSql As String
+      Dim strSql As String
 
       ' TableName and RecordID are left out of the columns because every returned row has the
       ' values given as filters.

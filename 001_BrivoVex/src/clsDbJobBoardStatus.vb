@@ -3373,8 +3373,7 @@ Friend NotInheritable Class clsDbJobBoardStatus
 				' Guid here.
 				Dim eValue As Object = Me(m_dtJobBoardStatus.IDColumn)
 				If eValue Is Nothing Then
-					Dim guidNullValue As New Guid
-					Return CType(guidNullValue, Guid)
+					Return Guid.Empty
 				Else
 					Return CType(eValue, Guid)
 				End If

@@ -62,7 +62,7 @@ Partial Friend NotInheritable Class clsDbJobs
         ' connection is a separate session and would not carry it into the audited change.
         Using cmd As New SqlCommand("uspSetContextLogin", cnn)
           cmd.CommandType = CommandType.StoredProcedure
-          cmd.Parameters.Add(New SqlParameter("@Login", CObj(strOperator)))
+          cmd.Parameters.Add(New SqlParameter("@Login", strOperator))
           cmd.ExecuteNonQuery()
         End Using
 

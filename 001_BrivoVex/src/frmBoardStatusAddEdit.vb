@@ -14,9 +14,8 @@ Public Class frmBoardStatusAddEdit
             Dim strName As String = CStr(dr("Name"))
             Dim strRemainHours As String = CStr(dr("RemainHours"))
             Dim strRemainMinutes As String = CStr(dr("RemainMinutes"))
-            ' Concatenating with an empty string turns a DBNull colour into "" so CStr does not
-            ' throw.
-            Dim strBoardBgHexColor As String = CStr(dr("BoardBgHexColor") & "")
+            ' Concatenating with an empty string turns a DBNull colour into "".
+            Dim strBoardBgHexColor As String = dr("BoardBgHexColor") & ""
 
 
             txtName.Text = strName

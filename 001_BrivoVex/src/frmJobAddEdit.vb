@@ -81,7 +81,6 @@ Public Class frmJobAddEdit
             Dim strPhoneNo As String = dr.Item("PhoneNumber")
             Dim strPaintCode As String = dr.Item("PaintCode")
             Dim strQty As String = dr.Item("Qty")
-            Dim strPaintMixer As String = String.Empty
             Dim strAdditionalInfo As String = dr.Item("AdditionalInfo")
             Dim strCreatedBy As String = dr.Item("CreatedBy")
             Dim dtPickup As Date = dr.Item("PickupTime")
@@ -133,7 +132,6 @@ Public Class frmJobAddEdit
 
     Private Sub btnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSave.Click
         Try
-            Dim strErrMsg As String = ""
             ' The placeholder also holds a Guid, so this conversion works before the index check
             ' rejects it.
             Dim guidTypeID As Guid = cboPaintType.SelectedValue
@@ -144,7 +142,7 @@ Public Class frmJobAddEdit
             Dim strPhoneNo As String = txtPhoneNo.Text.Trim
             Dim strPaintCode As String = txtPaintCode.Text.Trim
             Dim strQty As String = txtQuantity.Text.Trim
-            Dim strPaintMixer As String = String.Empty
+            Dim strUOM As String = String.Empty
             Dim strAdditionalInfo As String = txtAdditionlInfo.Text.Trim
             Dim strCreatedBy As String = lblCreatedBy.Text.Trim
             ' The day comes from dtpPickupDate and the time of day from dtpPickupTime. A time of
@@ -220,7 +218,7 @@ Public Class frmJobAddEdit
             Else
                 ' The insert returns the new job's ID, and the option rows below are written
                 ' against it.
-                m_guidJobID = clsDbJobs.InsertJob(guidTypeID, 1, strCustomer, strManufacturer, strColor, strPhoneNo, strYear, strPaintCode, strQty, strPaintMixer, strAdditionalInfo, strCreatedBy, Date.Now, dtPickup, False, Nothing, False, Nothing, Nothing)
+                m_guidJobID = clsDbJobs.InsertJob(guidTypeID, 1, strCustomer, strManufacturer, strColor, strPhoneNo, strYear, strPaintCode, strQty, strUOM, strAdditionalInfo, strCreatedBy, Date.Now, dtPickup, False, Nothing, False, Nothing, Nothing)
                 ' This only runs for new jobs; edits leave the new-jobs status alone.
                 clsDbJobMonitors.UpdateNewJobsStatus(True)
             End If

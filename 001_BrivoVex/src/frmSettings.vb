@@ -53,7 +53,7 @@ Public Class frmSettings
                                "Application will be restarted after this.", "Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) = Windows.Forms.DialogResult.Yes Then
                 ' Saving must come before Restart, which ends this instance; if SaveSettings
                 ' throws, the restart is skipped and the error shown.
-                g_AppSettings.AppMode = "1"
+                g_AppSettings.AppMode = CStr(ApplicationMode.JobQueueDisplay)
                 g_AppSettings.SaveSettings()
                 Application.Restart()
             End If
