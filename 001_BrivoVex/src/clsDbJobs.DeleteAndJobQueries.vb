@@ -211,12 +211,12 @@ Partial Friend NotInheritable Class clsDbJobs
 
 
     ''' <summary>
-    ''' Returns a PopulatedDataSet of Jobs table
+    ''' Returns a populated DataSet of the Jobs table
     ''' </summary>
     ''' <param name="scConnection">A valid SqlConnection instance.</param>
     ''' <param name="stTransaction">A valid SqlTransaction instance or NOTHING</param>
     ''' <param name="guidID"></param>
-    ''' <returns>A PopulatedData Set of Jobs table in an clsDsJobs instance</returns>
+    ''' <returns>A populated DataSet of the Jobs table in a clsDsJobs instance</returns>
     ''' <remarks></remarks>
     Friend Shared Function GetRecord(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal guidID As System.Guid) As clsDsJobs
 

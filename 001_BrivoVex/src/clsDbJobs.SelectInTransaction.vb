@@ -64,7 +64,7 @@ Partial Friend NotInheritable Class clsDbJobs
 	Friend Shared Function GetDataRow(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams As SqlParameter()) As clsDrJobs
 
 		' Stays Nothing when no row matches, so callers must test for Nothing.
-		Dim drdrData As clsDrJobs = Nothing
+		Dim drJobs As clsDrJobs = Nothing
 
 		' Every failure inside, including the '@' check and bad SQL, leaves as an
 		' ApplicationException wrapping the cause. ThreadAbortException is re-thrown unwrapped.
@@ -126,7 +126,7 @@ Partial Friend NotInheritable Class clsDbJobs
 						If dtTable.Rows.Count > 0 Then
 							' There is no ORDER BY, so when several rows match, which one comes
 							' first is up to the server.
-							drdrData = dtTable.Rows(0)
+							drJobs = dtTable.Rows(0)
 						End If
 
 					End Using
@@ -148,7 +148,7 @@ Partial Friend NotInheritable Class clsDbJobs
 		End Try
 
 		' * Return typed DataRow.
-		Return drdrData
+		Return drJobs
 
 	End Function
 
@@ -169,7 +169,7 @@ Partial Friend NotInheritable Class clsDbJobs
 	Friend Shared Function GetDataRowLike(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams As SqlParameter()) As clsDrJobs
 
 		' Stays Nothing when no row matches.
-		Dim drdrData As clsDrJobs = Nothing
+		Dim drJobs As clsDrJobs = Nothing
 
 		' Errors are wrapped in ApplicationException as in GetDataRow, and ThreadAbortException
 		' passes through unchanged.
@@ -234,7 +234,7 @@ Partial Friend NotInheritable Class clsDbJobs
 						' * Extract typed first DataRow.
 						If dtTable.Rows.Count > 0 Then
 							' There is no ORDER BY, so the first of several matches is not fixed.
-							drdrData = dtTable.Rows(0)
+							drJobs = dtTable.Rows(0)
 						End If
 
 					End Using
@@ -256,7 +256,7 @@ Partial Friend NotInheritable Class clsDbJobs
 		End Try
 
 		' * Return typed DataRow.
-		Return drdrData
+		Return drJobs
 
 	End Function
 
@@ -274,7 +274,7 @@ Partial Friend NotInheritable Class clsDbJobs
 	Friend Shared Function GetDataRow(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal guidID As Guid) As clsDrJobs
 
 		' Stays Nothing when no job has this ID.
-		Dim drdrData As clsDrJobs = Nothing
+		Dim drJobs As clsDrJobs = Nothing
 
 		' Errors are wrapped in ApplicationException, and ThreadAbortException passes through
 		' unchanged.
@@ -307,7 +307,7 @@ Partial Friend NotInheritable Class clsDbJobs
 
 						' * Extract typed first DataRow.
 						If dtTable.Rows.Count > 0 Then
-							drdrData = dtTable.Rows(0)
+							drJobs = dtTable.Rows(0)
 						End If
 
 					End Using
@@ -329,7 +329,7 @@ Partial Friend NotInheritable Class clsDbJobs
 		End Try
 
 		' * Return typed DataRow.
-		Return drdrData
+		Return drJobs
 
 	End Function
 

@@ -7,7 +7,7 @@ Partial Friend NotInheritable Class clsDbJobs
 
 	''' <summary>
 	''' Returns a typed Datatable that may contain zero, one or more rows from the Jobs table.
-	''' This typed DataTable is MutateTable.  All fields except blobs and text fields may be searched.
+	''' All fields except blobs and text fields may be searched.
 	''' Parameters are created based on the values provided in ParamArray aspParams.  Any string value will be
 	''' compared using a LIKE comparison, otherwise an EqualTo comparison is used.  Each parameter name must start with @.
 	''' </summary>
@@ -59,11 +59,11 @@ Partial Friend NotInheritable Class clsDbJobs
 				scCommand.Parameters.AddRange(aspParams)
 
 				Using sdaAdapter As New SqlDataAdapter(scCommand)
-					Dim dtMutate As New clsDtJobs
+					Dim dtJobs As New clsDtJobs
 					' Fill opens the connection if it is closed and closes it again afterwards. An
 					' already open connection is left open.
-					sdaAdapter.Fill(dtMutate)
-					Return dtMutate
+					sdaAdapter.Fill(dtJobs)
+					Return dtJobs
 				End Using
 			End Using
 		Catch ex As Threading.ThreadAbortException
@@ -119,9 +119,9 @@ Partial Friend NotInheritable Class clsDbJobs
 				scCommand.Parameters.AddRange(aspParams)
 
 				Using sdaAdapter As New SqlDataAdapter(scCommand)
-					Dim dtMutate As New clsDtJobs
-					sdaAdapter.Fill(dtMutate)
-					Return dtMutate
+					Dim dtJobs As New clsDtJobs
+					sdaAdapter.Fill(dtJobs)
+					Return dtJobs
 				End Using
 			End Using
 		Catch ex As Threading.ThreadAbortException
@@ -154,9 +154,9 @@ Partial Friend NotInheritable Class clsDbJobs
 				scCommand.Parameters.AddWithValue("@ID", guidID)
 
 				Using sdaAdapter As New SqlDataAdapter(scCommand)
-					Dim dtMutate As New clsDtJobs
-					sdaAdapter.Fill(dtMutate)
-					Return dtMutate
+					Dim dtJobs As New clsDtJobs
+					sdaAdapter.Fill(dtJobs)
+					Return dtJobs
 				End Using
 			End Using
 		Catch ex As Threading.ThreadAbortException
@@ -184,9 +184,9 @@ Partial Friend NotInheritable Class clsDbJobs
 				scCommand.Parameters.AddWithValue("@ID", guidID)
 
 				Using sdaAdapter As New SqlDataAdapter(scCommand)
-					Dim dtMutate As New clsDtJobs
-					sdaAdapter.Fill(dtMutate)
-					Return dtMutate
+					Dim dtJobs As New clsDtJobs
+					sdaAdapter.Fill(dtJobs)
+					Return dtJobs
 				End Using
 			End Using
 		Catch ex As Threading.ThreadAbortException
@@ -219,12 +219,12 @@ Partial Friend NotInheritable Class clsDbJobs
 
 			Using scCommand As New SqlCommand(strSQL, scConnection)
 				Using sdaAdapter As New SqlDataAdapter(scCommand)
-					Dim dsCodeSmith As New clsDsJobs
+					Dim dsJobs As New clsDsJobs
 					' Passing "Jobs" fills the typed table of that name in clsDsJobs. If the name
 					' did not match a table in the set, Fill would add a new untyped table
 					' instead.
-					sdaAdapter.Fill(dsCodeSmith, "Jobs")
-					Return dsCodeSmith
+					sdaAdapter.Fill(dsJobs, "Jobs")
+					Return dsJobs
 				End Using
 			End Using
 		Catch ex As Threading.ThreadAbortException
@@ -248,9 +248,9 @@ Partial Friend NotInheritable Class clsDbJobs
 
 			Using scCommand As New SqlCommand(strSQL, scConnection)
 				Using sdaAdapter As New SqlDataAdapter(scCommand)
-					Dim dsCodeSmith As New clsDsJobs
-					sdaAdapter.Fill(dsCodeSmith, "Jobs")
-					Return dsCodeSmith
+					Dim dsJobs As New clsDsJobs
+					sdaAdapter.Fill(dsJobs, "Jobs")
+					Return dsJobs
 				End Using
 			End Using
 		Catch ex As Threading.ThreadAbortException
@@ -299,9 +299,9 @@ Partial Friend NotInheritable Class clsDbJobs
 				scCommand.Parameters.AddRange(aspParams)
 
 				Using sdaAdapter As New SqlDataAdapter(scCommand)
-					Dim dsCodeSmith As New clsDsJobs
-					sdaAdapter.Fill(dsCodeSmith, "Jobs")
-					Return dsCodeSmith
+					Dim dsJobs As New clsDsJobs
+					sdaAdapter.Fill(dsJobs, "Jobs")
+					Return dsJobs
 				End Using
 			End Using
 		Catch ex As Threading.ThreadAbortException
@@ -341,9 +341,9 @@ Partial Friend NotInheritable Class clsDbJobs
 				scCommand.Parameters.AddRange(aspParams)
 
 				Using sdaAdapter As New SqlDataAdapter(scCommand)
-					Dim dsCodeSmith As New clsDsJobs
-					sdaAdapter.Fill(dsCodeSmith, "Jobs")
-					Return dsCodeSmith
+					Dim dsJobs As New clsDsJobs
+					sdaAdapter.Fill(dsJobs, "Jobs")
+					Return dsJobs
 				End Using
 			End Using
 		Catch ex As Threading.ThreadAbortException
@@ -396,9 +396,9 @@ Partial Friend NotInheritable Class clsDbJobs
 				scCommand.Parameters.AddRange(aspParams)
 
 				Using sdaAdapter As New SqlDataAdapter(scCommand)
-					Dim dsCodeSmith As New clsDsJobs
-					sdaAdapter.Fill(dsCodeSmith, "Jobs")
-					Return dsCodeSmith
+					Dim dsJobs As New clsDsJobs
+					sdaAdapter.Fill(dsJobs, "Jobs")
+					Return dsJobs
 				End Using
 			End Using
 		Catch ex As Threading.ThreadAbortException
@@ -444,9 +444,9 @@ Partial Friend NotInheritable Class clsDbJobs
 				scCommand.Parameters.AddRange(aspParams)
 
 				Using sdaAdapter As New SqlDataAdapter(scCommand)
-					Dim dsCodeSmith As New clsDsJobs
-					sdaAdapter.Fill(dsCodeSmith, "Jobs")
-					Return dsCodeSmith
+					Dim dsJobs As New clsDsJobs
+					sdaAdapter.Fill(dsJobs, "Jobs")
+					Return dsJobs
 				End Using
 			End Using
 		Catch ex As Threading.ThreadAbortException
@@ -479,9 +479,9 @@ Partial Friend NotInheritable Class clsDbJobs
 				scCommand.Parameters.AddWithValue("@ID", guidID)
 
 				Using sdaAdapter As New SqlDataAdapter(scCommand)
-					Dim dsCodeSmith As New clsDsJobs
-					sdaAdapter.Fill(dsCodeSmith, "Jobs")
-					Return dsCodeSmith
+					Dim dsJobs As New clsDsJobs
+					sdaAdapter.Fill(dsJobs, "Jobs")
+					Return dsJobs
 				End Using
 			End Using
 		Catch ex As Threading.ThreadAbortException
@@ -506,9 +506,9 @@ Partial Friend NotInheritable Class clsDbJobs
 				scCommand.Parameters.AddWithValue("@ID", guidID)
 
 				Using sdaAdapter As New SqlDataAdapter(scCommand)
-					Dim dsCodeSmith As New clsDsJobs
-					sdaAdapter.Fill(dsCodeSmith, "Jobs")
-					Return dsCodeSmith
+					Dim dsJobs As New clsDsJobs
+					sdaAdapter.Fill(dsJobs, "Jobs")
+					Return dsJobs
 				End Using
 			End Using
 		Catch ex As Threading.ThreadAbortException
@@ -544,9 +544,9 @@ Partial Friend NotInheritable Class clsDbJobs
 				scCommand.Parameters.AddWithValue("@ID", guidID)
 
 				Using sdaAdapter As New SqlDataAdapter(scCommand)
-					Dim dsCodeSmith As New clsDsJobs
-					sdaAdapter.Fill(dsCodeSmith, "Jobs")
-					Return dsCodeSmith
+					Dim dsJobs As New clsDsJobs
+					sdaAdapter.Fill(dsJobs, "Jobs")
+					Return dsJobs
 				End Using
 			End Using
 		Catch ex As Threading.ThreadAbortException
@@ -588,9 +588,9 @@ Partial Friend NotInheritable Class clsDbJobs
 				scCommand.Parameters.AddRange(aspParams)
 
 				Using sdaAdapter As New SqlDataAdapter(scCommand)
-					Dim dsCodeSmith As New clsDsJobs
-					sdaAdapter.Fill(dsCodeSmith, "Jobs")
-					Return dsCodeSmith
+					Dim dsJobs As New clsDsJobs
+					sdaAdapter.Fill(dsJobs, "Jobs")
+					Return dsJobs
 				End Using
 			End Using
 		Catch ex As Threading.ThreadAbortException
@@ -637,9 +637,9 @@ Partial Friend NotInheritable Class clsDbJobs
 				scCommand.Parameters.AddRange(aspParams)
 
 				Using sdaAdapter As New SqlDataAdapter(scCommand)
-					Dim dsCodeSmith As New clsDsJobs
-					sdaAdapter.Fill(dsCodeSmith, "Jobs")
-					Return dsCodeSmith
+					Dim dsJobs As New clsDsJobs
+					sdaAdapter.Fill(dsJobs, "Jobs")
+					Return dsJobs
 				End Using
 			End Using
 		Catch ex As Threading.ThreadAbortException
