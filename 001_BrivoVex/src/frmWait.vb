@@ -1,14 +1,14 @@
 Public Class frmWait
-    Dim strPath As String
+    Dim m_strMessage As String
     Private WithEvents tmr As New Timer
     Dim blnMessage As Boolean
 
     ''' <summary>
-    ''' When blnMsg is True, strFilePath is shown as the message text; otherwise it is not used.
+    ''' When blnMsg is True, strMessage is shown as the message text; otherwise the form shows its progress bar.
     ''' </summary>
-    Public Sub New(ByVal strFilePath As String, ByVal blnMsg As Boolean)
+    Public Sub New(ByVal strMessage As String, ByVal blnMsg As Boolean)
         InitializeComponent()
-        strPath = strFilePath
+        m_strMessage = strMessage
         blnMessage = blnMsg
     End Sub
 
@@ -16,7 +16,7 @@ Public Class frmWait
         If blnMessage Then
             lblAction.Visible = False
             ProgressBar1.Visible = False
-            lblMessage.Text = strPath
+            lblMessage.Text = m_strMessage
         Else
             lblAction.Visible = True
             ProgressBar1.Visible = True
