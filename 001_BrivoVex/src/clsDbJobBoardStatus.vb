@@ -369,7 +369,7 @@ Friend NotInheritable Class clsDbJobBoardStatus
 		' Updates only the columns named by the given parameters and leaves the other columns as
 		' they are.
 		Try
-            Dim strNames As New List(Of String)
+            Dim lstParams As New List(Of String)
 
             For Each scParam As SqlParameter In aspParams
                 ' A name without the leading '@' would produce a SET clause naming an undeclared
@@ -380,12 +380,12 @@ Friend NotInheritable Class clsDbJobBoardStatus
                 ' The column name comes from the parameter name: "@RemainHours" becomes
                 ' "[RemainHours] = @RemainHours". So every parameter name must be '@' plus a real
                 ' column name of JobBoardStatus. TrimStart strips only leading '@' characters.
-                strNames.Add("[" & scParam.ParameterName.TrimStart("@"c) & "] = " & scParam.ParameterName)
+                lstParams.Add("[" & scParam.ParameterName.TrimStart("@"c) & "] = " & scParam.ParameterName)
             Next
 
             ' Example: @Name and @BoardBgHexColor give "UPDATE [JobBoardStatus] SET [Name] =
             ' @Name, [BoardBgHexColor] = @BoardBgHexColor WHERE [ID] = @ID".
-            Dim strSQL As String = "UPDATE [JobBoardStatus] SET " & String.Join(", ", strNames.ToArray()) & " WHERE [ID] = @ID"
+            Dim strSQL As String = "UPDATE [JobBoardStatus] SET " & String.Join(", ", lstParams.ToArray()) & " WHERE [ID] = @ID"
 
             Using scConnection As New SqlConnection(g_strConnectionString)
                 scConnection.Open()
@@ -460,7 +460,7 @@ Friend NotInheritable Class clsDbJobBoardStatus
 		' Partial update on the caller's open connection. Only the columns named by aspParams
 		' change.
 		Try
-            Dim strNames As New List(Of String)
+            Dim lstParams As New List(Of String)
 
             For Each scParam As SqlParameter In aspParams
                 ' Each name is checked before any SQL is sent, so a bad name aborts the whole
@@ -468,11 +468,11 @@ Friend NotInheritable Class clsDbJobBoardStatus
                 If Not scParam.ParameterName.StartsWith("@"c) Then
                     Throw New System.ApplicationException("Parameter name missing leading '@'. Parameter: " & scParam.ParameterName)
                 End If
-                strNames.Add("[" & scParam.ParameterName.TrimStart("@"c) & "] = " & scParam.ParameterName)
+                lstParams.Add("[" & scParam.ParameterName.TrimStart("@"c) & "] = " & scParam.ParameterName)
             Next
 
             ' The SET list follows the order of aspParams.
-            Dim strSQL As String = "UPDATE [JobBoardStatus] SET " & String.Join(", ", strNames.ToArray()) & " WHERE [ID] = @ID"
+            Dim strSQL As String = "UPDATE [JobBoardStatus] SET " & String.Join(", ", lstParams.ToArray()) & " WHERE [ID] = @ID"
 
             Using scCommand As New SqlCommand(strSQL, scConnection)
                 ' As in the other partial updates, the key parameter is added by this method, and
@@ -537,16 +537,16 @@ Friend NotInheritable Class clsDbJobBoardStatus
 		' Partial update inside the caller's transaction. The column list comes from the parameter
 		' names, as above.
 		Try
-            Dim strNames As New List(Of String)
+            Dim lstParams As New List(Of String)
 
             For Each scParam As SqlParameter In aspParams
                 If Not scParam.ParameterName.StartsWith("@"c) Then
                     Throw New System.ApplicationException("Parameter name missing leading '@'. Parameter: " & scParam.ParameterName)
                 End If
-                strNames.Add("[" & scParam.ParameterName.TrimStart("@"c) & "] = " & scParam.ParameterName)
+                lstParams.Add("[" & scParam.ParameterName.TrimStart("@"c) & "] = " & scParam.ParameterName)
             Next
 
-            Dim strSQL As String = "UPDATE [JobBoardStatus] SET " & String.Join(", ", strNames.ToArray()) & " WHERE [ID] = @ID"
+            Dim strSQL As String = "UPDATE [JobBoardStatus] SET " & String.Join(", ", lstParams.ToArray()) & " WHERE [ID] = @ID"
 
             ' The caller's parameters are attached to this command and cannot be reused on another
             ' command afterwards.
@@ -605,7 +605,7 @@ Friend NotInheritable Class clsDbJobBoardStatus
 		' Returns the first row matching every parameter by equality, or Nothing.
 		Dim drJobBoardStatus As clsDrJobBoardStatus = Nothing
 		Try
-			Dim strNames As New List(Of String)
+			Dim lstParams As New List(Of String)
 			Dim strSQL As String = "SELECT [ID], [Name], [RemainHours], [RemainMinutes], [BoardBgHexColor] FROM [JobBoardStatus]"
 
 			For Each scParam As SqlParameter In aspParams
@@ -617,11 +617,11 @@ Friend NotInheritable Class clsDbJobBoardStatus
 				' Each parameter adds one "[col] = @col" term, and the terms are joined with AND.
 				' Example: @Name and @RemainHours give "WHERE [Name] = @Name AND [RemainHours] =
 				' @RemainHours".
-				strNames.Add("[" & scParam.ParameterName.Trim("@"c) & "] = " & scParam.ParameterName)
+				lstParams.Add("[" & scParam.ParameterName.Trim("@"c) & "] = " & scParam.ParameterName)
 			Next
 
 			' With no parameters no WHERE is appended, and every row matches.
-			If strNames.Count > 0 Then strSQL &= " WHERE " & Join(strNames.ToArray(), " AND ")
+			If lstParams.Count > 0 Then strSQL &= " WHERE " & Join(lstParams.ToArray(), " AND ")
 
 			Using scConnection As New SqlConnection(g_strConnectionString)
 				scConnection.Open()
@@ -656,7 +656,7 @@ Friend NotInheritable Class clsDbJobBoardStatus
 		' Like GetDataRow with parameters, but string values are compared with LIKE.
 		Dim drJobBoardStatus As clsDrJobBoardStatus = Nothing
 		Try
-			Dim strNames As New List(Of String)
+			Dim lstParams As New List(Of String)
 			Dim strSQL As String = "SELECT [ID], [Name], [RemainHours], [RemainMinutes], [BoardBgHexColor] FROM [JobBoardStatus]"
 
 			For Each scParam As SqlParameter In aspParams
@@ -670,14 +670,14 @@ Friend NotInheritable Class clsDbJobBoardStatus
 					' LIKE on a string without wildcards acts as an equality test. Passing "Late"
 					' still finds only rows whose name is exactly "Late", apart from trailing
 					' spaces.
-					strNames.Add("[" & scParam.ParameterName.Trim("@"c) & "] LIKE " & scParam.ParameterName)
+					lstParams.Add("[" & scParam.ParameterName.Trim("@"c) & "] LIKE " & scParam.ParameterName)
 				Else
-					strNames.Add("[" & scParam.ParameterName.Trim("@"c) & "] = " & scParam.ParameterName)
+					lstParams.Add("[" & scParam.ParameterName.Trim("@"c) & "] = " & scParam.ParameterName)
 				End If
 			Next
 
 			' Terms are joined with AND, so a row must satisfy every LIKE and every equality.
-			If strNames.Count > 0 Then strSQL &= " WHERE " & Join(strNames.ToArray(), " AND ")
+			If lstParams.Count > 0 Then strSQL &= " WHERE " & Join(lstParams.ToArray(), " AND ")
 
 			Using scConnection As New SqlConnection(g_strConnectionString)
 				scConnection.Open()
@@ -809,7 +809,7 @@ Friend NotInheritable Class clsDbJobBoardStatus
 		' table.
 		Dim dtJobBoardStatus As clsDtJobBoardStatus = Nothing
 		Try
-			Dim strNames As New List(Of String)
+			Dim lstParams As New List(Of String)
 			Dim strSQL As String = "SELECT [ID], [Name], [RemainHours], [RemainMinutes], [BoardBgHexColor] FROM [JobBoardStatus]"
 
 			For Each scParam As SqlParameter In aspParams
@@ -818,10 +818,10 @@ Friend NotInheritable Class clsDbJobBoardStatus
 				End If
 				' Example: a parameter "@RemainMinutes" with value 30 adds "[RemainMinutes] =
 				' @RemainMinutes".
-				strNames.Add("[" & scParam.ParameterName.Trim("@"c) & "] = " & scParam.ParameterName)
+				lstParams.Add("[" & scParam.ParameterName.Trim("@"c) & "] = " & scParam.ParameterName)
 			Next
 
-			If strNames.Count > 0 Then strSQL &= " WHERE " & Join(strNames.ToArray(), " AND ")
+			If lstParams.Count > 0 Then strSQL &= " WHERE " & Join(lstParams.ToArray(), " AND ")
 
 			Using scConnection As New SqlConnection(g_strConnectionString)
 				scConnection.Open()
@@ -854,17 +854,17 @@ Friend NotInheritable Class clsDbJobBoardStatus
 		Dim dtJobBoardStatus As clsDtJobBoardStatus = Nothing
 		Try
 			ValidateOrderBy(strOrderBy)
-			Dim strNames As New List(Of String)
+			Dim lstParams As New List(Of String)
 			Dim strSQL As String = "SELECT [ID], [Name], [RemainHours], [RemainMinutes], [BoardBgHexColor] FROM [JobBoardStatus]"
 
 			For Each scParam As SqlParameter In aspParams
 				If Not scParam.ParameterName.StartsWith("@"c) Then
 					Throw New System.ApplicationException("Parameter name missing leading '@'. Parameter: " & scParam.ParameterName)
 				End If
-				strNames.Add("[" & scParam.ParameterName.Trim("@"c) & "] = " & scParam.ParameterName)
+				lstParams.Add("[" & scParam.ParameterName.Trim("@"c) & "] = " & scParam.ParameterName)
 			Next
 
-			If strNames.Count > 0 Then strSQL &= " WHERE " & Join(strNames.ToArray(), " AND ")
+			If lstParams.Count > 0 Then strSQL &= " WHERE " & Join(lstParams.ToArray(), " AND ")
 			' ORDER BY must follow the WHERE clause. Example: @Name with "RemainHours DESC" gives
 			' "... WHERE [Name] = @Name ORDER BY RemainHours DESC".
 			strSQL &= " ORDER BY " & strOrderBy
@@ -896,7 +896,7 @@ Friend NotInheritable Class clsDbJobBoardStatus
 		' Filtered with LIKE for string values and '=' for everything else.
 		Dim dtJobBoardStatus As clsDtJobBoardStatus = Nothing
 		Try
-			Dim strNames As New List(Of String)
+			Dim lstParams As New List(Of String)
 			Dim strSQL As String = "SELECT [ID], [Name], [RemainHours], [RemainMinutes], [BoardBgHexColor] FROM [JobBoardStatus]"
 
 			For Each scParam As SqlParameter In aspParams
@@ -906,13 +906,13 @@ Friend NotInheritable Class clsDbJobBoardStatus
 				' The test is on the value's runtime type, not the parameter's SqlDbType. A number
 				' sent as text in a String still gets LIKE.
 				If TypeOf scParam.Value Is String Then
-					strNames.Add("[" & scParam.ParameterName.Trim("@"c) & "] LIKE " & scParam.ParameterName)
+					lstParams.Add("[" & scParam.ParameterName.Trim("@"c) & "] LIKE " & scParam.ParameterName)
 				Else
-					strNames.Add("[" & scParam.ParameterName.Trim("@"c) & "] = " & scParam.ParameterName)
+					lstParams.Add("[" & scParam.ParameterName.Trim("@"c) & "] = " & scParam.ParameterName)
 				End If
 			Next
 
-			If strNames.Count > 0 Then strSQL &= " WHERE " & Join(strNames.ToArray(), " AND ")
+			If lstParams.Count > 0 Then strSQL &= " WHERE " & Join(lstParams.ToArray(), " AND ")
 
 			Using scConnection As New SqlConnection(g_strConnectionString)
 				scConnection.Open()
@@ -942,7 +942,7 @@ Friend NotInheritable Class clsDbJobBoardStatus
 		Dim dtJobBoardStatus As clsDtJobBoardStatus = Nothing
 		Try
 			ValidateOrderBy(strOrderBy)
-			Dim strNames As New List(Of String)
+			Dim lstParams As New List(Of String)
 			Dim strSQL As String = "SELECT [ID], [Name], [RemainHours], [RemainMinutes], [BoardBgHexColor] FROM [JobBoardStatus]"
 
 			For Each scParam As SqlParameter In aspParams
@@ -950,13 +950,13 @@ Friend NotInheritable Class clsDbJobBoardStatus
 					Throw New System.ApplicationException("Parameter name missing leading '@'. Parameter: " & scParam.ParameterName)
 				End If
 				If TypeOf scParam.Value Is String Then
-					strNames.Add("[" & scParam.ParameterName.Trim("@"c) & "] LIKE " & scParam.ParameterName)
+					lstParams.Add("[" & scParam.ParameterName.Trim("@"c) & "] LIKE " & scParam.ParameterName)
 				Else
-					strNames.Add("[" & scParam.ParameterName.Trim("@"c) & "] = " & scParam.ParameterName)
+					lstParams.Add("[" & scParam.ParameterName.Trim("@"c) & "] = " & scParam.ParameterName)
 				End If
 			Next
 
-			If strNames.Count > 0 Then strSQL &= " WHERE " & Join(strNames.ToArray(), " AND ")
+			If lstParams.Count > 0 Then strSQL &= " WHERE " & Join(lstParams.ToArray(), " AND ")
 			' The sort goes after the WHERE clause, or straight after the table name when there
 			' are no parameters.
 			strSQL &= " ORDER BY " & strOrderBy
@@ -1108,17 +1108,17 @@ Friend NotInheritable Class clsDbJobBoardStatus
 		' Data set form of the equality filter. An empty parameter list reads every row.
 		Dim dsJobBoardStatus As clsDsJobBoardStatus = Nothing
 		Try
-			Dim strNames As New List(Of String)
+			Dim lstParams As New List(Of String)
 			Dim strSQL As String = "SELECT [ID], [Name], [RemainHours], [RemainMinutes], [BoardBgHexColor] FROM [JobBoardStatus]"
 
 			For Each scParam As SqlParameter In aspParams
 				If Not scParam.ParameterName.StartsWith("@"c) Then
 					Throw New System.ApplicationException("Parameter name missing leading '@'. Parameter: " & scParam.ParameterName)
 				End If
-				strNames.Add("[" & scParam.ParameterName.Trim("@"c) & "] = " & scParam.ParameterName)
+				lstParams.Add("[" & scParam.ParameterName.Trim("@"c) & "] = " & scParam.ParameterName)
 			Next
 
-			If strNames.Count > 0 Then strSQL &= " WHERE " & Join(strNames.ToArray(), " AND ")
+			If lstParams.Count > 0 Then strSQL &= " WHERE " & Join(lstParams.ToArray(), " AND ")
 
 			Using scConnection As New SqlConnection(g_strConnectionString)
 				scConnection.Open()
@@ -1148,17 +1148,17 @@ Friend NotInheritable Class clsDbJobBoardStatus
 		Dim dsJobBoardStatus As clsDsJobBoardStatus = Nothing
 		Try
 			ValidateOrderBy(strOrderBy)
-			Dim strNames As New List(Of String)
+			Dim lstParams As New List(Of String)
 			Dim strSQL As String = "SELECT [ID], [Name], [RemainHours], [RemainMinutes], [BoardBgHexColor] FROM [JobBoardStatus]"
 
 			For Each scParam As SqlParameter In aspParams
 				If Not scParam.ParameterName.StartsWith("@"c) Then
 					Throw New System.ApplicationException("Parameter name missing leading '@'. Parameter: " & scParam.ParameterName)
 				End If
-				strNames.Add("[" & scParam.ParameterName.Trim("@"c) & "] = " & scParam.ParameterName)
+				lstParams.Add("[" & scParam.ParameterName.Trim("@"c) & "] = " & scParam.ParameterName)
 			Next
 
-			If strNames.Count > 0 Then strSQL &= " WHERE " & Join(strNames.ToArray(), " AND ")
+			If lstParams.Count > 0 Then strSQL &= " WHERE " & Join(lstParams.ToArray(), " AND ")
 			' Order is the given sort. Rows that tie keep whatever order the server returns.
 			strSQL &= " ORDER BY " & strOrderBy
 
@@ -1189,7 +1189,7 @@ Friend NotInheritable Class clsDbJobBoardStatus
 		' Data set form of the LIKE filter.
 		Dim dsJobBoardStatus As clsDsJobBoardStatus = Nothing
 		Try
-			Dim strNames As New List(Of String)
+			Dim lstParams As New List(Of String)
 			Dim strSQL As String = "SELECT [ID], [Name], [RemainHours], [RemainMinutes], [BoardBgHexColor] FROM [JobBoardStatus]"
 
 			For Each scParam As SqlParameter In aspParams
@@ -1197,13 +1197,13 @@ Friend NotInheritable Class clsDbJobBoardStatus
 					Throw New System.ApplicationException("Parameter name missing leading '@'. Parameter: " & scParam.ParameterName)
 				End If
 				If TypeOf scParam.Value Is String Then
-					strNames.Add("[" & scParam.ParameterName.Trim("@"c) & "] LIKE " & scParam.ParameterName)
+					lstParams.Add("[" & scParam.ParameterName.Trim("@"c) & "] LIKE " & scParam.ParameterName)
 				Else
-					strNames.Add("[" & scParam.ParameterName.Trim("@"c) & "] = " & scParam.ParameterName)
+					lstParams.Add("[" & scParam.ParameterName.Trim("@"c) & "] = " & scParam.ParameterName)
 				End If
 			Next
 
-			If strNames.Count > 0 Then strSQL &= " WHERE " & Join(strNames.ToArray(), " AND ")
+			If lstParams.Count > 0 Then strSQL &= " WHERE " & Join(lstParams.ToArray(), " AND ")
 
 			Using scConnection As New SqlConnection(g_strConnectionString)
 				scConnection.Open()
@@ -1233,7 +1233,7 @@ Friend NotInheritable Class clsDbJobBoardStatus
 		Dim dsJobBoardStatus As clsDsJobBoardStatus = Nothing
 		Try
 			ValidateOrderBy(strOrderBy)
-			Dim strNames As New List(Of String)
+			Dim lstParams As New List(Of String)
 			Dim strSQL As String = "SELECT [ID], [Name], [RemainHours], [RemainMinutes], [BoardBgHexColor] FROM [JobBoardStatus]"
 
 			For Each scParam As SqlParameter In aspParams
@@ -1241,13 +1241,13 @@ Friend NotInheritable Class clsDbJobBoardStatus
 					Throw New System.ApplicationException("Parameter name missing leading '@'. Parameter: " & scParam.ParameterName)
 				End If
 				If TypeOf scParam.Value Is String Then
-					strNames.Add("[" & scParam.ParameterName.Trim("@"c) & "] LIKE " & scParam.ParameterName)
+					lstParams.Add("[" & scParam.ParameterName.Trim("@"c) & "] LIKE " & scParam.ParameterName)
 				Else
-					strNames.Add("[" & scParam.ParameterName.Trim("@"c) & "] = " & scParam.ParameterName)
+					lstParams.Add("[" & scParam.ParameterName.Trim("@"c) & "] = " & scParam.ParameterName)
 				End If
 			Next
 
-			If strNames.Count > 0 Then strSQL &= " WHERE " & Join(strNames.ToArray(), " AND ")
+			If lstParams.Count > 0 Then strSQL &= " WHERE " & Join(lstParams.ToArray(), " AND ")
 			strSQL &= " ORDER BY " & strOrderBy
 
 			Using scConnection As New SqlConnection(g_strConnectionString)
@@ -1366,17 +1366,17 @@ Friend NotInheritable Class clsDbJobBoardStatus
 		' Same as GetDataSet with parameters, reported under the GetRecord name.
 		Dim dsJobBoardStatus As clsDsJobBoardStatus = Nothing
 		Try
-			Dim strNames As New List(Of String)
+			Dim lstParams As New List(Of String)
 			Dim strSQL As String = "SELECT [ID], [Name], [RemainHours], [RemainMinutes], [BoardBgHexColor] FROM [JobBoardStatus]"
 
 			For Each scParam As SqlParameter In aspParams
 				If Not scParam.ParameterName.StartsWith("@"c) Then
 					Throw New System.ApplicationException("Parameter name missing leading '@'. Parameter: " & scParam.ParameterName)
 				End If
-				strNames.Add("[" & scParam.ParameterName.Trim("@"c) & "] = " & scParam.ParameterName)
+				lstParams.Add("[" & scParam.ParameterName.Trim("@"c) & "] = " & scParam.ParameterName)
 			Next
 
-			If strNames.Count > 0 Then strSQL &= " WHERE " & Join(strNames.ToArray(), " AND ")
+			If lstParams.Count > 0 Then strSQL &= " WHERE " & Join(lstParams.ToArray(), " AND ")
 
 			Using scConnection As New SqlConnection(g_strConnectionString)
 				scConnection.Open()
@@ -1405,7 +1405,7 @@ Friend NotInheritable Class clsDbJobBoardStatus
 		' Same as GetDataSetLike, reported under the GetRecord name.
 		Dim dsJobBoardStatus As clsDsJobBoardStatus = Nothing
 		Try
-			Dim strNames As New List(Of String)
+			Dim lstParams As New List(Of String)
 			Dim strSQL As String = "SELECT [ID], [Name], [RemainHours], [RemainMinutes], [BoardBgHexColor] FROM [JobBoardStatus]"
 
 			For Each scParam As SqlParameter In aspParams
@@ -1413,13 +1413,13 @@ Friend NotInheritable Class clsDbJobBoardStatus
 					Throw New System.ApplicationException("Parameter name missing leading '@'. Parameter: " & scParam.ParameterName)
 				End If
 				If TypeOf scParam.Value Is String Then
-					strNames.Add("[" & scParam.ParameterName.Trim("@"c) & "] LIKE " & scParam.ParameterName)
+					lstParams.Add("[" & scParam.ParameterName.Trim("@"c) & "] LIKE " & scParam.ParameterName)
 				Else
-					strNames.Add("[" & scParam.ParameterName.Trim("@"c) & "] = " & scParam.ParameterName)
+					lstParams.Add("[" & scParam.ParameterName.Trim("@"c) & "] = " & scParam.ParameterName)
 				End If
 			Next
 
-			If strNames.Count > 0 Then strSQL &= " WHERE " & Join(strNames.ToArray(), " AND ")
+			If lstParams.Count > 0 Then strSQL &= " WHERE " & Join(lstParams.ToArray(), " AND ")
 
 			Using scConnection As New SqlConnection(g_strConnectionString)
 				scConnection.Open()
@@ -1474,17 +1474,17 @@ Friend NotInheritable Class clsDbJobBoardStatus
 		' First row matching every parameter, on the caller's open connection.
 		Dim drJobBoardStatus As clsDrJobBoardStatus = Nothing
 		Try
-			Dim strNames As New List(Of String)
+			Dim lstParams As New List(Of String)
 			Dim strSQL As String = "SELECT [ID], [Name], [RemainHours], [RemainMinutes], [BoardBgHexColor] FROM [JobBoardStatus]"
 
 			For Each scParam As SqlParameter In aspParams
 				If Not scParam.ParameterName.StartsWith("@"c) Then
 					Throw New System.ApplicationException("Parameter name missing leading '@'. Parameter: " & scParam.ParameterName)
 				End If
-				strNames.Add("[" & scParam.ParameterName.Trim("@"c) & "] = " & scParam.ParameterName)
+				lstParams.Add("[" & scParam.ParameterName.Trim("@"c) & "] = " & scParam.ParameterName)
 			Next
 
-			If strNames.Count > 0 Then strSQL &= " WHERE " & Join(strNames.ToArray(), " AND ")
+			If lstParams.Count > 0 Then strSQL &= " WHERE " & Join(lstParams.ToArray(), " AND ")
 
 			Using scCommand As New SqlCommand(strSQL, scConnection)
 				scCommand.Parameters.AddRange(aspParams)
@@ -1511,7 +1511,7 @@ Friend NotInheritable Class clsDbJobBoardStatus
 		' First LIKE match on the caller's open connection.
 		Dim drJobBoardStatus As clsDrJobBoardStatus = Nothing
 		Try
-			Dim strNames As New List(Of String)
+			Dim lstParams As New List(Of String)
 			Dim strSQL As String = "SELECT [ID], [Name], [RemainHours], [RemainMinutes], [BoardBgHexColor] FROM [JobBoardStatus]"
 
 			For Each scParam As SqlParameter In aspParams
@@ -1519,13 +1519,13 @@ Friend NotInheritable Class clsDbJobBoardStatus
 					Throw New System.ApplicationException("Parameter name missing leading '@'. Parameter: " & scParam.ParameterName)
 				End If
 				If TypeOf scParam.Value Is String Then
-					strNames.Add("[" & scParam.ParameterName.Trim("@"c) & "] LIKE " & scParam.ParameterName)
+					lstParams.Add("[" & scParam.ParameterName.Trim("@"c) & "] LIKE " & scParam.ParameterName)
 				Else
-					strNames.Add("[" & scParam.ParameterName.Trim("@"c) & "] = " & scParam.ParameterName)
+					lstParams.Add("[" & scParam.ParameterName.Trim("@"c) & "] = " & scParam.ParameterName)
 				End If
 			Next
 
-			If strNames.Count > 0 Then strSQL &= " WHERE " & Join(strNames.ToArray(), " AND ")
+			If lstParams.Count > 0 Then strSQL &= " WHERE " & Join(lstParams.ToArray(), " AND ")
 
 			Using scCommand As New SqlCommand(strSQL, scConnection)
 				scCommand.Parameters.AddRange(aspParams)
@@ -1629,17 +1629,17 @@ Friend NotInheritable Class clsDbJobBoardStatus
 		' Equality filter on the caller's connection.
 		Dim dtJobBoardStatus As clsDtJobBoardStatus = Nothing
 		Try
-			Dim strNames As New List(Of String)
+			Dim lstParams As New List(Of String)
 			Dim strSQL As String = "SELECT [ID], [Name], [RemainHours], [RemainMinutes], [BoardBgHexColor] FROM [JobBoardStatus]"
 
 			For Each scParam As SqlParameter In aspParams
 				If Not scParam.ParameterName.StartsWith("@"c) Then
 					Throw New System.ApplicationException("Parameter name missing leading '@'. Parameter: " & scParam.ParameterName)
 				End If
-				strNames.Add("[" & scParam.ParameterName.Trim("@"c) & "] = " & scParam.ParameterName)
+				lstParams.Add("[" & scParam.ParameterName.Trim("@"c) & "] = " & scParam.ParameterName)
 			Next
 
-			If strNames.Count > 0 Then strSQL &= " WHERE " & Join(strNames.ToArray(), " AND ")
+			If lstParams.Count > 0 Then strSQL &= " WHERE " & Join(lstParams.ToArray(), " AND ")
 
 			Using scCommand As New SqlCommand(strSQL, scConnection)
 				scCommand.Parameters.AddRange(aspParams)
@@ -1665,17 +1665,17 @@ Friend NotInheritable Class clsDbJobBoardStatus
 		Dim dtJobBoardStatus As clsDtJobBoardStatus = Nothing
 		Try
 			ValidateOrderBy(strOrderBy)
-			Dim strNames As New List(Of String)
+			Dim lstParams As New List(Of String)
 			Dim strSQL As String = "SELECT [ID], [Name], [RemainHours], [RemainMinutes], [BoardBgHexColor] FROM [JobBoardStatus]"
 
 			For Each scParam As SqlParameter In aspParams
 				If Not scParam.ParameterName.StartsWith("@"c) Then
 					Throw New System.ApplicationException("Parameter name missing leading '@'. Parameter: " & scParam.ParameterName)
 				End If
-				strNames.Add("[" & scParam.ParameterName.Trim("@"c) & "] = " & scParam.ParameterName)
+				lstParams.Add("[" & scParam.ParameterName.Trim("@"c) & "] = " & scParam.ParameterName)
 			Next
 
-			If strNames.Count > 0 Then strSQL &= " WHERE " & Join(strNames.ToArray(), " AND ")
+			If lstParams.Count > 0 Then strSQL &= " WHERE " & Join(lstParams.ToArray(), " AND ")
 			strSQL &= " ORDER BY " & strOrderBy
 
 			Using scCommand As New SqlCommand(strSQL, scConnection)
@@ -1701,7 +1701,7 @@ Friend NotInheritable Class clsDbJobBoardStatus
 		' LIKE filter on the caller's connection.
 		Dim dtJobBoardStatus As clsDtJobBoardStatus = Nothing
 		Try
-			Dim strNames As New List(Of String)
+			Dim lstParams As New List(Of String)
 			Dim strSQL As String = "SELECT [ID], [Name], [RemainHours], [RemainMinutes], [BoardBgHexColor] FROM [JobBoardStatus]"
 
 			For Each scParam As SqlParameter In aspParams
@@ -1709,13 +1709,13 @@ Friend NotInheritable Class clsDbJobBoardStatus
 					Throw New System.ApplicationException("Parameter name missing leading '@'. Parameter: " & scParam.ParameterName)
 				End If
 				If TypeOf scParam.Value Is String Then
-					strNames.Add("[" & scParam.ParameterName.Trim("@"c) & "] LIKE " & scParam.ParameterName)
+					lstParams.Add("[" & scParam.ParameterName.Trim("@"c) & "] LIKE " & scParam.ParameterName)
 				Else
-					strNames.Add("[" & scParam.ParameterName.Trim("@"c) & "] = " & scParam.ParameterName)
+					lstParams.Add("[" & scParam.ParameterName.Trim("@"c) & "] = " & scParam.ParameterName)
 				End If
 			Next
 
-			If strNames.Count > 0 Then strSQL &= " WHERE " & Join(strNames.ToArray(), " AND ")
+			If lstParams.Count > 0 Then strSQL &= " WHERE " & Join(lstParams.ToArray(), " AND ")
 
 			Using scCommand As New SqlCommand(strSQL, scConnection)
 				scCommand.Parameters.AddRange(aspParams)
@@ -1741,7 +1741,7 @@ Friend NotInheritable Class clsDbJobBoardStatus
 		Dim dtJobBoardStatus As clsDtJobBoardStatus = Nothing
 		Try
 			ValidateOrderBy(strOrderBy)
-			Dim strNames As New List(Of String)
+			Dim lstParams As New List(Of String)
 			Dim strSQL As String = "SELECT [ID], [Name], [RemainHours], [RemainMinutes], [BoardBgHexColor] FROM [JobBoardStatus]"
 
 			For Each scParam As SqlParameter In aspParams
@@ -1749,13 +1749,13 @@ Friend NotInheritable Class clsDbJobBoardStatus
 					Throw New System.ApplicationException("Parameter name missing leading '@'. Parameter: " & scParam.ParameterName)
 				End If
 				If TypeOf scParam.Value Is String Then
-					strNames.Add("[" & scParam.ParameterName.Trim("@"c) & "] LIKE " & scParam.ParameterName)
+					lstParams.Add("[" & scParam.ParameterName.Trim("@"c) & "] LIKE " & scParam.ParameterName)
 				Else
-					strNames.Add("[" & scParam.ParameterName.Trim("@"c) & "] = " & scParam.ParameterName)
+					lstParams.Add("[" & scParam.ParameterName.Trim("@"c) & "] = " & scParam.ParameterName)
 				End If
 			Next
 
-			If strNames.Count > 0 Then strSQL &= " WHERE " & Join(strNames.ToArray(), " AND ")
+			If lstParams.Count > 0 Then strSQL &= " WHERE " & Join(lstParams.ToArray(), " AND ")
 			strSQL &= " ORDER BY " & strOrderBy
 
 			Using scCommand As New SqlCommand(strSQL, scConnection)
@@ -1881,17 +1881,17 @@ Friend NotInheritable Class clsDbJobBoardStatus
 		' Data set with the equality filter on the caller's connection.
 		Dim dsJobBoardStatus As clsDsJobBoardStatus = Nothing
 		Try
-			Dim strNames As New List(Of String)
+			Dim lstParams As New List(Of String)
 			Dim strSQL As String = "SELECT [ID], [Name], [RemainHours], [RemainMinutes], [BoardBgHexColor] FROM [JobBoardStatus]"
 
 			For Each scParam As SqlParameter In aspParams
 				If Not scParam.ParameterName.StartsWith("@"c) Then
 					Throw New System.ApplicationException("Parameter name missing leading '@'. Parameter: " & scParam.ParameterName)
 				End If
-				strNames.Add("[" & scParam.ParameterName.Trim("@"c) & "] = " & scParam.ParameterName)
+				lstParams.Add("[" & scParam.ParameterName.Trim("@"c) & "] = " & scParam.ParameterName)
 			Next
 
-			If strNames.Count > 0 Then strSQL &= " WHERE " & Join(strNames.ToArray(), " AND ")
+			If lstParams.Count > 0 Then strSQL &= " WHERE " & Join(lstParams.ToArray(), " AND ")
 
 			Using scCommand As New SqlCommand(strSQL, scConnection)
 				scCommand.Parameters.AddRange(aspParams)
@@ -1917,17 +1917,17 @@ Friend NotInheritable Class clsDbJobBoardStatus
 		Dim dsJobBoardStatus As clsDsJobBoardStatus = Nothing
 		Try
 			ValidateOrderBy(strOrderBy)
-			Dim strNames As New List(Of String)
+			Dim lstParams As New List(Of String)
 			Dim strSQL As String = "SELECT [ID], [Name], [RemainHours], [RemainMinutes], [BoardBgHexColor] FROM [JobBoardStatus]"
 
 			For Each scParam As SqlParameter In aspParams
 				If Not scParam.ParameterName.StartsWith("@"c) Then
 					Throw New System.ApplicationException("Parameter name missing leading '@'. Parameter: " & scParam.ParameterName)
 				End If
-				strNames.Add("[" & scParam.ParameterName.Trim("@"c) & "] = " & scParam.ParameterName)
+				lstParams.Add("[" & scParam.ParameterName.Trim("@"c) & "] = " & scParam.ParameterName)
 			Next
 
-			If strNames.Count > 0 Then strSQL &= " WHERE " & Join(strNames.ToArray(), " AND ")
+			If lstParams.Count > 0 Then strSQL &= " WHERE " & Join(lstParams.ToArray(), " AND ")
 			strSQL &= " ORDER BY " & strOrderBy
 
 			Using scCommand As New SqlCommand(strSQL, scConnection)
@@ -1953,7 +1953,7 @@ Friend NotInheritable Class clsDbJobBoardStatus
 		' Data set with the LIKE filter on the caller's connection.
 		Dim dsJobBoardStatus As clsDsJobBoardStatus = Nothing
 		Try
-			Dim strNames As New List(Of String)
+			Dim lstParams As New List(Of String)
 			Dim strSQL As String = "SELECT [ID], [Name], [RemainHours], [RemainMinutes], [BoardBgHexColor] FROM [JobBoardStatus]"
 
 			For Each scParam As SqlParameter In aspParams
@@ -1961,13 +1961,13 @@ Friend NotInheritable Class clsDbJobBoardStatus
 					Throw New System.ApplicationException("Parameter name missing leading '@'. Parameter: " & scParam.ParameterName)
 				End If
 				If TypeOf scParam.Value Is String Then
-					strNames.Add("[" & scParam.ParameterName.Trim("@"c) & "] LIKE " & scParam.ParameterName)
+					lstParams.Add("[" & scParam.ParameterName.Trim("@"c) & "] LIKE " & scParam.ParameterName)
 				Else
-					strNames.Add("[" & scParam.ParameterName.Trim("@"c) & "] = " & scParam.ParameterName)
+					lstParams.Add("[" & scParam.ParameterName.Trim("@"c) & "] = " & scParam.ParameterName)
 				End If
 			Next
 
-			If strNames.Count > 0 Then strSQL &= " WHERE " & Join(strNames.ToArray(), " AND ")
+			If lstParams.Count > 0 Then strSQL &= " WHERE " & Join(lstParams.ToArray(), " AND ")
 
 			Using scCommand As New SqlCommand(strSQL, scConnection)
 				scCommand.Parameters.AddRange(aspParams)
@@ -1993,7 +1993,7 @@ Friend NotInheritable Class clsDbJobBoardStatus
 		Dim dsJobBoardStatus As clsDsJobBoardStatus = Nothing
 		Try
 			ValidateOrderBy(strOrderBy)
-			Dim strNames As New List(Of String)
+			Dim lstParams As New List(Of String)
 			Dim strSQL As String = "SELECT [ID], [Name], [RemainHours], [RemainMinutes], [BoardBgHexColor] FROM [JobBoardStatus]"
 
 			For Each scParam As SqlParameter In aspParams
@@ -2001,13 +2001,13 @@ Friend NotInheritable Class clsDbJobBoardStatus
 					Throw New System.ApplicationException("Parameter name missing leading '@'. Parameter: " & scParam.ParameterName)
 				End If
 				If TypeOf scParam.Value Is String Then
-					strNames.Add("[" & scParam.ParameterName.Trim("@"c) & "] LIKE " & scParam.ParameterName)
+					lstParams.Add("[" & scParam.ParameterName.Trim("@"c) & "] LIKE " & scParam.ParameterName)
 				Else
-					strNames.Add("[" & scParam.ParameterName.Trim("@"c) & "] = " & scParam.ParameterName)
+					lstParams.Add("[" & scParam.ParameterName.Trim("@"c) & "] = " & scParam.ParameterName)
 				End If
 			Next
 
-			If strNames.Count > 0 Then strSQL &= " WHERE " & Join(strNames.ToArray(), " AND ")
+			If lstParams.Count > 0 Then strSQL &= " WHERE " & Join(lstParams.ToArray(), " AND ")
 			strSQL &= " ORDER BY " & strOrderBy
 
 			Using scCommand As New SqlCommand(strSQL, scConnection)
@@ -2109,17 +2109,17 @@ Friend NotInheritable Class clsDbJobBoardStatus
 		' GetRecord with the equality filter on the caller's connection.
 		Dim dsJobBoardStatus As clsDsJobBoardStatus = Nothing
 		Try
-			Dim strNames As New List(Of String)
+			Dim lstParams As New List(Of String)
 			Dim strSQL As String = "SELECT [ID], [Name], [RemainHours], [RemainMinutes], [BoardBgHexColor] FROM [JobBoardStatus]"
 
 			For Each scParam As SqlParameter In aspParams
 				If Not scParam.ParameterName.StartsWith("@"c) Then
 					Throw New System.ApplicationException("Parameter name missing leading '@'. Parameter: " & scParam.ParameterName)
 				End If
-				strNames.Add("[" & scParam.ParameterName.Trim("@"c) & "] = " & scParam.ParameterName)
+				lstParams.Add("[" & scParam.ParameterName.Trim("@"c) & "] = " & scParam.ParameterName)
 			Next
 
-			If strNames.Count > 0 Then strSQL &= " WHERE " & Join(strNames.ToArray(), " AND ")
+			If lstParams.Count > 0 Then strSQL &= " WHERE " & Join(lstParams.ToArray(), " AND ")
 
 			Using scCommand As New SqlCommand(strSQL, scConnection)
 				scCommand.Parameters.AddRange(aspParams)
@@ -2144,7 +2144,7 @@ Friend NotInheritable Class clsDbJobBoardStatus
 		' GetRecord with the LIKE filter on the caller's connection.
 		Dim dsJobBoardStatus As clsDsJobBoardStatus = Nothing
 		Try
-			Dim strNames As New List(Of String)
+			Dim lstParams As New List(Of String)
 			Dim strSQL As String = "SELECT [ID], [Name], [RemainHours], [RemainMinutes], [BoardBgHexColor] FROM [JobBoardStatus]"
 
 			For Each scParam As SqlParameter In aspParams
@@ -2152,13 +2152,13 @@ Friend NotInheritable Class clsDbJobBoardStatus
 					Throw New System.ApplicationException("Parameter name missing leading '@'. Parameter: " & scParam.ParameterName)
 				End If
 				If TypeOf scParam.Value Is String Then
-					strNames.Add("[" & scParam.ParameterName.Trim("@"c) & "] LIKE " & scParam.ParameterName)
+					lstParams.Add("[" & scParam.ParameterName.Trim("@"c) & "] LIKE " & scParam.ParameterName)
 				Else
-					strNames.Add("[" & scParam.ParameterName.Trim("@"c) & "] = " & scParam.ParameterName)
+					lstParams.Add("[" & scParam.ParameterName.Trim("@"c) & "] = " & scParam.ParameterName)
 				End If
 			Next
 
-			If strNames.Count > 0 Then strSQL &= " WHERE " & Join(strNames.ToArray(), " AND ")
+			If lstParams.Count > 0 Then strSQL &= " WHERE " & Join(lstParams.ToArray(), " AND ")
 
 			Using scCommand As New SqlCommand(strSQL, scConnection)
 				scCommand.Parameters.AddRange(aspParams)
@@ -2212,17 +2212,17 @@ Friend NotInheritable Class clsDbJobBoardStatus
 		' Equality filter inside the caller's transaction.
 		Dim drJobBoardStatus As clsDrJobBoardStatus = Nothing
 		Try
-			Dim strNames As New List(Of String)
+			Dim lstParams As New List(Of String)
 			Dim strSQL As String = "SELECT [ID], [Name], [RemainHours], [RemainMinutes], [BoardBgHexColor] FROM [JobBoardStatus]"
 
 			For Each scParam As SqlParameter In aspParams
 				If Not scParam.ParameterName.StartsWith("@"c) Then
 					Throw New System.ApplicationException("Parameter name missing leading '@'. Parameter: " & scParam.ParameterName)
 				End If
-				strNames.Add("[" & scParam.ParameterName.Trim("@"c) & "] = " & scParam.ParameterName)
+				lstParams.Add("[" & scParam.ParameterName.Trim("@"c) & "] = " & scParam.ParameterName)
 			Next
 
-			If strNames.Count > 0 Then strSQL &= " WHERE " & Join(strNames.ToArray(), " AND ")
+			If lstParams.Count > 0 Then strSQL &= " WHERE " & Join(lstParams.ToArray(), " AND ")
 
 			Using scCommand As New SqlCommand(strSQL, scConnection, stTransaction)
 				scCommand.Parameters.AddRange(aspParams)
@@ -2249,7 +2249,7 @@ Friend NotInheritable Class clsDbJobBoardStatus
 		' LIKE filter inside the caller's transaction.
 		Dim drJobBoardStatus As clsDrJobBoardStatus = Nothing
 		Try
-			Dim strNames As New List(Of String)
+			Dim lstParams As New List(Of String)
 			Dim strSQL As String = "SELECT [ID], [Name], [RemainHours], [RemainMinutes], [BoardBgHexColor] FROM [JobBoardStatus]"
 
 			For Each scParam As SqlParameter In aspParams
@@ -2257,13 +2257,13 @@ Friend NotInheritable Class clsDbJobBoardStatus
 					Throw New System.ApplicationException("Parameter name missing leading '@'. Parameter: " & scParam.ParameterName)
 				End If
 				If TypeOf scParam.Value Is String Then
-					strNames.Add("[" & scParam.ParameterName.Trim("@"c) & "] LIKE " & scParam.ParameterName)
+					lstParams.Add("[" & scParam.ParameterName.Trim("@"c) & "] LIKE " & scParam.ParameterName)
 				Else
-					strNames.Add("[" & scParam.ParameterName.Trim("@"c) & "] = " & scParam.ParameterName)
+					lstParams.Add("[" & scParam.ParameterName.Trim("@"c) & "] = " & scParam.ParameterName)
 				End If
 			Next
 
-			If strNames.Count > 0 Then strSQL &= " WHERE " & Join(strNames.ToArray(), " AND ")
+			If lstParams.Count > 0 Then strSQL &= " WHERE " & Join(lstParams.ToArray(), " AND ")
 
 			Using scCommand As New SqlCommand(strSQL, scConnection, stTransaction)
 				scCommand.Parameters.AddRange(aspParams)
@@ -2367,17 +2367,17 @@ Friend NotInheritable Class clsDbJobBoardStatus
 		' Equality filter inside the caller's transaction.
 		Dim dtJobBoardStatus As clsDtJobBoardStatus = Nothing
 		Try
-			Dim strNames As New List(Of String)
+			Dim lstParams As New List(Of String)
 			Dim strSQL As String = "SELECT [ID], [Name], [RemainHours], [RemainMinutes], [BoardBgHexColor] FROM [JobBoardStatus]"
 
 			For Each scParam As SqlParameter In aspParams
 				If Not scParam.ParameterName.StartsWith("@"c) Then
 					Throw New System.ApplicationException("Parameter name missing leading '@'. Parameter: " & scParam.ParameterName)
 				End If
-				strNames.Add("[" & scParam.ParameterName.Trim("@"c) & "] = " & scParam.ParameterName)
+				lstParams.Add("[" & scParam.ParameterName.Trim("@"c) & "] = " & scParam.ParameterName)
 			Next
 
-			If strNames.Count > 0 Then strSQL &= " WHERE " & Join(strNames.ToArray(), " AND ")
+			If lstParams.Count > 0 Then strSQL &= " WHERE " & Join(lstParams.ToArray(), " AND ")
 
 			Using scCommand As New SqlCommand(strSQL, scConnection, stTransaction)
 				scCommand.Parameters.AddRange(aspParams)
@@ -2403,17 +2403,17 @@ Friend NotInheritable Class clsDbJobBoardStatus
 		Dim dtJobBoardStatus As clsDtJobBoardStatus = Nothing
 		Try
 			ValidateOrderBy(strOrderBy)
-			Dim strNames As New List(Of String)
+			Dim lstParams As New List(Of String)
 			Dim strSQL As String = "SELECT [ID], [Name], [RemainHours], [RemainMinutes], [BoardBgHexColor] FROM [JobBoardStatus]"
 
 			For Each scParam As SqlParameter In aspParams
 				If Not scParam.ParameterName.StartsWith("@"c) Then
 					Throw New System.ApplicationException("Parameter name missing leading '@'. Parameter: " & scParam.ParameterName)
 				End If
-				strNames.Add("[" & scParam.ParameterName.Trim("@"c) & "] = " & scParam.ParameterName)
+				lstParams.Add("[" & scParam.ParameterName.Trim("@"c) & "] = " & scParam.ParameterName)
 			Next
 
-			If strNames.Count > 0 Then strSQL &= " WHERE " & Join(strNames.ToArray(), " AND ")
+			If lstParams.Count > 0 Then strSQL &= " WHERE " & Join(lstParams.ToArray(), " AND ")
 			strSQL &= " ORDER BY " & strOrderBy
 
 			Using scCommand As New SqlCommand(strSQL, scConnection, stTransaction)
@@ -2439,7 +2439,7 @@ Friend NotInheritable Class clsDbJobBoardStatus
 		' LIKE filter inside the caller's transaction.
 		Dim dtJobBoardStatus As clsDtJobBoardStatus = Nothing
 		Try
-			Dim strNames As New List(Of String)
+			Dim lstParams As New List(Of String)
 			Dim strSQL As String = "SELECT [ID], [Name], [RemainHours], [RemainMinutes], [BoardBgHexColor] FROM [JobBoardStatus]"
 
 			For Each scParam As SqlParameter In aspParams
@@ -2447,13 +2447,13 @@ Friend NotInheritable Class clsDbJobBoardStatus
 					Throw New System.ApplicationException("Parameter name missing leading '@'. Parameter: " & scParam.ParameterName)
 				End If
 				If TypeOf scParam.Value Is String Then
-					strNames.Add("[" & scParam.ParameterName.Trim("@"c) & "] LIKE " & scParam.ParameterName)
+					lstParams.Add("[" & scParam.ParameterName.Trim("@"c) & "] LIKE " & scParam.ParameterName)
 				Else
-					strNames.Add("[" & scParam.ParameterName.Trim("@"c) & "] = " & scParam.ParameterName)
+					lstParams.Add("[" & scParam.ParameterName.Trim("@"c) & "] = " & scParam.ParameterName)
 				End If
 			Next
 
-			If strNames.Count > 0 Then strSQL &= " WHERE " & Join(strNames.ToArray(), " AND ")
+			If lstParams.Count > 0 Then strSQL &= " WHERE " & Join(lstParams.ToArray(), " AND ")
 
 			Using scCommand As New SqlCommand(strSQL, scConnection, stTransaction)
 				scCommand.Parameters.AddRange(aspParams)
@@ -2479,7 +2479,7 @@ Friend NotInheritable Class clsDbJobBoardStatus
 		Dim dtJobBoardStatus As clsDtJobBoardStatus = Nothing
 		Try
 			ValidateOrderBy(strOrderBy)
-			Dim strNames As New List(Of String)
+			Dim lstParams As New List(Of String)
 			Dim strSQL As String = "SELECT [ID], [Name], [RemainHours], [RemainMinutes], [BoardBgHexColor] FROM [JobBoardStatus]"
 
 			For Each scParam As SqlParameter In aspParams
@@ -2487,13 +2487,13 @@ Friend NotInheritable Class clsDbJobBoardStatus
 					Throw New System.ApplicationException("Parameter name missing leading '@'. Parameter: " & scParam.ParameterName)
 				End If
 				If TypeOf scParam.Value Is String Then
-					strNames.Add("[" & scParam.ParameterName.Trim("@"c) & "] LIKE " & scParam.ParameterName)
+					lstParams.Add("[" & scParam.ParameterName.Trim("@"c) & "] LIKE " & scParam.ParameterName)
 				Else
-					strNames.Add("[" & scParam.ParameterName.Trim("@"c) & "] = " & scParam.ParameterName)
+					lstParams.Add("[" & scParam.ParameterName.Trim("@"c) & "] = " & scParam.ParameterName)
 				End If
 			Next
 
-			If strNames.Count > 0 Then strSQL &= " WHERE " & Join(strNames.ToArray(), " AND ")
+			If lstParams.Count > 0 Then strSQL &= " WHERE " & Join(lstParams.ToArray(), " AND ")
 			strSQL &= " ORDER BY " & strOrderBy
 
 			Using scCommand As New SqlCommand(strSQL, scConnection, stTransaction)
@@ -2619,17 +2619,17 @@ Friend NotInheritable Class clsDbJobBoardStatus
 		' Data set with the equality filter inside the caller's transaction.
 		Dim dsJobBoardStatus As clsDsJobBoardStatus = Nothing
 		Try
-			Dim strNames As New List(Of String)
+			Dim lstParams As New List(Of String)
 			Dim strSQL As String = "SELECT [ID], [Name], [RemainHours], [RemainMinutes], [BoardBgHexColor] FROM [JobBoardStatus]"
 
 			For Each scParam As SqlParameter In aspParams
 				If Not scParam.ParameterName.StartsWith("@"c) Then
 					Throw New System.ApplicationException("Parameter name missing leading '@'. Parameter: " & scParam.ParameterName)
 				End If
-				strNames.Add("[" & scParam.ParameterName.Trim("@"c) & "] = " & scParam.ParameterName)
+				lstParams.Add("[" & scParam.ParameterName.Trim("@"c) & "] = " & scParam.ParameterName)
 			Next
 
-			If strNames.Count > 0 Then strSQL &= " WHERE " & Join(strNames.ToArray(), " AND ")
+			If lstParams.Count > 0 Then strSQL &= " WHERE " & Join(lstParams.ToArray(), " AND ")
 
 			Using scCommand As New SqlCommand(strSQL, scConnection, stTransaction)
 				scCommand.Parameters.AddRange(aspParams)
@@ -2655,17 +2655,17 @@ Friend NotInheritable Class clsDbJobBoardStatus
 		Dim dsJobBoardStatus As clsDsJobBoardStatus = Nothing
 		Try
 			ValidateOrderBy(strOrderBy)
-			Dim strNames As New List(Of String)
+			Dim lstParams As New List(Of String)
 			Dim strSQL As String = "SELECT [ID], [Name], [RemainHours], [RemainMinutes], [BoardBgHexColor] FROM [JobBoardStatus]"
 
 			For Each scParam As SqlParameter In aspParams
 				If Not scParam.ParameterName.StartsWith("@"c) Then
 					Throw New System.ApplicationException("Parameter name missing leading '@'. Parameter: " & scParam.ParameterName)
 				End If
-				strNames.Add("[" & scParam.ParameterName.Trim("@"c) & "] = " & scParam.ParameterName)
+				lstParams.Add("[" & scParam.ParameterName.Trim("@"c) & "] = " & scParam.ParameterName)
 			Next
 
-			If strNames.Count > 0 Then strSQL &= " WHERE " & Join(strNames.ToArray(), " AND ")
+			If lstParams.Count > 0 Then strSQL &= " WHERE " & Join(lstParams.ToArray(), " AND ")
 			strSQL &= " ORDER BY " & strOrderBy
 
 			Using scCommand As New SqlCommand(strSQL, scConnection, stTransaction)
@@ -2691,7 +2691,7 @@ Friend NotInheritable Class clsDbJobBoardStatus
 		' Data set with the LIKE filter inside the caller's transaction.
 		Dim dsJobBoardStatus As clsDsJobBoardStatus = Nothing
 		Try
-			Dim strNames As New List(Of String)
+			Dim lstParams As New List(Of String)
 			Dim strSQL As String = "SELECT [ID], [Name], [RemainHours], [RemainMinutes], [BoardBgHexColor] FROM [JobBoardStatus]"
 
 			For Each scParam As SqlParameter In aspParams
@@ -2699,13 +2699,13 @@ Friend NotInheritable Class clsDbJobBoardStatus
 					Throw New System.ApplicationException("Parameter name missing leading '@'. Parameter: " & scParam.ParameterName)
 				End If
 				If TypeOf scParam.Value Is String Then
-					strNames.Add("[" & scParam.ParameterName.Trim("@"c) & "] LIKE " & scParam.ParameterName)
+					lstParams.Add("[" & scParam.ParameterName.Trim("@"c) & "] LIKE " & scParam.ParameterName)
 				Else
-					strNames.Add("[" & scParam.ParameterName.Trim("@"c) & "] = " & scParam.ParameterName)
+					lstParams.Add("[" & scParam.ParameterName.Trim("@"c) & "] = " & scParam.ParameterName)
 				End If
 			Next
 
-			If strNames.Count > 0 Then strSQL &= " WHERE " & Join(strNames.ToArray(), " AND ")
+			If lstParams.Count > 0 Then strSQL &= " WHERE " & Join(lstParams.ToArray(), " AND ")
 
 			Using scCommand As New SqlCommand(strSQL, scConnection, stTransaction)
 				scCommand.Parameters.AddRange(aspParams)
@@ -2731,7 +2731,7 @@ Friend NotInheritable Class clsDbJobBoardStatus
 		Dim dsJobBoardStatus As clsDsJobBoardStatus = Nothing
 		Try
 			ValidateOrderBy(strOrderBy)
-			Dim strNames As New List(Of String)
+			Dim lstParams As New List(Of String)
 			Dim strSQL As String = "SELECT [ID], [Name], [RemainHours], [RemainMinutes], [BoardBgHexColor] FROM [JobBoardStatus]"
 
 			For Each scParam As SqlParameter In aspParams
@@ -2739,13 +2739,13 @@ Friend NotInheritable Class clsDbJobBoardStatus
 					Throw New System.ApplicationException("Parameter name missing leading '@'. Parameter: " & scParam.ParameterName)
 				End If
 				If TypeOf scParam.Value Is String Then
-					strNames.Add("[" & scParam.ParameterName.Trim("@"c) & "] LIKE " & scParam.ParameterName)
+					lstParams.Add("[" & scParam.ParameterName.Trim("@"c) & "] LIKE " & scParam.ParameterName)
 				Else
-					strNames.Add("[" & scParam.ParameterName.Trim("@"c) & "] = " & scParam.ParameterName)
+					lstParams.Add("[" & scParam.ParameterName.Trim("@"c) & "] = " & scParam.ParameterName)
 				End If
 			Next
 
-			If strNames.Count > 0 Then strSQL &= " WHERE " & Join(strNames.ToArray(), " AND ")
+			If lstParams.Count > 0 Then strSQL &= " WHERE " & Join(lstParams.ToArray(), " AND ")
 			strSQL &= " ORDER BY " & strOrderBy
 
 			Using scCommand As New SqlCommand(strSQL, scConnection, stTransaction)
@@ -2821,17 +2821,17 @@ Friend NotInheritable Class clsDbJobBoardStatus
 		' GetRecord with the equality filter inside the caller's transaction.
 		Dim dsJobBoardStatus As clsDsJobBoardStatus = Nothing
 		Try
-			Dim strNames As New List(Of String)
+			Dim lstParams As New List(Of String)
 			Dim strSQL As String = "SELECT [ID], [Name], [RemainHours], [RemainMinutes], [BoardBgHexColor] FROM [JobBoardStatus]"
 
 			For Each scParam As SqlParameter In aspParams
 				If Not scParam.ParameterName.StartsWith("@"c) Then
 					Throw New System.ApplicationException("Parameter name missing leading '@'. Parameter: " & scParam.ParameterName)
 				End If
-				strNames.Add("[" & scParam.ParameterName.Trim("@"c) & "] = " & scParam.ParameterName)
+				lstParams.Add("[" & scParam.ParameterName.Trim("@"c) & "] = " & scParam.ParameterName)
 			Next
 
-			If strNames.Count > 0 Then strSQL &= " WHERE " & Join(strNames.ToArray(), " AND ")
+			If lstParams.Count > 0 Then strSQL &= " WHERE " & Join(lstParams.ToArray(), " AND ")
 
 			Using scCommand As New SqlCommand(strSQL, scConnection, stTransaction)
 				scCommand.Parameters.AddRange(aspParams)
@@ -2856,7 +2856,7 @@ Friend NotInheritable Class clsDbJobBoardStatus
 		' GetRecord with the LIKE filter inside the caller's transaction.
 		Dim dsJobBoardStatus As clsDsJobBoardStatus = Nothing
 		Try
-			Dim strNames As New List(Of String)
+			Dim lstParams As New List(Of String)
 			Dim strSQL As String = "SELECT [ID], [Name], [RemainHours], [RemainMinutes], [BoardBgHexColor] FROM [JobBoardStatus]"
 
 			For Each scParam As SqlParameter In aspParams
@@ -2864,13 +2864,13 @@ Friend NotInheritable Class clsDbJobBoardStatus
 					Throw New System.ApplicationException("Parameter name missing leading '@'. Parameter: " & scParam.ParameterName)
 				End If
 				If TypeOf scParam.Value Is String Then
-					strNames.Add("[" & scParam.ParameterName.Trim("@"c) & "] LIKE " & scParam.ParameterName)
+					lstParams.Add("[" & scParam.ParameterName.Trim("@"c) & "] LIKE " & scParam.ParameterName)
 				Else
-					strNames.Add("[" & scParam.ParameterName.Trim("@"c) & "] = " & scParam.ParameterName)
+					lstParams.Add("[" & scParam.ParameterName.Trim("@"c) & "] = " & scParam.ParameterName)
 				End If
 			Next
 
-			If strNames.Count > 0 Then strSQL &= " WHERE " & Join(strNames.ToArray(), " AND ")
+			If lstParams.Count > 0 Then strSQL &= " WHERE " & Join(lstParams.ToArray(), " AND ")
 
 			Using scCommand As New SqlCommand(strSQL, scConnection, stTransaction)
 				scCommand.Parameters.AddRange(aspParams)

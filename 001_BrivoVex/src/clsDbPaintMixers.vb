@@ -322,7 +322,7 @@ Friend NotInheritable Class clsDbPaintMixers
 
    Friend Shared Sub Update(ByVal guidID As System.Guid, ByVal ParamArray aspParams() As SqlClient.SqlParameter)
       Try
-         Dim strListOfFields As New List(Of String)
+         Dim lstParams As New List(Of String)
          ' At least one parameter is needed. An empty array leaves "SET  WHERE" in the statement,
          ' which the server rejects.
          For Each spParam As SqlClient.SqlParameter In aspParams
@@ -333,11 +333,11 @@ Friend NotInheritable Class clsDbPaintMixers
             Else
                ' TrimStart removes only leading '@' characters. For example, "@FirstName" becomes
                ' "[FirstName] = @FirstName".
-               strListOfFields.Add("[" & spParam.ParameterName.TrimStart("@"c) & "] = " & spParam.ParameterName)
+               lstParams.Add("[" & spParam.ParameterName.TrimStart("@"c) & "] = " & spParam.ParameterName)
             End If
          Next spParam
 
-         Dim strSQL As String = "UPDATE [PaintMixers] SET " & String.Join(", ", strListOfFields.ToArray) & " WHERE [ID] = @ID"
+         Dim strSQL As String = "UPDATE [PaintMixers] SET " & String.Join(", ", lstParams.ToArray) & " WHERE [ID] = @ID"
 
          Using scConnection As SqlClient.SqlConnection = New SqlClient.SqlConnection(g_strConnectionString)
             scConnection.Open()
@@ -407,16 +407,16 @@ Friend NotInheritable Class clsDbPaintMixers
    ''' </summary>
    Friend Shared Sub Update(ByVal scConnection As SqlClient.SqlConnection, ByVal guidID As System.Guid, ByVal ParamArray aspParams() As SqlClient.SqlParameter)
       Try
-         Dim strListOfFields As New List(Of String)
+         Dim lstParams As New List(Of String)
          For Each spParam As SqlClient.SqlParameter In aspParams
             If Not spParam.ParameterName.StartsWith("@") Then
                Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & spParam.ParameterName)
             Else
-               strListOfFields.Add("[" & spParam.ParameterName.TrimStart("@"c) & "] = " & spParam.ParameterName)
+               lstParams.Add("[" & spParam.ParameterName.TrimStart("@"c) & "] = " & spParam.ParameterName)
             End If
          Next spParam
 
-         Dim strSQL As String = "UPDATE [PaintMixers] SET " & String.Join(", ", strListOfFields.ToArray) & " WHERE [ID] = @ID"
+         Dim strSQL As String = "UPDATE [PaintMixers] SET " & String.Join(", ", lstParams.ToArray) & " WHERE [ID] = @ID"
 
          Using scCommand As SqlClient.SqlCommand = New SqlClient.SqlCommand(strSQL, scConnection)
             scCommand.Parameters.Add("@ID", SqlDbType.UniqueIdentifier).Value = guidID
@@ -469,16 +469,16 @@ Friend NotInheritable Class clsDbPaintMixers
 
    Friend Shared Sub Update(ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction, ByVal guidID As System.Guid, ByVal ParamArray aspParams() As SqlClient.SqlParameter)
       Try
-         Dim strListOfFields As New List(Of String)
+         Dim lstParams As New List(Of String)
          For Each spParam As SqlClient.SqlParameter In aspParams
             If Not spParam.ParameterName.StartsWith("@") Then
                Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & spParam.ParameterName)
             Else
-               strListOfFields.Add("[" & spParam.ParameterName.TrimStart("@"c) & "] = " & spParam.ParameterName)
+               lstParams.Add("[" & spParam.ParameterName.TrimStart("@"c) & "] = " & spParam.ParameterName)
             End If
          Next spParam
 
-         Dim strSQL As String = "UPDATE [PaintMixers] SET " & String.Join(", ", strListOfFields.ToArray) & " WHERE [ID] = @ID"
+         Dim strSQL As String = "UPDATE [PaintMixers] SET " & String.Join(", ", lstParams.ToArray) & " WHERE [ID] = @ID"
 
          Using scCommand As SqlClient.SqlCommand = New SqlClient.SqlCommand(strSQL, scConnection, stTransaction)
             scCommand.Parameters.Add("@ID", SqlDbType.UniqueIdentifier).Value = guidID
@@ -535,7 +535,7 @@ Friend NotInheritable Class clsDbPaintMixers
       Dim drPaintMixers As clsDrPaintMixers = Nothing
       Try
          Dim strSQL As String
-         Dim strListOfFields As New List(Of String)
+         Dim lstParams As New List(Of String)
 
          strSQL = "SELECT [ID], [FirstName], [LastName], [IsActive] FROM [PaintMixers]"
          ' A parameter with value DBNull.Value produces "[Column] = @Name", which is never true
@@ -548,13 +548,13 @@ Friend NotInheritable Class clsDbPaintMixers
                ' Trim removes '@' from both ends of the name. The result must be an existing
                ' column, or the server reports an invalid column name, which arrives wrapped
                ' below.
-               strListOfFields.Add("[" & spParam.ParameterName.Trim("@"c) & "] = " & spParam.ParameterName)
+               lstParams.Add("[" & spParam.ParameterName.Trim("@"c) & "] = " & spParam.ParameterName)
             End If
          Next spParam
          ' Conditions are joined with AND. For example, @FirstName and @IsActive give "... WHERE
          ' [FirstName] = @FirstName AND [IsActive] = @IsActive". With no parameters there is no
          ' WHERE clause and every row is read.
-         If strListOfFields.Count > 0 Then strSQL &= " WHERE " & Join(strListOfFields.ToArray, " AND ")
+         If lstParams.Count > 0 Then strSQL &= " WHERE " & Join(lstParams.ToArray, " AND ")
 
          Using scConnection As SqlClient.SqlConnection = New SqlClient.SqlConnection(g_strConnectionString)
             scConnection.Open()
@@ -593,7 +593,7 @@ Friend NotInheritable Class clsDbPaintMixers
       Dim drPaintMixers As clsDrPaintMixers = Nothing
       Try
          Dim strSQL As String
-         Dim strListOfFields As New List(Of String)
+         Dim lstParams As New List(Of String)
 
          strSQL = "SELECT [ID], [FirstName], [LastName], [IsActive] FROM [PaintMixers]"
          For Each spParam As SqlClient.SqlParameter In aspParams
@@ -603,13 +603,13 @@ Friend NotInheritable Class clsDbPaintMixers
                ' Only a value that is a String at this point gets LIKE. Guid, Boolean and DBNull
                ' values are compared with '='.
                If TypeOf spParam.Value Is String Then
-                  strListOfFields.Add("[" & spParam.ParameterName.Trim("@"c) & "] LIKE " & spParam.ParameterName)
+                  lstParams.Add("[" & spParam.ParameterName.Trim("@"c) & "] LIKE " & spParam.ParameterName)
                Else
-                  strListOfFields.Add("[" & spParam.ParameterName.Trim("@"c) & "] = " & spParam.ParameterName)
+                  lstParams.Add("[" & spParam.ParameterName.Trim("@"c) & "] = " & spParam.ParameterName)
                End If
             End If
          Next spParam
-         If strListOfFields.Count > 0 Then strSQL &= " WHERE " & Join(strListOfFields.ToArray, " AND ")
+         If lstParams.Count > 0 Then strSQL &= " WHERE " & Join(lstParams.ToArray, " AND ")
 
          Using scConnection As SqlClient.SqlConnection = New SqlClient.SqlConnection(g_strConnectionString)
             scConnection.Open()
@@ -742,17 +742,17 @@ Friend NotInheritable Class clsDbPaintMixers
       Dim dtPaintMixers As clsDtPaintMixers
       Try
          Dim strSQL As String
-         Dim strListOfFields As New List(Of String)
+         Dim lstParams As New List(Of String)
 
          strSQL = "SELECT [ID], [FirstName], [LastName], [IsActive] FROM [PaintMixers]"
          For Each spParam As SqlClient.SqlParameter In aspParams
             If Not spParam.ParameterName.StartsWith("@") Then
                Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & spParam.ParameterName)
             Else
-               strListOfFields.Add("[" & spParam.ParameterName.Trim("@"c) & "] = " & spParam.ParameterName)
+               lstParams.Add("[" & spParam.ParameterName.Trim("@"c) & "] = " & spParam.ParameterName)
             End If
          Next spParam
-         If strListOfFields.Count > 0 Then strSQL &= " WHERE " & Join(strListOfFields.ToArray, " AND ")
+         If lstParams.Count > 0 Then strSQL &= " WHERE " & Join(lstParams.ToArray, " AND ")
 
          Using scConnection As SqlClient.SqlConnection = New SqlClient.SqlConnection(g_strConnectionString)
             scConnection.Open()
@@ -784,17 +784,17 @@ Friend NotInheritable Class clsDbPaintMixers
       Dim dtPaintMixers As clsDtPaintMixers
       Try
          Dim strSQL As String
-         Dim strListOfFields As New List(Of String)
+         Dim lstParams As New List(Of String)
 
          strSQL = "SELECT [ID], [FirstName], [LastName], [IsActive] FROM [PaintMixers]"
          For Each spParam As SqlClient.SqlParameter In aspParams
             If Not spParam.ParameterName.StartsWith("@") Then
                Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & spParam.ParameterName)
             Else
-               strListOfFields.Add("[" & spParam.ParameterName.Trim("@"c) & "] = " & spParam.ParameterName)
+               lstParams.Add("[" & spParam.ParameterName.Trim("@"c) & "] = " & spParam.ParameterName)
             End If
          Next spParam
-         If strListOfFields.Count > 0 Then strSQL &= " WHERE " & Join(strListOfFields.ToArray, " AND ")
+         If lstParams.Count > 0 Then strSQL &= " WHERE " & Join(lstParams.ToArray, " AND ")
          ' ORDER BY is appended after the WHERE clause because SQL Server requires it at the end
          ' of the SELECT.
          strSQL &= " ORDER BY " & SafeOrderBy(strOrderBy)
@@ -829,7 +829,7 @@ Friend NotInheritable Class clsDbPaintMixers
       Dim dtPaintMixers As clsDtPaintMixers
       Try
          Dim strSQL As String
-         Dim strListOfFields As New List(Of String)
+         Dim lstParams As New List(Of String)
 
          strSQL = "SELECT [ID], [FirstName], [LastName], [IsActive] FROM [PaintMixers]"
          For Each spParam As SqlClient.SqlParameter In aspParams
@@ -837,13 +837,13 @@ Friend NotInheritable Class clsDbPaintMixers
                Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & spParam.ParameterName)
             Else
                If TypeOf spParam.Value Is String Then
-                  strListOfFields.Add("[" & spParam.ParameterName.Trim("@"c) & "] LIKE " & spParam.ParameterName)
+                  lstParams.Add("[" & spParam.ParameterName.Trim("@"c) & "] LIKE " & spParam.ParameterName)
                Else
-                  strListOfFields.Add("[" & spParam.ParameterName.Trim("@"c) & "] = " & spParam.ParameterName)
+                  lstParams.Add("[" & spParam.ParameterName.Trim("@"c) & "] = " & spParam.ParameterName)
                End If
             End If
          Next spParam
-         If strListOfFields.Count > 0 Then strSQL &= " WHERE " & Join(strListOfFields.ToArray, " AND ")
+         If lstParams.Count > 0 Then strSQL &= " WHERE " & Join(lstParams.ToArray, " AND ")
 
          Using scConnection As SqlClient.SqlConnection = New SqlClient.SqlConnection(g_strConnectionString)
             scConnection.Open()
@@ -875,7 +875,7 @@ Friend NotInheritable Class clsDbPaintMixers
       Dim dtPaintMixers As clsDtPaintMixers
       Try
          Dim strSQL As String
-         Dim strListOfFields As New List(Of String)
+         Dim lstParams As New List(Of String)
 
          strSQL = "SELECT [ID], [FirstName], [LastName], [IsActive] FROM [PaintMixers]"
          For Each spParam As SqlClient.SqlParameter In aspParams
@@ -883,13 +883,13 @@ Friend NotInheritable Class clsDbPaintMixers
                Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & spParam.ParameterName)
             Else
                If TypeOf spParam.Value Is String Then
-                  strListOfFields.Add("[" & spParam.ParameterName.Trim("@"c) & "] LIKE " & spParam.ParameterName)
+                  lstParams.Add("[" & spParam.ParameterName.Trim("@"c) & "] LIKE " & spParam.ParameterName)
                Else
-                  strListOfFields.Add("[" & spParam.ParameterName.Trim("@"c) & "] = " & spParam.ParameterName)
+                  lstParams.Add("[" & spParam.ParameterName.Trim("@"c) & "] = " & spParam.ParameterName)
                End If
             End If
          Next spParam
-         If strListOfFields.Count > 0 Then strSQL &= " WHERE " & Join(strListOfFields.ToArray, " AND ")
+         If lstParams.Count > 0 Then strSQL &= " WHERE " & Join(lstParams.ToArray, " AND ")
          strSQL &= " ORDER BY " & SafeOrderBy(strOrderBy)
 
          Using scConnection As SqlClient.SqlConnection = New SqlClient.SqlConnection(g_strConnectionString)
@@ -1045,17 +1045,17 @@ Friend NotInheritable Class clsDbPaintMixers
       Dim dsPaintMixers As clsDsPaintMixers
       Try
          Dim strSQL As String
-         Dim strListOfFields As New List(Of String)
+         Dim lstParams As New List(Of String)
 
          strSQL = "SELECT [ID], [FirstName], [LastName], [IsActive] FROM [PaintMixers]"
          For Each spParam As SqlClient.SqlParameter In aspParams
             If Not spParam.ParameterName.StartsWith("@") Then
                Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & spParam.ParameterName)
             Else
-               strListOfFields.Add("[" & spParam.ParameterName.Trim("@"c) & "] = " & spParam.ParameterName)
+               lstParams.Add("[" & spParam.ParameterName.Trim("@"c) & "] = " & spParam.ParameterName)
             End If
          Next spParam
-         If strListOfFields.Count > 0 Then strSQL &= " WHERE " & Join(strListOfFields.ToArray, " AND ")
+         If lstParams.Count > 0 Then strSQL &= " WHERE " & Join(lstParams.ToArray, " AND ")
 
          Using scConnection As SqlClient.SqlConnection = New SqlClient.SqlConnection(g_strConnectionString)
             scConnection.Open()
@@ -1087,17 +1087,17 @@ Friend NotInheritable Class clsDbPaintMixers
       Dim dsPaintMixers As clsDsPaintMixers
       Try
          Dim strSQL As String
-         Dim strListOfFields As New List(Of String)
+         Dim lstParams As New List(Of String)
 
          strSQL = "SELECT [ID], [FirstName], [LastName], [IsActive] FROM [PaintMixers]"
          For Each spParam As SqlClient.SqlParameter In aspParams
             If Not spParam.ParameterName.StartsWith("@") Then
                Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & spParam.ParameterName)
             Else
-               strListOfFields.Add("[" & spParam.ParameterName.Trim("@"c) & "] = " & spParam.ParameterName)
+               lstParams.Add("[" & spParam.ParameterName.Trim("@"c) & "] = " & spParam.ParameterName)
             End If
          Next spParam
-         If strListOfFields.Count > 0 Then strSQL &= " WHERE " & Join(strListOfFields.ToArray, " AND ")
+         If lstParams.Count > 0 Then strSQL &= " WHERE " & Join(lstParams.ToArray, " AND ")
          strSQL &= " ORDER BY " & SafeOrderBy(strOrderBy)
 
          Using scConnection As SqlClient.SqlConnection = New SqlClient.SqlConnection(g_strConnectionString)
@@ -1130,7 +1130,7 @@ Friend NotInheritable Class clsDbPaintMixers
       Dim dsPaintMixers As clsDsPaintMixers
       Try
          Dim strSQL As String
-         Dim strListOfFields As New List(Of String)
+         Dim lstParams As New List(Of String)
 
          strSQL = "SELECT [ID], [FirstName], [LastName], [IsActive] FROM [PaintMixers]"
          For Each spParam As SqlClient.SqlParameter In aspParams
@@ -1138,13 +1138,13 @@ Friend NotInheritable Class clsDbPaintMixers
                Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & spParam.ParameterName)
             Else
                If TypeOf spParam.Value Is String Then
-                  strListOfFields.Add("[" & spParam.ParameterName.Trim("@"c) & "] LIKE " & spParam.ParameterName)
+                  lstParams.Add("[" & spParam.ParameterName.Trim("@"c) & "] LIKE " & spParam.ParameterName)
                Else
-                  strListOfFields.Add("[" & spParam.ParameterName.Trim("@"c) & "] = " & spParam.ParameterName)
+                  lstParams.Add("[" & spParam.ParameterName.Trim("@"c) & "] = " & spParam.ParameterName)
                End If
             End If
          Next spParam
-         If strListOfFields.Count > 0 Then strSQL &= " WHERE " & Join(strListOfFields.ToArray, " AND ")
+         If lstParams.Count > 0 Then strSQL &= " WHERE " & Join(lstParams.ToArray, " AND ")
 
          Using scConnection As SqlClient.SqlConnection = New SqlClient.SqlConnection(g_strConnectionString)
             scConnection.Open()
@@ -1176,7 +1176,7 @@ Friend NotInheritable Class clsDbPaintMixers
       Dim dsPaintMixers As clsDsPaintMixers
       Try
          Dim strSQL As String
-         Dim strListOfFields As New List(Of String)
+         Dim lstParams As New List(Of String)
 
          strSQL = "SELECT [ID], [FirstName], [LastName], [IsActive] FROM [PaintMixers]"
          For Each spParam As SqlClient.SqlParameter In aspParams
@@ -1184,13 +1184,13 @@ Friend NotInheritable Class clsDbPaintMixers
                Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & spParam.ParameterName)
             Else
                If TypeOf spParam.Value Is String Then
-                  strListOfFields.Add("[" & spParam.ParameterName.Trim("@"c) & "] LIKE " & spParam.ParameterName)
+                  lstParams.Add("[" & spParam.ParameterName.Trim("@"c) & "] LIKE " & spParam.ParameterName)
                Else
-                  strListOfFields.Add("[" & spParam.ParameterName.Trim("@"c) & "] = " & spParam.ParameterName)
+                  lstParams.Add("[" & spParam.ParameterName.Trim("@"c) & "] = " & spParam.ParameterName)
                End If
             End If
          Next spParam
-         If strListOfFields.Count > 0 Then strSQL &= " WHERE " & Join(strListOfFields.ToArray, " AND ")
+         If lstParams.Count > 0 Then strSQL &= " WHERE " & Join(lstParams.ToArray, " AND ")
          strSQL &= " ORDER BY " & SafeOrderBy(strOrderBy)
 
          Using scConnection As SqlClient.SqlConnection = New SqlClient.SqlConnection(g_strConnectionString)
@@ -1317,17 +1317,17 @@ Friend NotInheritable Class clsDbPaintMixers
       Dim dsPaintMixers As clsDsPaintMixers
       Try
          Dim strSQL As String
-         Dim strListOfFields As New List(Of String)
+         Dim lstParams As New List(Of String)
 
          strSQL = "SELECT [ID], [FirstName], [LastName], [IsActive] FROM [PaintMixers]"
          For Each spParam As SqlClient.SqlParameter In aspParams
             If Not spParam.ParameterName.StartsWith("@") Then
                Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & spParam.ParameterName)
             Else
-               strListOfFields.Add("[" & spParam.ParameterName.Trim("@"c) & "] = " & spParam.ParameterName)
+               lstParams.Add("[" & spParam.ParameterName.Trim("@"c) & "] = " & spParam.ParameterName)
             End If
          Next spParam
-         If strListOfFields.Count > 0 Then strSQL &= " WHERE " & Join(strListOfFields.ToArray, " AND ")
+         If lstParams.Count > 0 Then strSQL &= " WHERE " & Join(lstParams.ToArray, " AND ")
 
          Using scConnection As SqlClient.SqlConnection = New SqlClient.SqlConnection(g_strConnectionString)
             scConnection.Open()
@@ -1359,7 +1359,7 @@ Friend NotInheritable Class clsDbPaintMixers
       Dim dsPaintMixers As clsDsPaintMixers
       Try
          Dim strSQL As String
-         Dim strListOfFields As New List(Of String)
+         Dim lstParams As New List(Of String)
 
          strSQL = "SELECT [ID], [FirstName], [LastName], [IsActive] FROM [PaintMixers]"
          For Each spParam As SqlClient.SqlParameter In aspParams
@@ -1367,13 +1367,13 @@ Friend NotInheritable Class clsDbPaintMixers
                Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & spParam.ParameterName)
             Else
                If TypeOf spParam.Value Is String Then
-                  strListOfFields.Add("[" & spParam.ParameterName.Trim("@"c) & "] LIKE " & spParam.ParameterName)
+                  lstParams.Add("[" & spParam.ParameterName.Trim("@"c) & "] LIKE " & spParam.ParameterName)
                Else
-                  strListOfFields.Add("[" & spParam.ParameterName.Trim("@"c) & "] = " & spParam.ParameterName)
+                  lstParams.Add("[" & spParam.ParameterName.Trim("@"c) & "] = " & spParam.ParameterName)
                End If
             End If
          Next spParam
-         If strListOfFields.Count > 0 Then strSQL &= " WHERE " & Join(strListOfFields.ToArray, " AND ")
+         If lstParams.Count > 0 Then strSQL &= " WHERE " & Join(lstParams.ToArray, " AND ")
 
          Using scConnection As SqlClient.SqlConnection = New SqlClient.SqlConnection(g_strConnectionString)
             scConnection.Open()
@@ -1433,17 +1433,17 @@ Friend NotInheritable Class clsDbPaintMixers
       Dim drPaintMixers As clsDrPaintMixers = Nothing
       Try
          Dim strSQL As String
-         Dim strListOfFields As New List(Of String)
+         Dim lstParams As New List(Of String)
 
          strSQL = "SELECT [ID], [FirstName], [LastName], [IsActive] FROM [PaintMixers]"
          For Each spParam As SqlClient.SqlParameter In aspParams
             If Not spParam.ParameterName.StartsWith("@") Then
                Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & spParam.ParameterName)
             Else
-               strListOfFields.Add("[" & spParam.ParameterName.Trim("@"c) & "] = " & spParam.ParameterName)
+               lstParams.Add("[" & spParam.ParameterName.Trim("@"c) & "] = " & spParam.ParameterName)
             End If
          Next spParam
-         If strListOfFields.Count > 0 Then strSQL &= " WHERE " & Join(strListOfFields.ToArray, " AND ")
+         If lstParams.Count > 0 Then strSQL &= " WHERE " & Join(lstParams.ToArray, " AND ")
 
          Using scCommand As SqlClient.SqlCommand = New SqlClient.SqlCommand(strSQL, scConnection)
             scCommand.Parameters.AddRange(aspParams)
@@ -1471,7 +1471,7 @@ Friend NotInheritable Class clsDbPaintMixers
       Dim drPaintMixers As clsDrPaintMixers = Nothing
       Try
          Dim strSQL As String
-         Dim strListOfFields As New List(Of String)
+         Dim lstParams As New List(Of String)
 
          strSQL = "SELECT [ID], [FirstName], [LastName], [IsActive] FROM [PaintMixers]"
          For Each spParam As SqlClient.SqlParameter In aspParams
@@ -1479,13 +1479,13 @@ Friend NotInheritable Class clsDbPaintMixers
                Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & spParam.ParameterName)
             Else
                If TypeOf spParam.Value Is String Then
-                  strListOfFields.Add("[" & spParam.ParameterName.Trim("@"c) & "] LIKE " & spParam.ParameterName)
+                  lstParams.Add("[" & spParam.ParameterName.Trim("@"c) & "] LIKE " & spParam.ParameterName)
                Else
-                  strListOfFields.Add("[" & spParam.ParameterName.Trim("@"c) & "] = " & spParam.ParameterName)
+                  lstParams.Add("[" & spParam.ParameterName.Trim("@"c) & "] = " & spParam.ParameterName)
                End If
             End If
          Next spParam
-         If strListOfFields.Count > 0 Then strSQL &= " WHERE " & Join(strListOfFields.ToArray, " AND ")
+         If lstParams.Count > 0 Then strSQL &= " WHERE " & Join(lstParams.ToArray, " AND ")
 
          Using scCommand As SqlClient.SqlCommand = New SqlClient.SqlCommand(strSQL, scConnection)
             scCommand.Parameters.AddRange(aspParams)
@@ -1587,17 +1587,17 @@ Friend NotInheritable Class clsDbPaintMixers
       Dim dtPaintMixers As clsDtPaintMixers
       Try
          Dim strSQL As String
-         Dim strListOfFields As New List(Of String)
+         Dim lstParams As New List(Of String)
 
          strSQL = "SELECT [ID], [FirstName], [LastName], [IsActive] FROM [PaintMixers]"
          For Each spParam As SqlClient.SqlParameter In aspParams
             If Not spParam.ParameterName.StartsWith("@") Then
                Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & spParam.ParameterName)
             Else
-               strListOfFields.Add("[" & spParam.ParameterName.Trim("@"c) & "] = " & spParam.ParameterName)
+               lstParams.Add("[" & spParam.ParameterName.Trim("@"c) & "] = " & spParam.ParameterName)
             End If
          Next spParam
-         If strListOfFields.Count > 0 Then strSQL &= " WHERE " & Join(strListOfFields.ToArray, " AND ")
+         If lstParams.Count > 0 Then strSQL &= " WHERE " & Join(lstParams.ToArray, " AND ")
 
          Using scCommand As SqlClient.SqlCommand = New SqlClient.SqlCommand(strSQL, scConnection)
             scCommand.Parameters.AddRange(aspParams)
@@ -1623,17 +1623,17 @@ Friend NotInheritable Class clsDbPaintMixers
       Dim dtPaintMixers As clsDtPaintMixers
       Try
          Dim strSQL As String
-         Dim strListOfFields As New List(Of String)
+         Dim lstParams As New List(Of String)
 
          strSQL = "SELECT [ID], [FirstName], [LastName], [IsActive] FROM [PaintMixers]"
          For Each spParam As SqlClient.SqlParameter In aspParams
             If Not spParam.ParameterName.StartsWith("@") Then
                Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & spParam.ParameterName)
             Else
-               strListOfFields.Add("[" & spParam.ParameterName.Trim("@"c) & "] = " & spParam.ParameterName)
+               lstParams.Add("[" & spParam.ParameterName.Trim("@"c) & "] = " & spParam.ParameterName)
             End If
          Next spParam
-         If strListOfFields.Count > 0 Then strSQL &= " WHERE " & Join(strListOfFields.ToArray, " AND ")
+         If lstParams.Count > 0 Then strSQL &= " WHERE " & Join(lstParams.ToArray, " AND ")
          strSQL &= " ORDER BY " & SafeOrderBy(strOrderBy)
 
          Using scCommand As SqlClient.SqlCommand = New SqlClient.SqlCommand(strSQL, scConnection)
@@ -1660,7 +1660,7 @@ Friend NotInheritable Class clsDbPaintMixers
       Dim dtPaintMixers As clsDtPaintMixers
       Try
          Dim strSQL As String
-         Dim strListOfFields As New List(Of String)
+         Dim lstParams As New List(Of String)
 
          strSQL = "SELECT [ID], [FirstName], [LastName], [IsActive] FROM [PaintMixers]"
          For Each spParam As SqlClient.SqlParameter In aspParams
@@ -1668,13 +1668,13 @@ Friend NotInheritable Class clsDbPaintMixers
                Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & spParam.ParameterName)
             Else
                If TypeOf spParam.Value Is String Then
-                  strListOfFields.Add("[" & spParam.ParameterName.Trim("@"c) & "] LIKE " & spParam.ParameterName)
+                  lstParams.Add("[" & spParam.ParameterName.Trim("@"c) & "] LIKE " & spParam.ParameterName)
                Else
-                  strListOfFields.Add("[" & spParam.ParameterName.Trim("@"c) & "] = " & spParam.ParameterName)
+                  lstParams.Add("[" & spParam.ParameterName.Trim("@"c) & "] = " & spParam.ParameterName)
                End If
             End If
          Next spParam
-         If strListOfFields.Count > 0 Then strSQL &= " WHERE " & Join(strListOfFields.ToArray, " AND ")
+         If lstParams.Count > 0 Then strSQL &= " WHERE " & Join(lstParams.ToArray, " AND ")
 
          Using scCommand As SqlClient.SqlCommand = New SqlClient.SqlCommand(strSQL, scConnection)
             scCommand.Parameters.AddRange(aspParams)
@@ -1700,7 +1700,7 @@ Friend NotInheritable Class clsDbPaintMixers
       Dim dtPaintMixers As clsDtPaintMixers
       Try
          Dim strSQL As String
-         Dim strListOfFields As New List(Of String)
+         Dim lstParams As New List(Of String)
 
          strSQL = "SELECT [ID], [FirstName], [LastName], [IsActive] FROM [PaintMixers]"
          For Each spParam As SqlClient.SqlParameter In aspParams
@@ -1708,13 +1708,13 @@ Friend NotInheritable Class clsDbPaintMixers
                Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & spParam.ParameterName)
             Else
                If TypeOf spParam.Value Is String Then
-                  strListOfFields.Add("[" & spParam.ParameterName.Trim("@"c) & "] LIKE " & spParam.ParameterName)
+                  lstParams.Add("[" & spParam.ParameterName.Trim("@"c) & "] LIKE " & spParam.ParameterName)
                Else
-                  strListOfFields.Add("[" & spParam.ParameterName.Trim("@"c) & "] = " & spParam.ParameterName)
+                  lstParams.Add("[" & spParam.ParameterName.Trim("@"c) & "] = " & spParam.ParameterName)
                End If
             End If
          Next spParam
-         If strListOfFields.Count > 0 Then strSQL &= " WHERE " & Join(strListOfFields.ToArray, " AND ")
+         If lstParams.Count > 0 Then strSQL &= " WHERE " & Join(lstParams.ToArray, " AND ")
          strSQL &= " ORDER BY " & SafeOrderBy(strOrderBy)
 
          Using scCommand As SqlClient.SqlCommand = New SqlClient.SqlCommand(strSQL, scConnection)
@@ -1837,17 +1837,17 @@ Friend NotInheritable Class clsDbPaintMixers
       Dim dsPaintMixers As clsDsPaintMixers
       Try
          Dim strSQL As String
-         Dim strListOfFields As New List(Of String)
+         Dim lstParams As New List(Of String)
 
          strSQL = "SELECT [ID], [FirstName], [LastName], [IsActive] FROM [PaintMixers]"
          For Each spParam As SqlClient.SqlParameter In aspParams
             If Not spParam.ParameterName.StartsWith("@") Then
                Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & spParam.ParameterName)
             Else
-               strListOfFields.Add("[" & spParam.ParameterName.Trim("@"c) & "] = " & spParam.ParameterName)
+               lstParams.Add("[" & spParam.ParameterName.Trim("@"c) & "] = " & spParam.ParameterName)
             End If
          Next spParam
-         If strListOfFields.Count > 0 Then strSQL &= " WHERE " & Join(strListOfFields.ToArray, " AND ")
+         If lstParams.Count > 0 Then strSQL &= " WHERE " & Join(lstParams.ToArray, " AND ")
 
          Using scCommand As SqlClient.SqlCommand = New SqlClient.SqlCommand(strSQL, scConnection)
             scCommand.Parameters.AddRange(aspParams)
@@ -1874,17 +1874,17 @@ Friend NotInheritable Class clsDbPaintMixers
       Dim dsPaintMixers As clsDsPaintMixers
       Try
          Dim strSQL As String
-         Dim strListOfFields As New List(Of String)
+         Dim lstParams As New List(Of String)
 
          strSQL = "SELECT [ID], [FirstName], [LastName], [IsActive] FROM [PaintMixers]"
          For Each spParam As SqlClient.SqlParameter In aspParams
             If Not spParam.ParameterName.StartsWith("@") Then
                Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & spParam.ParameterName)
             Else
-               strListOfFields.Add("[" & spParam.ParameterName.Trim("@"c) & "] = " & spParam.ParameterName)
+               lstParams.Add("[" & spParam.ParameterName.Trim("@"c) & "] = " & spParam.ParameterName)
             End If
          Next spParam
-         If strListOfFields.Count > 0 Then strSQL &= " WHERE " & Join(strListOfFields.ToArray, " AND ")
+         If lstParams.Count > 0 Then strSQL &= " WHERE " & Join(lstParams.ToArray, " AND ")
          strSQL &= " ORDER BY " & SafeOrderBy(strOrderBy)
 
          Using scCommand As SqlClient.SqlCommand = New SqlClient.SqlCommand(strSQL, scConnection)
@@ -1911,7 +1911,7 @@ Friend NotInheritable Class clsDbPaintMixers
       Dim dsPaintMixers As clsDsPaintMixers
       Try
          Dim strSQL As String
-         Dim strListOfFields As New List(Of String)
+         Dim lstParams As New List(Of String)
 
          strSQL = "SELECT [ID], [FirstName], [LastName], [IsActive] FROM [PaintMixers]"
          For Each spParam As SqlClient.SqlParameter In aspParams
@@ -1919,13 +1919,13 @@ Friend NotInheritable Class clsDbPaintMixers
                Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & spParam.ParameterName)
             Else
                If TypeOf spParam.Value Is String Then
-                  strListOfFields.Add("[" & spParam.ParameterName.Trim("@"c) & "] LIKE " & spParam.ParameterName)
+                  lstParams.Add("[" & spParam.ParameterName.Trim("@"c) & "] LIKE " & spParam.ParameterName)
                Else
-                  strListOfFields.Add("[" & spParam.ParameterName.Trim("@"c) & "] = " & spParam.ParameterName)
+                  lstParams.Add("[" & spParam.ParameterName.Trim("@"c) & "] = " & spParam.ParameterName)
                End If
             End If
          Next spParam
-         If strListOfFields.Count > 0 Then strSQL &= " WHERE " & Join(strListOfFields.ToArray, " AND ")
+         If lstParams.Count > 0 Then strSQL &= " WHERE " & Join(lstParams.ToArray, " AND ")
 
          Using scCommand As SqlClient.SqlCommand = New SqlClient.SqlCommand(strSQL, scConnection)
             scCommand.Parameters.AddRange(aspParams)
@@ -1952,7 +1952,7 @@ Friend NotInheritable Class clsDbPaintMixers
       Dim dsPaintMixers As clsDsPaintMixers
       Try
          Dim strSQL As String
-         Dim strListOfFields As New List(Of String)
+         Dim lstParams As New List(Of String)
 
          strSQL = "SELECT [ID], [FirstName], [LastName], [IsActive] FROM [PaintMixers]"
          For Each spParam As SqlClient.SqlParameter In aspParams
@@ -1960,13 +1960,13 @@ Friend NotInheritable Class clsDbPaintMixers
                Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & spParam.ParameterName)
             Else
                If TypeOf spParam.Value Is String Then
-                  strListOfFields.Add("[" & spParam.ParameterName.Trim("@"c) & "] LIKE " & spParam.ParameterName)
+                  lstParams.Add("[" & spParam.ParameterName.Trim("@"c) & "] LIKE " & spParam.ParameterName)
                Else
-                  strListOfFields.Add("[" & spParam.ParameterName.Trim("@"c) & "] = " & spParam.ParameterName)
+                  lstParams.Add("[" & spParam.ParameterName.Trim("@"c) & "] = " & spParam.ParameterName)
                End If
             End If
          Next spParam
-         If strListOfFields.Count > 0 Then strSQL &= " WHERE " & Join(strListOfFields.ToArray, " AND ")
+         If lstParams.Count > 0 Then strSQL &= " WHERE " & Join(lstParams.ToArray, " AND ")
          strSQL &= " ORDER BY " & SafeOrderBy(strOrderBy)
 
          Using scCommand As SqlClient.SqlCommand = New SqlClient.SqlCommand(strSQL, scConnection)
@@ -2069,17 +2069,17 @@ Friend NotInheritable Class clsDbPaintMixers
       Dim dsPaintMixers As clsDsPaintMixers
       Try
          Dim strSQL As String
-         Dim strListOfFields As New List(Of String)
+         Dim lstParams As New List(Of String)
 
          strSQL = "SELECT [ID], [FirstName], [LastName], [IsActive] FROM [PaintMixers]"
          For Each spParam As SqlClient.SqlParameter In aspParams
             If Not spParam.ParameterName.StartsWith("@") Then
                Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & spParam.ParameterName)
             Else
-               strListOfFields.Add("[" & spParam.ParameterName.Trim("@"c) & "] = " & spParam.ParameterName)
+               lstParams.Add("[" & spParam.ParameterName.Trim("@"c) & "] = " & spParam.ParameterName)
             End If
          Next spParam
-         If strListOfFields.Count > 0 Then strSQL &= " WHERE " & Join(strListOfFields.ToArray, " AND ")
+         If lstParams.Count > 0 Then strSQL &= " WHERE " & Join(lstParams.ToArray, " AND ")
 
          Using scCommand As SqlClient.SqlCommand = New SqlClient.SqlCommand(strSQL, scConnection)
             scCommand.Parameters.AddRange(aspParams)
@@ -2105,7 +2105,7 @@ Friend NotInheritable Class clsDbPaintMixers
       Dim dsPaintMixers As clsDsPaintMixers
       Try
          Dim strSQL As String
-         Dim strListOfFields As New List(Of String)
+         Dim lstParams As New List(Of String)
 
          strSQL = "SELECT [ID], [FirstName], [LastName], [IsActive] FROM [PaintMixers]"
          For Each spParam As SqlClient.SqlParameter In aspParams
@@ -2113,13 +2113,13 @@ Friend NotInheritable Class clsDbPaintMixers
                Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & spParam.ParameterName)
             Else
                If TypeOf spParam.Value Is String Then
-                  strListOfFields.Add("[" & spParam.ParameterName.Trim("@"c) & "] LIKE " & spParam.ParameterName)
+                  lstParams.Add("[" & spParam.ParameterName.Trim("@"c) & "] LIKE " & spParam.ParameterName)
                Else
-                  strListOfFields.Add("[" & spParam.ParameterName.Trim("@"c) & "] = " & spParam.ParameterName)
+                  lstParams.Add("[" & spParam.ParameterName.Trim("@"c) & "] = " & spParam.ParameterName)
                End If
             End If
          Next spParam
-         If strListOfFields.Count > 0 Then strSQL &= " WHERE " & Join(strListOfFields.ToArray, " AND ")
+         If lstParams.Count > 0 Then strSQL &= " WHERE " & Join(lstParams.ToArray, " AND ")
 
          Using scCommand As SqlClient.SqlCommand = New SqlClient.SqlCommand(strSQL, scConnection)
             scCommand.Parameters.AddRange(aspParams)
@@ -2171,17 +2171,17 @@ Friend NotInheritable Class clsDbPaintMixers
       Dim drPaintMixers As clsDrPaintMixers = Nothing
       Try
          Dim strSQL As String
-         Dim strListOfFields As New List(Of String)
+         Dim lstParams As New List(Of String)
 
          strSQL = "SELECT [ID], [FirstName], [LastName], [IsActive] FROM [PaintMixers]"
          For Each spParam As SqlClient.SqlParameter In aspParams
             If Not spParam.ParameterName.StartsWith("@") Then
                Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & spParam.ParameterName)
             Else
-               strListOfFields.Add("[" & spParam.ParameterName.Trim("@"c) & "] = " & spParam.ParameterName)
+               lstParams.Add("[" & spParam.ParameterName.Trim("@"c) & "] = " & spParam.ParameterName)
             End If
          Next spParam
-         If strListOfFields.Count > 0 Then strSQL &= " WHERE " & Join(strListOfFields.ToArray, " AND ")
+         If lstParams.Count > 0 Then strSQL &= " WHERE " & Join(lstParams.ToArray, " AND ")
 
          Using scCommand As SqlClient.SqlCommand = New SqlClient.SqlCommand(strSQL, scConnection, stTransaction)
             scCommand.Parameters.AddRange(aspParams)
@@ -2209,7 +2209,7 @@ Friend NotInheritable Class clsDbPaintMixers
       Dim drPaintMixers As clsDrPaintMixers = Nothing
       Try
          Dim strSQL As String
-         Dim strListOfFields As New List(Of String)
+         Dim lstParams As New List(Of String)
 
          strSQL = "SELECT [ID], [FirstName], [LastName], [IsActive] FROM [PaintMixers]"
          For Each spParam As SqlClient.SqlParameter In aspParams
@@ -2217,13 +2217,13 @@ Friend NotInheritable Class clsDbPaintMixers
                Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & spParam.ParameterName)
             Else
                If TypeOf spParam.Value Is String Then
-                  strListOfFields.Add("[" & spParam.ParameterName.Trim("@"c) & "] LIKE " & spParam.ParameterName)
+                  lstParams.Add("[" & spParam.ParameterName.Trim("@"c) & "] LIKE " & spParam.ParameterName)
                Else
-                  strListOfFields.Add("[" & spParam.ParameterName.Trim("@"c) & "] = " & spParam.ParameterName)
+                  lstParams.Add("[" & spParam.ParameterName.Trim("@"c) & "] = " & spParam.ParameterName)
                End If
             End If
          Next spParam
-         If strListOfFields.Count > 0 Then strSQL &= " WHERE " & Join(strListOfFields.ToArray, " AND ")
+         If lstParams.Count > 0 Then strSQL &= " WHERE " & Join(lstParams.ToArray, " AND ")
 
          Using scCommand As SqlClient.SqlCommand = New SqlClient.SqlCommand(strSQL, scConnection, stTransaction)
             scCommand.Parameters.AddRange(aspParams)
@@ -2324,17 +2324,17 @@ Friend NotInheritable Class clsDbPaintMixers
       Dim dtPaintMixers As clsDtPaintMixers
       Try
          Dim strSQL As String
-         Dim strListOfFields As New List(Of String)
+         Dim lstParams As New List(Of String)
 
          strSQL = "SELECT [ID], [FirstName], [LastName], [IsActive] FROM [PaintMixers]"
          For Each spParam As SqlClient.SqlParameter In aspParams
             If Not spParam.ParameterName.StartsWith("@") Then
                Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & spParam.ParameterName)
             Else
-               strListOfFields.Add("[" & spParam.ParameterName.Trim("@"c) & "] = " & spParam.ParameterName)
+               lstParams.Add("[" & spParam.ParameterName.Trim("@"c) & "] = " & spParam.ParameterName)
             End If
          Next spParam
-         If strListOfFields.Count > 0 Then strSQL &= " WHERE " & Join(strListOfFields.ToArray, " AND ")
+         If lstParams.Count > 0 Then strSQL &= " WHERE " & Join(lstParams.ToArray, " AND ")
 
          Using scCommand As SqlClient.SqlCommand = New SqlClient.SqlCommand(strSQL, scConnection, stTransaction)
             scCommand.Parameters.AddRange(aspParams)
@@ -2360,17 +2360,17 @@ Friend NotInheritable Class clsDbPaintMixers
       Dim dtPaintMixers As clsDtPaintMixers
       Try
          Dim strSQL As String
-         Dim strListOfFields As New List(Of String)
+         Dim lstParams As New List(Of String)
 
          strSQL = "SELECT [ID], [FirstName], [LastName], [IsActive] FROM [PaintMixers]"
          For Each spParam As SqlClient.SqlParameter In aspParams
             If Not spParam.ParameterName.StartsWith("@") Then
                Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & spParam.ParameterName)
             Else
-               strListOfFields.Add("[" & spParam.ParameterName.Trim("@"c) & "] = " & spParam.ParameterName)
+               lstParams.Add("[" & spParam.ParameterName.Trim("@"c) & "] = " & spParam.ParameterName)
             End If
          Next spParam
-         If strListOfFields.Count > 0 Then strSQL &= " WHERE " & Join(strListOfFields.ToArray, " AND ")
+         If lstParams.Count > 0 Then strSQL &= " WHERE " & Join(lstParams.ToArray, " AND ")
          strSQL &= " ORDER BY " & SafeOrderBy(strOrderBy)
 
          Using scCommand As SqlClient.SqlCommand = New SqlClient.SqlCommand(strSQL, scConnection, stTransaction)
@@ -2397,7 +2397,7 @@ Friend NotInheritable Class clsDbPaintMixers
       Dim dtPaintMixers As clsDtPaintMixers
       Try
          Dim strSQL As String
-         Dim strListOfFields As New List(Of String)
+         Dim lstParams As New List(Of String)
 
          strSQL = "SELECT [ID], [FirstName], [LastName], [IsActive] FROM [PaintMixers]"
          For Each spParam As SqlClient.SqlParameter In aspParams
@@ -2405,13 +2405,13 @@ Friend NotInheritable Class clsDbPaintMixers
                Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & spParam.ParameterName)
             Else
                If TypeOf spParam.Value Is String Then
-                  strListOfFields.Add("[" & spParam.ParameterName.Trim("@"c) & "] LIKE " & spParam.ParameterName)
+                  lstParams.Add("[" & spParam.ParameterName.Trim("@"c) & "] LIKE " & spParam.ParameterName)
                Else
-                  strListOfFields.Add("[" & spParam.ParameterName.Trim("@"c) & "] = " & spParam.ParameterName)
+                  lstParams.Add("[" & spParam.ParameterName.Trim("@"c) & "] = " & spParam.ParameterName)
                End If
             End If
          Next spParam
-         If strListOfFields.Count > 0 Then strSQL &= " WHERE " & Join(strListOfFields.ToArray, " AND ")
+         If lstParams.Count > 0 Then strSQL &= " WHERE " & Join(lstParams.ToArray, " AND ")
 
          Using scCommand As SqlClient.SqlCommand = New SqlClient.SqlCommand(strSQL, scConnection, stTransaction)
             scCommand.Parameters.AddRange(aspParams)
@@ -2437,7 +2437,7 @@ Friend NotInheritable Class clsDbPaintMixers
       Dim dtPaintMixers As clsDtPaintMixers
       Try
          Dim strSQL As String
-         Dim strListOfFields As New List(Of String)
+         Dim lstParams As New List(Of String)
 
          strSQL = "SELECT [ID], [FirstName], [LastName], [IsActive] FROM [PaintMixers]"
          For Each spParam As SqlClient.SqlParameter In aspParams
@@ -2445,13 +2445,13 @@ Friend NotInheritable Class clsDbPaintMixers
                Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & spParam.ParameterName)
             Else
                If TypeOf spParam.Value Is String Then
-                  strListOfFields.Add("[" & spParam.ParameterName.Trim("@"c) & "] LIKE " & spParam.ParameterName)
+                  lstParams.Add("[" & spParam.ParameterName.Trim("@"c) & "] LIKE " & spParam.ParameterName)
                Else
-                  strListOfFields.Add("[" & spParam.ParameterName.Trim("@"c) & "] = " & spParam.ParameterName)
+                  lstParams.Add("[" & spParam.ParameterName.Trim("@"c) & "] = " & spParam.ParameterName)
                End If
             End If
          Next spParam
-         If strListOfFields.Count > 0 Then strSQL &= " WHERE " & Join(strListOfFields.ToArray, " AND ")
+         If lstParams.Count > 0 Then strSQL &= " WHERE " & Join(lstParams.ToArray, " AND ")
          strSQL &= " ORDER BY " & SafeOrderBy(strOrderBy)
 
          Using scCommand As SqlClient.SqlCommand = New SqlClient.SqlCommand(strSQL, scConnection, stTransaction)
@@ -2575,17 +2575,17 @@ Friend NotInheritable Class clsDbPaintMixers
       Dim dsPaintMixers As clsDsPaintMixers
       Try
          Dim strSQL As String
-         Dim strListOfFields As New List(Of String)
+         Dim lstParams As New List(Of String)
 
          strSQL = "SELECT [ID], [FirstName], [LastName], [IsActive] FROM [PaintMixers]"
          For Each spParam As SqlClient.SqlParameter In aspParams
             If Not spParam.ParameterName.StartsWith("@") Then
                Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & spParam.ParameterName)
             Else
-               strListOfFields.Add("[" & spParam.ParameterName.Trim("@"c) & "] = " & spParam.ParameterName)
+               lstParams.Add("[" & spParam.ParameterName.Trim("@"c) & "] = " & spParam.ParameterName)
             End If
          Next spParam
-         If strListOfFields.Count > 0 Then strSQL &= " WHERE " & Join(strListOfFields.ToArray, " AND ")
+         If lstParams.Count > 0 Then strSQL &= " WHERE " & Join(lstParams.ToArray, " AND ")
 
          Using scCommand As SqlClient.SqlCommand = New SqlClient.SqlCommand(strSQL, scConnection, stTransaction)
             scCommand.Parameters.AddRange(aspParams)
@@ -2612,17 +2612,17 @@ Friend NotInheritable Class clsDbPaintMixers
       Dim dsPaintMixers As clsDsPaintMixers
       Try
          Dim strSQL As String
-         Dim strListOfFields As New List(Of String)
+         Dim lstParams As New List(Of String)
 
          strSQL = "SELECT [ID], [FirstName], [LastName], [IsActive] FROM [PaintMixers]"
          For Each spParam As SqlClient.SqlParameter In aspParams
             If Not spParam.ParameterName.StartsWith("@") Then
                Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & spParam.ParameterName)
             Else
-               strListOfFields.Add("[" & spParam.ParameterName.Trim("@"c) & "] = " & spParam.ParameterName)
+               lstParams.Add("[" & spParam.ParameterName.Trim("@"c) & "] = " & spParam.ParameterName)
             End If
          Next spParam
-         If strListOfFields.Count > 0 Then strSQL &= " WHERE " & Join(strListOfFields.ToArray, " AND ")
+         If lstParams.Count > 0 Then strSQL &= " WHERE " & Join(lstParams.ToArray, " AND ")
          strSQL &= " ORDER BY " & SafeOrderBy(strOrderBy)
 
          Using scCommand As SqlClient.SqlCommand = New SqlClient.SqlCommand(strSQL, scConnection, stTransaction)
@@ -2649,7 +2649,7 @@ Friend NotInheritable Class clsDbPaintMixers
       Dim dsPaintMixers As clsDsPaintMixers
       Try
          Dim strSQL As String
-         Dim strListOfFields As New List(Of String)
+         Dim lstParams As New List(Of String)
 
          strSQL = "SELECT [ID], [FirstName], [LastName], [IsActive] FROM [PaintMixers]"
          For Each spParam As SqlClient.SqlParameter In aspParams
@@ -2657,13 +2657,13 @@ Friend NotInheritable Class clsDbPaintMixers
                Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & spParam.ParameterName)
             Else
                If TypeOf spParam.Value Is String Then
-                  strListOfFields.Add("[" & spParam.ParameterName.Trim("@"c) & "] LIKE " & spParam.ParameterName)
+                  lstParams.Add("[" & spParam.ParameterName.Trim("@"c) & "] LIKE " & spParam.ParameterName)
                Else
-                  strListOfFields.Add("[" & spParam.ParameterName.Trim("@"c) & "] = " & spParam.ParameterName)
+                  lstParams.Add("[" & spParam.ParameterName.Trim("@"c) & "] = " & spParam.ParameterName)
                End If
             End If
          Next spParam
-         If strListOfFields.Count > 0 Then strSQL &= " WHERE " & Join(strListOfFields.ToArray, " AND ")
+         If lstParams.Count > 0 Then strSQL &= " WHERE " & Join(lstParams.ToArray, " AND ")
 
          Using scCommand As SqlClient.SqlCommand = New SqlClient.SqlCommand(strSQL, scConnection, stTransaction)
             scCommand.Parameters.AddRange(aspParams)
@@ -2690,7 +2690,7 @@ Friend NotInheritable Class clsDbPaintMixers
       Dim dsPaintMixers As clsDsPaintMixers
       Try
          Dim strSQL As String
-         Dim strListOfFields As New List(Of String)
+         Dim lstParams As New List(Of String)
 
          strSQL = "SELECT [ID], [FirstName], [LastName], [IsActive] FROM [PaintMixers]"
          For Each spParam As SqlClient.SqlParameter In aspParams
@@ -2698,13 +2698,13 @@ Friend NotInheritable Class clsDbPaintMixers
                Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & spParam.ParameterName)
             Else
                If TypeOf spParam.Value Is String Then
-                  strListOfFields.Add("[" & spParam.ParameterName.Trim("@"c) & "] LIKE " & spParam.ParameterName)
+                  lstParams.Add("[" & spParam.ParameterName.Trim("@"c) & "] LIKE " & spParam.ParameterName)
                Else
-                  strListOfFields.Add("[" & spParam.ParameterName.Trim("@"c) & "] = " & spParam.ParameterName)
+                  lstParams.Add("[" & spParam.ParameterName.Trim("@"c) & "] = " & spParam.ParameterName)
                End If
             End If
          Next spParam
-         If strListOfFields.Count > 0 Then strSQL &= " WHERE " & Join(strListOfFields.ToArray, " AND ")
+         If lstParams.Count > 0 Then strSQL &= " WHERE " & Join(lstParams.ToArray, " AND ")
          strSQL &= " ORDER BY " & SafeOrderBy(strOrderBy)
 
          Using scCommand As SqlClient.SqlCommand = New SqlClient.SqlCommand(strSQL, scConnection, stTransaction)
@@ -2782,17 +2782,17 @@ Friend NotInheritable Class clsDbPaintMixers
       Dim dsPaintMixers As clsDsPaintMixers
       Try
          Dim strSQL As String
-         Dim strListOfFields As New List(Of String)
+         Dim lstParams As New List(Of String)
 
          strSQL = "SELECT [ID], [FirstName], [LastName], [IsActive] FROM [PaintMixers]"
          For Each spParam As SqlClient.SqlParameter In aspParams
             If Not spParam.ParameterName.StartsWith("@") Then
                Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & spParam.ParameterName)
             Else
-               strListOfFields.Add("[" & spParam.ParameterName.Trim("@"c) & "] = " & spParam.ParameterName)
+               lstParams.Add("[" & spParam.ParameterName.Trim("@"c) & "] = " & spParam.ParameterName)
             End If
          Next spParam
-         If strListOfFields.Count > 0 Then strSQL &= " WHERE " & Join(strListOfFields.ToArray, " AND ")
+         If lstParams.Count > 0 Then strSQL &= " WHERE " & Join(lstParams.ToArray, " AND ")
 
          Using scCommand As SqlClient.SqlCommand = New SqlClient.SqlCommand(strSQL, scConnection, stTransaction)
             scCommand.Parameters.AddRange(aspParams)
@@ -2818,7 +2818,7 @@ Friend NotInheritable Class clsDbPaintMixers
       Dim dsPaintMixers As clsDsPaintMixers
       Try
          Dim strSQL As String
-         Dim strListOfFields As New List(Of String)
+         Dim lstParams As New List(Of String)
 
          strSQL = "SELECT [ID], [FirstName], [LastName], [IsActive] FROM [PaintMixers]"
          For Each spParam As SqlClient.SqlParameter In aspParams
@@ -2826,13 +2826,13 @@ Friend NotInheritable Class clsDbPaintMixers
                Throw New ApplicationException("Parameter name missing leading '@'. Parameter: " & spParam.ParameterName)
             Else
                If TypeOf spParam.Value Is String Then
-                  strListOfFields.Add("[" & spParam.ParameterName.Trim("@"c) & "] LIKE " & spParam.ParameterName)
+                  lstParams.Add("[" & spParam.ParameterName.Trim("@"c) & "] LIKE " & spParam.ParameterName)
                Else
-                  strListOfFields.Add("[" & spParam.ParameterName.Trim("@"c) & "] = " & spParam.ParameterName)
+                  lstParams.Add("[" & spParam.ParameterName.Trim("@"c) & "] = " & spParam.ParameterName)
                End If
             End If
          Next spParam
-         If strListOfFields.Count > 0 Then strSQL &= " WHERE " & Join(strListOfFields.ToArray, " AND ")
+         If lstParams.Count > 0 Then strSQL &= " WHERE " & Join(lstParams.ToArray, " AND ")
 
          Using scCommand As SqlClient.SqlCommand = New SqlClient.SqlCommand(strSQL, scConnection, stTransaction)
             scCommand.Parameters.AddRange(aspParams)
