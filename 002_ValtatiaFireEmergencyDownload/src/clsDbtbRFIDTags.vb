@@ -698,7 +698,7 @@ Friend NotInheritable Class clsDbtbRFIDTags
     Friend Shared Sub Update(ByVal guidRecordID As Guid, ByVal ParamArray aspParams() As SqlParameter)
         'Updates a record in database table.
         Dim strSQLUpdate As String
-        Dim aListFieldNames As New List(Of String)
+        Dim lstParams As New List(Of String)
         Try
             'Loop on parameters
             For Each spParam As SqlParameter In aspParams
@@ -711,10 +711,10 @@ Friend NotInheritable Class clsDbtbRFIDTags
                 ' TrimStart removes only leading "@" characters, so "@Description" yields
                 ' "[Description] = @Description". The name must match a real column, or SQL Server
                 ' reports an invalid column name and the call ends in ApplicationException.
-                aListFieldNames.Add("[" & spParam.ParameterName.TrimStart(New Char() {"@"c}) & "] = " & spParam.ParameterName)
+                lstParams.Add("[" & spParam.ParameterName.TrimStart(New Char() {"@"c}) & "] = " & spParam.ParameterName)
             Next
             'SQL Update statement
-            strSQLUpdate = "UPDATE [tbRFIDTags] SET " & String.Join(", ", aListFieldNames.ToArray) & " " & _
+            strSQLUpdate = "UPDATE [tbRFIDTags] SET " & String.Join(", ", lstParams.ToArray) & " " & _
                            "WHERE [RecordID] = @RecordID"
 
             Using scConnection As SqlConnection = New SqlConnection(mdlDeclaration.g_strConnectionString)
@@ -786,7 +786,7 @@ Friend NotInheritable Class clsDbtbRFIDTags
     Friend Shared Sub Update(ByVal scConnection As SqlConnection, ByVal guidRecordID As Guid, ByVal ParamArray aspParams() As SqlParameter)
         'Updates a record in database table.
         Dim strSQLUpdate As String
-        Dim aListFieldNames As New List(Of String)
+        Dim lstParams As New List(Of String)
         Try
             'Loop on parameters
             For Each spParam As SqlParameter In aspParams
@@ -794,10 +794,10 @@ Friend NotInheritable Class clsDbtbRFIDTags
                     Throw New ApplicationException("Parameter name missing leading '@'. " & _
                         "Parameter: " & spParam.ParameterName)
                 CheckParameterName(spParam.ParameterName)
-                aListFieldNames.Add("[" & spParam.ParameterName.TrimStart(New Char() {"@"c}) & "] = " & spParam.ParameterName)
+                lstParams.Add("[" & spParam.ParameterName.TrimStart(New Char() {"@"c}) & "] = " & spParam.ParameterName)
             Next
             'SQL Update statement
-            strSQLUpdate = "UPDATE [tbRFIDTags] SET " & String.Join(", ", aListFieldNames.ToArray) & " " & _
+            strSQLUpdate = "UPDATE [tbRFIDTags] SET " & String.Join(", ", lstParams.ToArray) & " " & _
                            "WHERE [RecordID] = @RecordID"
 
             Using scCommand As New SqlCommand(strSQLUpdate, scConnection)
@@ -862,7 +862,7 @@ Friend NotInheritable Class clsDbtbRFIDTags
     Friend Shared Sub Update(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal guidRecordID As Guid, ByVal ParamArray aspParams() As SqlParameter)
         'Updates a record in database table.
         Dim strSQLUpdate As String
-        Dim aListFieldNames As New List(Of String)
+        Dim lstParams As New List(Of String)
         Try
             'Loop on parameters
             For Each spParam As SqlParameter In aspParams
@@ -870,10 +870,10 @@ Friend NotInheritable Class clsDbtbRFIDTags
                     Throw New ApplicationException("Parameter name missing leading '@'. " & _
                         "Parameter: " & spParam.ParameterName)
                 CheckParameterName(spParam.ParameterName)
-                aListFieldNames.Add("[" & spParam.ParameterName.TrimStart(New Char() {"@"c}) & "] = " & spParam.ParameterName)
+                lstParams.Add("[" & spParam.ParameterName.TrimStart(New Char() {"@"c}) & "] = " & spParam.ParameterName)
             Next
             'SQL Update statement
-            strSQLUpdate = "UPDATE [tbRFIDTags] SET " & String.Join(", ", aListFieldNames.ToArray) & " " & _
+            strSQLUpdate = "UPDATE [tbRFIDTags] SET " & String.Join(", ", lstParams.ToArray) & " " & _
                            "WHERE [RecordID] = @RecordID"
 
             Using scCommand As New SqlCommand(strSQLUpdate, scConnection, stTransaction)
@@ -1014,7 +1014,7 @@ Friend NotInheritable Class clsDbtbRFIDTags
     Friend Shared Function GetDataRow(ByVal ParamArray aspParams() As SqlParameter) As clsDrtbRFIDTags
         Dim drbRFIDTags As clsDrtbRFIDTags = Nothing
         Dim strSQLSelect As String
-        Dim aListFieldNames As New List(Of String)
+        Dim lstParams As New List(Of String)
         Try
             'SQL Select statement
             strSQLSelect = "SELECT [RecordID], [TagID], [Description], [CreatedDate] " & _
@@ -1027,13 +1027,13 @@ Friend NotInheritable Class clsDbtbRFIDTags
                 CheckParameterName(spParam.ParameterName)
                 ' Trim strips "@" from both ends of the name, so "@TagID" becomes "[TagID] =
                 ' @TagID".
-                aListFieldNames.Add("[" & spParam.ParameterName.Trim(New Char() {"@"c}) & "] = " & spParam.ParameterName)
+                lstParams.Add("[" & spParam.ParameterName.Trim(New Char() {"@"c}) & "] = " & spParam.ParameterName)
             Next
             ' With no parameters, no WHERE clause is added and the query reads the whole table.
             ' Several parameters are joined with AND, for example "WHERE [TagID] = @TagID AND
             ' [Description] = @Description".
-            If aListFieldNames.Count > 0 Then
-                strSQLSelect += " WHERE " & String.Join(" AND ", aListFieldNames.ToArray)
+            If lstParams.Count > 0 Then
+                strSQLSelect += " WHERE " & String.Join(" AND ", lstParams.ToArray)
             End If
             Using scConnection As SqlConnection = New SqlConnection(mdlDeclaration.g_strConnectionString)
                 scConnection.Open()
@@ -1067,7 +1067,7 @@ Friend NotInheritable Class clsDbtbRFIDTags
     Friend Shared Function GetDataRowLike(ByVal ParamArray aspParams() As SqlParameter) As clsDrtbRFIDTags
         Dim drbRFIDTags As clsDrtbRFIDTags = Nothing
         Dim strSQLSelect As String
-        Dim aListFieldNames As New List(Of String)
+        Dim lstParams As New List(Of String)
         Try
             'SQL Select statement
             strSQLSelect = "SELECT [RecordID], [TagID], [Description], [CreatedDate] " & _
@@ -1084,13 +1084,13 @@ Friend NotInheritable Class clsDbtbRFIDTags
                 ' LIKE acts as an exact match. Values of any other type, DBNull included, take the
                 ' "=" branch, and under default ANSI_NULLS settings "= NULL" matches no row.
                 If TypeOf spParam.Value Is String Then
-                    aListFieldNames.Add("[" & spParam.ParameterName.Trim(New Char() {"@"c}) & "] LIKE " & spParam.ParameterName)
+                    lstParams.Add("[" & spParam.ParameterName.Trim(New Char() {"@"c}) & "] LIKE " & spParam.ParameterName)
                 Else
-                    aListFieldNames.Add("[" & spParam.ParameterName.Trim(New Char() {"@"c}) & "] = " & spParam.ParameterName)
+                    lstParams.Add("[" & spParam.ParameterName.Trim(New Char() {"@"c}) & "] = " & spParam.ParameterName)
                 End If
             Next
-            If aListFieldNames.Count > 0 Then
-                strSQLSelect += " WHERE " & String.Join(" AND ", aListFieldNames.ToArray)
+            If lstParams.Count > 0 Then
+                strSQLSelect += " WHERE " & String.Join(" AND ", lstParams.ToArray)
             End If
             Using scConnection As SqlConnection = New SqlConnection(mdlDeclaration.g_strConnectionString)
                 scConnection.Open()
@@ -1221,7 +1221,7 @@ Friend NotInheritable Class clsDbtbRFIDTags
     Friend Shared Function GetDataTable(ByVal ParamArray aspParams() As SqlParameter) As clsDttbRFIDTags
         Dim dttbRFIDTags As clsDttbRFIDTags
         Dim strSQLSelect As String
-        Dim aListFieldNames As New List(Of String)
+        Dim lstParams As New List(Of String)
         Try
             'SQL Select statement
             strSQLSelect = "SELECT [RecordID], [TagID], [Description], [CreatedDate] " & _
@@ -1232,12 +1232,12 @@ Friend NotInheritable Class clsDbtbRFIDTags
                     Throw New ApplicationException("Parameter name missing leading '@'. " & _
                         "Parameter: " & spParam.ParameterName)
                 CheckParameterName(spParam.ParameterName)
-                aListFieldNames.Add("[" & spParam.ParameterName.Trim(New Char() {"@"c}) & "] = " & spParam.ParameterName)
+                lstParams.Add("[" & spParam.ParameterName.Trim(New Char() {"@"c}) & "] = " & spParam.ParameterName)
             Next
-            If aListFieldNames.Count > 0 Then
+            If lstParams.Count > 0 Then
                 ' Microsoft.VisualBasic.Join takes the array first and the separator second. The
                 ' result equals the String.Join used in the GetDataRow methods.
-                strSQLSelect += " WHERE " & Microsoft.VisualBasic.Join(aListFieldNames.ToArray, " AND ")
+                strSQLSelect += " WHERE " & Microsoft.VisualBasic.Join(lstParams.ToArray, " AND ")
             End If
             Using scConnection As SqlConnection = New SqlConnection(mdlDeclaration.g_strConnectionString)
                 scConnection.Open()
@@ -1267,7 +1267,7 @@ Friend NotInheritable Class clsDbtbRFIDTags
     Friend Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal ParamArray aspParams() As SqlParameter) As clsDttbRFIDTags
         Dim dttbRFIDTags As clsDttbRFIDTags
         Dim strSQLSelect As String
-        Dim aListFieldNames As New List(Of String)
+        Dim lstParams As New List(Of String)
         Try
             ' The sort text is validated before the filters are processed, so a bad clause fails
             ' first even when the parameters are valid.
@@ -1281,10 +1281,10 @@ Friend NotInheritable Class clsDbtbRFIDTags
                     Throw New ApplicationException("Parameter name missing leading '@'. " & _
                         "Parameter: " & spParam.ParameterName)
                 CheckParameterName(spParam.ParameterName)
-                aListFieldNames.Add("[" & spParam.ParameterName.Trim(New Char() {"@"c}) & "] = " & spParam.ParameterName)
+                lstParams.Add("[" & spParam.ParameterName.Trim(New Char() {"@"c}) & "] = " & spParam.ParameterName)
             Next
-            If aListFieldNames.Count > 0 Then
-                strSQLSelect += " WHERE " & Microsoft.VisualBasic.Join(aListFieldNames.ToArray, " AND ")
+            If lstParams.Count > 0 Then
+                strSQLSelect += " WHERE " & Microsoft.VisualBasic.Join(lstParams.ToArray, " AND ")
             End If
             ' ORDER BY has to follow the WHERE clause, so it is appended only after the filters.
             strSQLSelect += " ORDER BY " & strOrderBy
@@ -1313,7 +1313,7 @@ Friend NotInheritable Class clsDbtbRFIDTags
     Friend Shared Function GetDataTableLike(ByVal ParamArray aspParams() As SqlParameter) As clsDttbRFIDTags
         Dim dttbRFIDTags As clsDttbRFIDTags
         Dim strSQLSelect As String
-        Dim aListFieldNames As New List(Of String)
+        Dim lstParams As New List(Of String)
         Try
             'SQL Select statement
             strSQLSelect = "SELECT [RecordID], [TagID], [Description], [CreatedDate] " & _
@@ -1327,13 +1327,13 @@ Friend NotInheritable Class clsDbtbRFIDTags
                 ' Only the runtime type of Value decides the operator. A string assigned to a
                 ' parameter declared with another SqlDbType still uses LIKE.
                 If TypeOf spParam.Value Is String Then
-                    aListFieldNames.Add("[" & spParam.ParameterName.Trim(New Char() {"@"c}) & "] LIKE " & spParam.ParameterName)
+                    lstParams.Add("[" & spParam.ParameterName.Trim(New Char() {"@"c}) & "] LIKE " & spParam.ParameterName)
                 Else
-                    aListFieldNames.Add("[" & spParam.ParameterName.Trim(New Char() {"@"c}) & "] = " & spParam.ParameterName)
+                    lstParams.Add("[" & spParam.ParameterName.Trim(New Char() {"@"c}) & "] = " & spParam.ParameterName)
                 End If
             Next
-            If aListFieldNames.Count > 0 Then
-                strSQLSelect += " WHERE " & Microsoft.VisualBasic.Join(aListFieldNames.ToArray, " AND ")
+            If lstParams.Count > 0 Then
+                strSQLSelect += " WHERE " & Microsoft.VisualBasic.Join(lstParams.ToArray, " AND ")
             End If
             Using scConnection As SqlConnection = New SqlConnection(mdlDeclaration.g_strConnectionString)
                 scConnection.Open()
@@ -1360,7 +1360,7 @@ Friend NotInheritable Class clsDbtbRFIDTags
     Friend Shared Function GetDataTableLikeSort(ByVal strOrderBy As String, ByVal ParamArray aspParams() As SqlParameter) As clsDttbRFIDTags
         Dim dttbRFIDTags As clsDttbRFIDTags
         Dim strSQLSelect As String
-        Dim aListFieldNames As New List(Of String)
+        Dim lstParams As New List(Of String)
         Try
             CheckOrderBy(strOrderBy)
             'SQL Select statement
@@ -1373,13 +1373,13 @@ Friend NotInheritable Class clsDbtbRFIDTags
                         "Parameter: " & spParam.ParameterName)
                 CheckParameterName(spParam.ParameterName)
                 If TypeOf spParam.Value Is String Then
-                    aListFieldNames.Add("[" & spParam.ParameterName.Trim(New Char() {"@"c}) & "] LIKE " & spParam.ParameterName)
+                    lstParams.Add("[" & spParam.ParameterName.Trim(New Char() {"@"c}) & "] LIKE " & spParam.ParameterName)
                 Else
-                    aListFieldNames.Add("[" & spParam.ParameterName.Trim(New Char() {"@"c}) & "] = " & spParam.ParameterName)
+                    lstParams.Add("[" & spParam.ParameterName.Trim(New Char() {"@"c}) & "] = " & spParam.ParameterName)
                 End If
             Next
-            If aListFieldNames.Count > 0 Then
-                strSQLSelect += " WHERE " & Microsoft.VisualBasic.Join(aListFieldNames.ToArray, " AND ")
+            If lstParams.Count > 0 Then
+                strSQLSelect += " WHERE " & Microsoft.VisualBasic.Join(lstParams.ToArray, " AND ")
             End If
             strSQLSelect += " ORDER BY " & strOrderBy
             Using scConnection As SqlConnection = New SqlConnection(mdlDeclaration.g_strConnectionString)
@@ -1538,7 +1538,7 @@ Friend NotInheritable Class clsDbtbRFIDTags
     Friend Shared Function GetDataSet(ByVal ParamArray aspParams() As SqlParameter) As clsDstbRFIDTags
         Dim dstbRFIDTags As clsDstbRFIDTags
         Dim strSQLSelect As String
-        Dim aListFieldNames As New List(Of String)
+        Dim lstParams As New List(Of String)
         Try
             'SQL Select statement
             strSQLSelect = "SELECT [RecordID], [TagID], [Description], [CreatedDate] " & _
@@ -1549,10 +1549,10 @@ Friend NotInheritable Class clsDbtbRFIDTags
                     Throw New ApplicationException("Parameter name missing leading '@'. " & _
                         "Parameter: " & spParam.ParameterName)
                 CheckParameterName(spParam.ParameterName)
-                aListFieldNames.Add("[" & spParam.ParameterName.Trim(New Char() {"@"c}) & "] = " & spParam.ParameterName)
+                lstParams.Add("[" & spParam.ParameterName.Trim(New Char() {"@"c}) & "] = " & spParam.ParameterName)
             Next
-            If aListFieldNames.Count > 0 Then
-                strSQLSelect += " WHERE " & Microsoft.VisualBasic.Join(aListFieldNames.ToArray, " AND ")
+            If lstParams.Count > 0 Then
+                strSQLSelect += " WHERE " & Microsoft.VisualBasic.Join(lstParams.ToArray, " AND ")
             End If
             Using scConnection As SqlConnection = New SqlConnection(mdlDeclaration.g_strConnectionString)
                 scConnection.Open()
@@ -1579,7 +1579,7 @@ Friend NotInheritable Class clsDbtbRFIDTags
     Friend Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal ParamArray aspParams() As SqlParameter) As clsDstbRFIDTags
         Dim dstbRFIDTags As clsDstbRFIDTags
         Dim strSQLSelect As String
-        Dim aListFieldNames As New List(Of String)
+        Dim lstParams As New List(Of String)
         Try
             CheckOrderBy(strOrderBy)
             'SQL Select statement
@@ -1591,10 +1591,10 @@ Friend NotInheritable Class clsDbtbRFIDTags
                     Throw New ApplicationException("Parameter name missing leading '@'. " & _
                         "Parameter: " & spParam.ParameterName)
                 CheckParameterName(spParam.ParameterName)
-                aListFieldNames.Add("[" & spParam.ParameterName.Trim(New Char() {"@"c}) & "] = " & spParam.ParameterName)
+                lstParams.Add("[" & spParam.ParameterName.Trim(New Char() {"@"c}) & "] = " & spParam.ParameterName)
             Next
-            If aListFieldNames.Count > 0 Then
-                strSQLSelect += " WHERE " & Microsoft.VisualBasic.Join(aListFieldNames.ToArray, " AND ")
+            If lstParams.Count > 0 Then
+                strSQLSelect += " WHERE " & Microsoft.VisualBasic.Join(lstParams.ToArray, " AND ")
             End If
             strSQLSelect += " ORDER BY " & strOrderBy
             Using scConnection As SqlConnection = New SqlConnection(mdlDeclaration.g_strConnectionString)
@@ -1622,7 +1622,7 @@ Friend NotInheritable Class clsDbtbRFIDTags
     Friend Shared Function GetDataSetLike(ByVal ParamArray aspParams() As SqlParameter) As clsDstbRFIDTags
         Dim dstbRFIDTags As clsDstbRFIDTags
         Dim strSQLSelect As String
-        Dim aListFieldNames As New List(Of String)
+        Dim lstParams As New List(Of String)
         Try
             'SQL Select statement
             strSQLSelect = "SELECT [RecordID], [TagID], [Description], [CreatedDate] " & _
@@ -1634,13 +1634,13 @@ Friend NotInheritable Class clsDbtbRFIDTags
                         "Parameter: " & spParam.ParameterName)
                 CheckParameterName(spParam.ParameterName)
                 If TypeOf spParam.Value Is String Then
-                    aListFieldNames.Add("[" & spParam.ParameterName.Trim(New Char() {"@"c}) & "] LIKE " & spParam.ParameterName)
+                    lstParams.Add("[" & spParam.ParameterName.Trim(New Char() {"@"c}) & "] LIKE " & spParam.ParameterName)
                 Else
-                    aListFieldNames.Add("[" & spParam.ParameterName.Trim(New Char() {"@"c}) & "] = " & spParam.ParameterName)
+                    lstParams.Add("[" & spParam.ParameterName.Trim(New Char() {"@"c}) & "] = " & spParam.ParameterName)
                 End If
             Next
-            If aListFieldNames.Count > 0 Then
-                strSQLSelect += " WHERE " & Microsoft.VisualBasic.Join(aListFieldNames.ToArray, " AND ")
+            If lstParams.Count > 0 Then
+                strSQLSelect += " WHERE " & Microsoft.VisualBasic.Join(lstParams.ToArray, " AND ")
             End If
             Using scConnection As SqlConnection = New SqlConnection(mdlDeclaration.g_strConnectionString)
                 scConnection.Open()
@@ -1667,7 +1667,7 @@ Friend NotInheritable Class clsDbtbRFIDTags
     Friend Shared Function GetDataSetLikeSort(ByVal strOrderBy As String, ByVal ParamArray aspParams() As SqlParameter) As clsDstbRFIDTags
         Dim dstbRFIDTags As clsDstbRFIDTags
         Dim strSQLSelect As String
-        Dim aListFieldNames As New List(Of String)
+        Dim lstParams As New List(Of String)
         Try
             CheckOrderBy(strOrderBy)
             'SQL Select statement
@@ -1680,13 +1680,13 @@ Friend NotInheritable Class clsDbtbRFIDTags
                         "Parameter: " & spParam.ParameterName)
                 CheckParameterName(spParam.ParameterName)
                 If TypeOf spParam.Value Is String Then
-                    aListFieldNames.Add("[" & spParam.ParameterName.Trim(New Char() {"@"c}) & "] LIKE " & spParam.ParameterName)
+                    lstParams.Add("[" & spParam.ParameterName.Trim(New Char() {"@"c}) & "] LIKE " & spParam.ParameterName)
                 Else
-                    aListFieldNames.Add("[" & spParam.ParameterName.Trim(New Char() {"@"c}) & "] = " & spParam.ParameterName)
+                    lstParams.Add("[" & spParam.ParameterName.Trim(New Char() {"@"c}) & "] = " & spParam.ParameterName)
                 End If
             Next
-            If aListFieldNames.Count > 0 Then
-                strSQLSelect += " WHERE " & Microsoft.VisualBasic.Join(aListFieldNames.ToArray, " AND ")
+            If lstParams.Count > 0 Then
+                strSQLSelect += " WHERE " & Microsoft.VisualBasic.Join(lstParams.ToArray, " AND ")
             End If
             strSQLSelect += " ORDER BY " & strOrderBy
             Using scConnection As SqlConnection = New SqlConnection(mdlDeclaration.g_strConnectionString)
@@ -1813,7 +1813,7 @@ Friend NotInheritable Class clsDbtbRFIDTags
     Friend Shared Function GetRecord(ByVal ParamArray aspParams() As SqlParameter) As clsDstbRFIDTags
         Dim dstbRFIDTags As clsDstbRFIDTags
         Dim strSQLSelect As String
-        Dim aListFieldNames As New List(Of String)
+        Dim lstParams As New List(Of String)
         Try
             'SQL Select statement
             strSQLSelect = "SELECT [RecordID], [TagID], [Description], [CreatedDate] " & _
@@ -1824,10 +1824,10 @@ Friend NotInheritable Class clsDbtbRFIDTags
                     Throw New ApplicationException("Parameter name missing leading '@'. " & _
                         "Parameter: " & spParam.ParameterName)
                 CheckParameterName(spParam.ParameterName)
-                aListFieldNames.Add("[" & spParam.ParameterName.Trim(New Char() {"@"c}) & "] = " & spParam.ParameterName)
+                lstParams.Add("[" & spParam.ParameterName.Trim(New Char() {"@"c}) & "] = " & spParam.ParameterName)
             Next
-            If aListFieldNames.Count > 0 Then
-                strSQLSelect += " WHERE " & Microsoft.VisualBasic.Join(aListFieldNames.ToArray, " AND ")
+            If lstParams.Count > 0 Then
+                strSQLSelect += " WHERE " & Microsoft.VisualBasic.Join(lstParams.ToArray, " AND ")
             End If
             Using scConnection As SqlConnection = New SqlConnection(mdlDeclaration.g_strConnectionString)
                 scConnection.Open()
@@ -1854,7 +1854,7 @@ Friend NotInheritable Class clsDbtbRFIDTags
     Friend Shared Function GetRecordLike(ByVal ParamArray aspParams() As SqlParameter) As clsDstbRFIDTags
         Dim dstbRFIDTags As clsDstbRFIDTags
         Dim strSQLSelect As String
-        Dim aListFieldNames As New List(Of String)
+        Dim lstParams As New List(Of String)
         Try
             'SQL Select statement
             strSQLSelect = "SELECT [RecordID], [TagID], [Description], [CreatedDate] " & _
@@ -1866,13 +1866,13 @@ Friend NotInheritable Class clsDbtbRFIDTags
                         "Parameter: " & spParam.ParameterName)
                 CheckParameterName(spParam.ParameterName)
                 If TypeOf spParam.Value Is String Then
-                    aListFieldNames.Add("[" & spParam.ParameterName.Trim(New Char() {"@"c}) & "] LIKE " & spParam.ParameterName)
+                    lstParams.Add("[" & spParam.ParameterName.Trim(New Char() {"@"c}) & "] LIKE " & spParam.ParameterName)
                 Else
-                    aListFieldNames.Add("[" & spParam.ParameterName.Trim(New Char() {"@"c}) & "] = " & spParam.ParameterName)
+                    lstParams.Add("[" & spParam.ParameterName.Trim(New Char() {"@"c}) & "] = " & spParam.ParameterName)
                 End If
             Next
-            If aListFieldNames.Count > 0 Then
-                strSQLSelect += " WHERE " & Microsoft.VisualBasic.Join(aListFieldNames.ToArray, " AND ")
+            If lstParams.Count > 0 Then
+                strSQLSelect += " WHERE " & Microsoft.VisualBasic.Join(lstParams.ToArray, " AND ")
             End If
             Using scConnection As SqlConnection = New SqlConnection(mdlDeclaration.g_strConnectionString)
                 scConnection.Open()
@@ -1942,7 +1942,7 @@ Friend NotInheritable Class clsDbtbRFIDTags
     Friend Shared Function GetDataRow(ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As clsDrtbRFIDTags
         Dim drbRFIDTags As clsDrtbRFIDTags = Nothing
         Dim strSQLSelect As String
-        Dim aListFieldNames As New List(Of String)
+        Dim lstParams As New List(Of String)
         Try
             'SQL Select statement
             strSQLSelect = "SELECT [RecordID], [TagID], [Description], [CreatedDate] " & _
@@ -1953,10 +1953,10 @@ Friend NotInheritable Class clsDbtbRFIDTags
                     Throw New ApplicationException("Parameter name missing leading '@'. " & _
                         "Parameter: " & spParam.ParameterName)
                 CheckParameterName(spParam.ParameterName)
-                aListFieldNames.Add("[" & spParam.ParameterName.Trim(New Char() {"@"c}) & "] = " & spParam.ParameterName)
+                lstParams.Add("[" & spParam.ParameterName.Trim(New Char() {"@"c}) & "] = " & spParam.ParameterName)
             Next
-            If aListFieldNames.Count > 0 Then
-                strSQLSelect += " WHERE " & String.Join(" AND ", aListFieldNames.ToArray)
+            If lstParams.Count > 0 Then
+                strSQLSelect += " WHERE " & String.Join(" AND ", lstParams.ToArray)
             End If
             Using scCommand As New SqlCommand(strSQLSelect, scConnection)
                 scCommand.Parameters.AddRange(aspParams)
@@ -1983,7 +1983,7 @@ Friend NotInheritable Class clsDbtbRFIDTags
     Friend Shared Function GetDataRowLike(ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As clsDrtbRFIDTags
         Dim drbRFIDTags As clsDrtbRFIDTags = Nothing
         Dim strSQLSelect As String
-        Dim aListFieldNames As New List(Of String)
+        Dim lstParams As New List(Of String)
         Try
             'SQL Select statement
             strSQLSelect = "SELECT [RecordID], [TagID], [Description], [CreatedDate] " & _
@@ -1995,13 +1995,13 @@ Friend NotInheritable Class clsDbtbRFIDTags
                         "Parameter: " & spParam.ParameterName)
                 CheckParameterName(spParam.ParameterName)
                 If TypeOf spParam.Value Is String Then
-                    aListFieldNames.Add("[" & spParam.ParameterName.Trim(New Char() {"@"c}) & "] LIKE " & spParam.ParameterName)
+                    lstParams.Add("[" & spParam.ParameterName.Trim(New Char() {"@"c}) & "] LIKE " & spParam.ParameterName)
                 Else
-                    aListFieldNames.Add("[" & spParam.ParameterName.Trim(New Char() {"@"c}) & "] = " & spParam.ParameterName)
+                    lstParams.Add("[" & spParam.ParameterName.Trim(New Char() {"@"c}) & "] = " & spParam.ParameterName)
                 End If
             Next
-            If aListFieldNames.Count > 0 Then
-                strSQLSelect += " WHERE " & String.Join(" AND ", aListFieldNames.ToArray)
+            If lstParams.Count > 0 Then
+                strSQLSelect += " WHERE " & String.Join(" AND ", lstParams.ToArray)
             End If
             Using scCommand As New SqlCommand(strSQLSelect, scConnection)
                 scCommand.Parameters.AddRange(aspParams)
@@ -2117,7 +2117,7 @@ Friend NotInheritable Class clsDbtbRFIDTags
     Friend Shared Function GetDataTable(ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As clsDttbRFIDTags
         Dim dttbRFIDTags As clsDttbRFIDTags
         Dim strSQLSelect As String
-        Dim aListFieldNames As New List(Of String)
+        Dim lstParams As New List(Of String)
         Try
             'SQL Select statement
             strSQLSelect = "SELECT [RecordID], [TagID], [Description], [CreatedDate] " & _
@@ -2128,10 +2128,10 @@ Friend NotInheritable Class clsDbtbRFIDTags
                     Throw New ApplicationException("Parameter name missing leading '@'. " & _
                         "Parameter: " & spParam.ParameterName)
                 CheckParameterName(spParam.ParameterName)
-                aListFieldNames.Add("[" & spParam.ParameterName.Trim(New Char() {"@"c}) & "] = " & spParam.ParameterName)
+                lstParams.Add("[" & spParam.ParameterName.Trim(New Char() {"@"c}) & "] = " & spParam.ParameterName)
             Next
-            If aListFieldNames.Count > 0 Then
-                strSQLSelect += " WHERE " & Microsoft.VisualBasic.Join(aListFieldNames.ToArray, " AND ")
+            If lstParams.Count > 0 Then
+                strSQLSelect += " WHERE " & Microsoft.VisualBasic.Join(lstParams.ToArray, " AND ")
             End If
             Using scCommand As New SqlCommand(strSQLSelect, scConnection)
                 scCommand.Parameters.AddRange(aspParams)
@@ -2154,7 +2154,7 @@ Friend NotInheritable Class clsDbtbRFIDTags
     Friend Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As clsDttbRFIDTags
         Dim dttbRFIDTags As clsDttbRFIDTags
         Dim strSQLSelect As String
-        Dim aListFieldNames As New List(Of String)
+        Dim lstParams As New List(Of String)
         Try
             CheckOrderBy(strOrderBy)
             'SQL Select statement
@@ -2166,10 +2166,10 @@ Friend NotInheritable Class clsDbtbRFIDTags
                     Throw New ApplicationException("Parameter name missing leading '@'. " & _
                         "Parameter: " & spParam.ParameterName)
                 CheckParameterName(spParam.ParameterName)
-                aListFieldNames.Add("[" & spParam.ParameterName.Trim(New Char() {"@"c}) & "] = " & spParam.ParameterName)
+                lstParams.Add("[" & spParam.ParameterName.Trim(New Char() {"@"c}) & "] = " & spParam.ParameterName)
             Next
-            If aListFieldNames.Count > 0 Then
-                strSQLSelect += " WHERE " & Microsoft.VisualBasic.Join(aListFieldNames.ToArray, " AND ")
+            If lstParams.Count > 0 Then
+                strSQLSelect += " WHERE " & Microsoft.VisualBasic.Join(lstParams.ToArray, " AND ")
             End If
             strSQLSelect += " ORDER BY " & strOrderBy
             Using scCommand As New SqlCommand(strSQLSelect, scConnection)
@@ -2193,7 +2193,7 @@ Friend NotInheritable Class clsDbtbRFIDTags
     Friend Shared Function GetDataTableLike(ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As clsDttbRFIDTags
         Dim dttbRFIDTags As clsDttbRFIDTags
         Dim strSQLSelect As String
-        Dim aListFieldNames As New List(Of String)
+        Dim lstParams As New List(Of String)
         Try
             'SQL Select statement
             strSQLSelect = "SELECT [RecordID], [TagID], [Description], [CreatedDate] " & _
@@ -2205,13 +2205,13 @@ Friend NotInheritable Class clsDbtbRFIDTags
                         "Parameter: " & spParam.ParameterName)
                 CheckParameterName(spParam.ParameterName)
                 If TypeOf spParam.Value Is String Then
-                    aListFieldNames.Add("[" & spParam.ParameterName.Trim(New Char() {"@"c}) & "] LIKE " & spParam.ParameterName)
+                    lstParams.Add("[" & spParam.ParameterName.Trim(New Char() {"@"c}) & "] LIKE " & spParam.ParameterName)
                 Else
-                    aListFieldNames.Add("[" & spParam.ParameterName.Trim(New Char() {"@"c}) & "] = " & spParam.ParameterName)
+                    lstParams.Add("[" & spParam.ParameterName.Trim(New Char() {"@"c}) & "] = " & spParam.ParameterName)
                 End If
             Next
-            If aListFieldNames.Count > 0 Then
-                strSQLSelect += " WHERE " & Microsoft.VisualBasic.Join(aListFieldNames.ToArray, " AND ")
+            If lstParams.Count > 0 Then
+                strSQLSelect += " WHERE " & Microsoft.VisualBasic.Join(lstParams.ToArray, " AND ")
             End If
             Using scCommand As New SqlCommand(strSQLSelect, scConnection)
                 scCommand.Parameters.AddRange(aspParams)
@@ -2234,7 +2234,7 @@ Friend NotInheritable Class clsDbtbRFIDTags
     Friend Shared Function GetDataTableLikeSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As clsDttbRFIDTags
         Dim dttbRFIDTags As clsDttbRFIDTags
         Dim strSQLSelect As String
-        Dim aListFieldNames As New List(Of String)
+        Dim lstParams As New List(Of String)
         Try
             CheckOrderBy(strOrderBy)
             'SQL Select statement
@@ -2247,13 +2247,13 @@ Friend NotInheritable Class clsDbtbRFIDTags
                         "Parameter: " & spParam.ParameterName)
                 CheckParameterName(spParam.ParameterName)
                 If TypeOf spParam.Value Is String Then
-                    aListFieldNames.Add("[" & spParam.ParameterName.Trim(New Char() {"@"c}) & "] LIKE " & spParam.ParameterName)
+                    lstParams.Add("[" & spParam.ParameterName.Trim(New Char() {"@"c}) & "] LIKE " & spParam.ParameterName)
                 Else
-                    aListFieldNames.Add("[" & spParam.ParameterName.Trim(New Char() {"@"c}) & "] = " & spParam.ParameterName)
+                    lstParams.Add("[" & spParam.ParameterName.Trim(New Char() {"@"c}) & "] = " & spParam.ParameterName)
                 End If
             Next
-            If aListFieldNames.Count > 0 Then
-                strSQLSelect += " WHERE " & Microsoft.VisualBasic.Join(aListFieldNames.ToArray, " AND ")
+            If lstParams.Count > 0 Then
+                strSQLSelect += " WHERE " & Microsoft.VisualBasic.Join(lstParams.ToArray, " AND ")
             End If
             strSQLSelect += " ORDER BY " & strOrderBy
             Using scCommand As New SqlCommand(strSQLSelect, scConnection)
@@ -2387,7 +2387,7 @@ Friend NotInheritable Class clsDbtbRFIDTags
     Friend Shared Function GetDataSet(ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As clsDstbRFIDTags
         Dim dstbRFIDTags As clsDstbRFIDTags
         Dim strSQLSelect As String
-        Dim aListFieldNames As New List(Of String)
+        Dim lstParams As New List(Of String)
         Try
             'SQL Select statement
             strSQLSelect = "SELECT [RecordID], [TagID], [Description], [CreatedDate] " & _
@@ -2398,10 +2398,10 @@ Friend NotInheritable Class clsDbtbRFIDTags
                     Throw New ApplicationException("Parameter name missing leading '@'. " & _
                         "Parameter: " & spParam.ParameterName)
                 CheckParameterName(spParam.ParameterName)
-                aListFieldNames.Add("[" & spParam.ParameterName.Trim(New Char() {"@"c}) & "] = " & spParam.ParameterName)
+                lstParams.Add("[" & spParam.ParameterName.Trim(New Char() {"@"c}) & "] = " & spParam.ParameterName)
             Next
-            If aListFieldNames.Count > 0 Then
-                strSQLSelect += " WHERE " & Microsoft.VisualBasic.Join(aListFieldNames.ToArray, " AND ")
+            If lstParams.Count > 0 Then
+                strSQLSelect += " WHERE " & Microsoft.VisualBasic.Join(lstParams.ToArray, " AND ")
             End If
             Using scCommand As New SqlCommand(strSQLSelect, scConnection)
                 scCommand.Parameters.AddRange(aspParams)
@@ -2425,7 +2425,7 @@ Friend NotInheritable Class clsDbtbRFIDTags
     Friend Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As clsDstbRFIDTags
         Dim dstbRFIDTags As clsDstbRFIDTags
         Dim strSQLSelect As String
-        Dim aListFieldNames As New List(Of String)
+        Dim lstParams As New List(Of String)
         Try
             CheckOrderBy(strOrderBy)
             'SQL Select statement
@@ -2437,10 +2437,10 @@ Friend NotInheritable Class clsDbtbRFIDTags
                     Throw New ApplicationException("Parameter name missing leading '@'. " & _
                         "Parameter: " & spParam.ParameterName)
                 CheckParameterName(spParam.ParameterName)
-                aListFieldNames.Add("[" & spParam.ParameterName.Trim(New Char() {"@"c}) & "] = " & spParam.ParameterName)
+                lstParams.Add("[" & spParam.ParameterName.Trim(New Char() {"@"c}) & "] = " & spParam.ParameterName)
             Next
-            If aListFieldNames.Count > 0 Then
-                strSQLSelect += " WHERE " & Microsoft.VisualBasic.Join(aListFieldNames.ToArray, " AND ")
+            If lstParams.Count > 0 Then
+                strSQLSelect += " WHERE " & Microsoft.VisualBasic.Join(lstParams.ToArray, " AND ")
             End If
             strSQLSelect += " ORDER BY " & strOrderBy
             Using scCommand As New SqlCommand(strSQLSelect, scConnection)
@@ -2464,7 +2464,7 @@ Friend NotInheritable Class clsDbtbRFIDTags
     Friend Shared Function GetDataSetLike(ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As clsDstbRFIDTags
         Dim dstbRFIDTags As clsDstbRFIDTags
         Dim strSQLSelect As String
-        Dim aListFieldNames As New List(Of String)
+        Dim lstParams As New List(Of String)
         Try
             'SQL Select statement
             strSQLSelect = "SELECT [RecordID], [TagID], [Description], [CreatedDate] " & _
@@ -2476,13 +2476,13 @@ Friend NotInheritable Class clsDbtbRFIDTags
                         "Parameter: " & spParam.ParameterName)
                 CheckParameterName(spParam.ParameterName)
                 If TypeOf spParam.Value Is String Then
-                    aListFieldNames.Add("[" & spParam.ParameterName.Trim(New Char() {"@"c}) & "] LIKE " & spParam.ParameterName)
+                    lstParams.Add("[" & spParam.ParameterName.Trim(New Char() {"@"c}) & "] LIKE " & spParam.ParameterName)
                 Else
-                    aListFieldNames.Add("[" & spParam.ParameterName.Trim(New Char() {"@"c}) & "] = " & spParam.ParameterName)
+                    lstParams.Add("[" & spParam.ParameterName.Trim(New Char() {"@"c}) & "] = " & spParam.ParameterName)
                 End If
             Next
-            If aListFieldNames.Count > 0 Then
-                strSQLSelect += " WHERE " & Microsoft.VisualBasic.Join(aListFieldNames.ToArray, " AND ")
+            If lstParams.Count > 0 Then
+                strSQLSelect += " WHERE " & Microsoft.VisualBasic.Join(lstParams.ToArray, " AND ")
             End If
             Using scCommand As New SqlCommand(strSQLSelect, scConnection)
                 scCommand.Parameters.AddRange(aspParams)
@@ -2506,7 +2506,7 @@ Friend NotInheritable Class clsDbtbRFIDTags
     Friend Shared Function GetDataSetLikeSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As clsDstbRFIDTags
         Dim dstbRFIDTags As clsDstbRFIDTags
         Dim strSQLSelect As String
-        Dim aListFieldNames As New List(Of String)
+        Dim lstParams As New List(Of String)
         Try
             CheckOrderBy(strOrderBy)
             'SQL Select statement
@@ -2519,13 +2519,13 @@ Friend NotInheritable Class clsDbtbRFIDTags
                         "Parameter: " & spParam.ParameterName)
                 CheckParameterName(spParam.ParameterName)
                 If TypeOf spParam.Value Is String Then
-                    aListFieldNames.Add("[" & spParam.ParameterName.Trim(New Char() {"@"c}) & "] LIKE " & spParam.ParameterName)
+                    lstParams.Add("[" & spParam.ParameterName.Trim(New Char() {"@"c}) & "] LIKE " & spParam.ParameterName)
                 Else
-                    aListFieldNames.Add("[" & spParam.ParameterName.Trim(New Char() {"@"c}) & "] = " & spParam.ParameterName)
+                    lstParams.Add("[" & spParam.ParameterName.Trim(New Char() {"@"c}) & "] = " & spParam.ParameterName)
                 End If
             Next
-            If aListFieldNames.Count > 0 Then
-                strSQLSelect += " WHERE " & Microsoft.VisualBasic.Join(aListFieldNames.ToArray, " AND ")
+            If lstParams.Count > 0 Then
+                strSQLSelect += " WHERE " & Microsoft.VisualBasic.Join(lstParams.ToArray, " AND ")
             End If
             strSQLSelect += " ORDER BY " & strOrderBy
             Using scCommand As New SqlCommand(strSQLSelect, scConnection)
@@ -2635,7 +2635,7 @@ Friend NotInheritable Class clsDbtbRFIDTags
     Friend Shared Function GetRecord(ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As clsDstbRFIDTags
         Dim dstbRFIDTags As clsDstbRFIDTags
         Dim strSQLSelect As String
-        Dim aListFieldNames As New List(Of String)
+        Dim lstParams As New List(Of String)
         Try
             'SQL Select statement
             strSQLSelect = "SELECT [RecordID], [TagID], [Description], [CreatedDate] " & _
@@ -2646,10 +2646,10 @@ Friend NotInheritable Class clsDbtbRFIDTags
                     Throw New ApplicationException("Parameter name missing leading '@'. " & _
                         "Parameter: " & spParam.ParameterName)
                 CheckParameterName(spParam.ParameterName)
-                aListFieldNames.Add("[" & spParam.ParameterName.Trim(New Char() {"@"c}) & "] = " & spParam.ParameterName)
+                lstParams.Add("[" & spParam.ParameterName.Trim(New Char() {"@"c}) & "] = " & spParam.ParameterName)
             Next
-            If aListFieldNames.Count > 0 Then
-                strSQLSelect += " WHERE " & Microsoft.VisualBasic.Join(aListFieldNames.ToArray, " AND ")
+            If lstParams.Count > 0 Then
+                strSQLSelect += " WHERE " & Microsoft.VisualBasic.Join(lstParams.ToArray, " AND ")
             End If
             Using scCommand As New SqlCommand(strSQLSelect, scConnection)
                 scCommand.Parameters.AddRange(aspParams)
@@ -2672,7 +2672,7 @@ Friend NotInheritable Class clsDbtbRFIDTags
     Friend Shared Function GetRecordLike(ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As clsDstbRFIDTags
         Dim dstbRFIDTags As clsDstbRFIDTags
         Dim strSQLSelect As String
-        Dim aListFieldNames As New List(Of String)
+        Dim lstParams As New List(Of String)
         Try
             'SQL Select statement
             strSQLSelect = "SELECT [RecordID], [TagID], [Description], [CreatedDate] " & _
@@ -2684,13 +2684,13 @@ Friend NotInheritable Class clsDbtbRFIDTags
                         "Parameter: " & spParam.ParameterName)
                 CheckParameterName(spParam.ParameterName)
                 If TypeOf spParam.Value Is String Then
-                    aListFieldNames.Add("[" & spParam.ParameterName.Trim(New Char() {"@"c}) & "] LIKE " & spParam.ParameterName)
+                    lstParams.Add("[" & spParam.ParameterName.Trim(New Char() {"@"c}) & "] LIKE " & spParam.ParameterName)
                 Else
-                    aListFieldNames.Add("[" & spParam.ParameterName.Trim(New Char() {"@"c}) & "] = " & spParam.ParameterName)
+                    lstParams.Add("[" & spParam.ParameterName.Trim(New Char() {"@"c}) & "] = " & spParam.ParameterName)
                 End If
             Next
-            If aListFieldNames.Count > 0 Then
-                strSQLSelect += " WHERE " & Microsoft.VisualBasic.Join(aListFieldNames.ToArray, " AND ")
+            If lstParams.Count > 0 Then
+                strSQLSelect += " WHERE " & Microsoft.VisualBasic.Join(lstParams.ToArray, " AND ")
             End If
             Using scCommand As New SqlCommand(strSQLSelect, scConnection)
                 scCommand.Parameters.AddRange(aspParams)
@@ -2751,7 +2751,7 @@ Friend NotInheritable Class clsDbtbRFIDTags
     Friend Shared Function GetDataRow(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams() As SqlParameter) As clsDrtbRFIDTags
         Dim drbRFIDTags As clsDrtbRFIDTags = Nothing
         Dim strSQLSelect As String
-        Dim aListFieldNames As New List(Of String)
+        Dim lstParams As New List(Of String)
         Try
             'SQL Select statement
             strSQLSelect = "SELECT [RecordID], [TagID], [Description], [CreatedDate] " & _
@@ -2762,10 +2762,10 @@ Friend NotInheritable Class clsDbtbRFIDTags
                     Throw New ApplicationException("Parameter name missing leading '@'. " & _
                         "Parameter: " & spParam.ParameterName)
                 CheckParameterName(spParam.ParameterName)
-                aListFieldNames.Add("[" & spParam.ParameterName.Trim(New Char() {"@"c}) & "] = " & spParam.ParameterName)
+                lstParams.Add("[" & spParam.ParameterName.Trim(New Char() {"@"c}) & "] = " & spParam.ParameterName)
             Next
-            If aListFieldNames.Count > 0 Then
-                strSQLSelect += " WHERE " & String.Join(" AND ", aListFieldNames.ToArray)
+            If lstParams.Count > 0 Then
+                strSQLSelect += " WHERE " & String.Join(" AND ", lstParams.ToArray)
             End If
             Using scCommand As New SqlCommand(strSQLSelect, scConnection, stTransaction)
                 ' Both the WHERE text and the parameter values come from the same aspParams, so
@@ -2797,7 +2797,7 @@ Friend NotInheritable Class clsDbtbRFIDTags
     Friend Shared Function GetDataRowLike(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams() As SqlParameter) As clsDrtbRFIDTags
         Dim drbRFIDTags As clsDrtbRFIDTags = Nothing
         Dim strSQLSelect As String
-        Dim aListFieldNames As New List(Of String)
+        Dim lstParams As New List(Of String)
         Try
             'SQL Select statement
             strSQLSelect = "SELECT [RecordID], [TagID], [Description], [CreatedDate] " & _
@@ -2809,13 +2809,13 @@ Friend NotInheritable Class clsDbtbRFIDTags
                         "Parameter: " & spParam.ParameterName)
                 CheckParameterName(spParam.ParameterName)
                 If TypeOf spParam.Value Is String Then
-                    aListFieldNames.Add("[" & spParam.ParameterName.Trim(New Char() {"@"c}) & "] LIKE " & spParam.ParameterName)
+                    lstParams.Add("[" & spParam.ParameterName.Trim(New Char() {"@"c}) & "] LIKE " & spParam.ParameterName)
                 Else
-                    aListFieldNames.Add("[" & spParam.ParameterName.Trim(New Char() {"@"c}) & "] = " & spParam.ParameterName)
+                    lstParams.Add("[" & spParam.ParameterName.Trim(New Char() {"@"c}) & "] = " & spParam.ParameterName)
                 End If
             Next
-            If aListFieldNames.Count > 0 Then
-                strSQLSelect += " WHERE " & String.Join(" AND ", aListFieldNames.ToArray)
+            If lstParams.Count > 0 Then
+                strSQLSelect += " WHERE " & String.Join(" AND ", lstParams.ToArray)
             End If
             Using scCommand As New SqlCommand(strSQLSelect, scConnection, stTransaction)
                 scCommand.Parameters.AddRange(aspParams)
@@ -2931,7 +2931,7 @@ Friend NotInheritable Class clsDbtbRFIDTags
     Friend Shared Function GetDataTable(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams() As SqlParameter) As clsDttbRFIDTags
         Dim dttbRFIDTags As clsDttbRFIDTags
         Dim strSQLSelect As String
-        Dim aListFieldNames As New List(Of String)
+        Dim lstParams As New List(Of String)
         Try
             'SQL Select statement
             strSQLSelect = "SELECT [RecordID], [TagID], [Description], [CreatedDate] " & _
@@ -2942,10 +2942,10 @@ Friend NotInheritable Class clsDbtbRFIDTags
                     Throw New ApplicationException("Parameter name missing leading '@'. " & _
                         "Parameter: " & spParam.ParameterName)
                 CheckParameterName(spParam.ParameterName)
-                aListFieldNames.Add("[" & spParam.ParameterName.Trim(New Char() {"@"c}) & "] = " & spParam.ParameterName)
+                lstParams.Add("[" & spParam.ParameterName.Trim(New Char() {"@"c}) & "] = " & spParam.ParameterName)
             Next
-            If aListFieldNames.Count > 0 Then
-                strSQLSelect += " WHERE " & Microsoft.VisualBasic.Join(aListFieldNames.ToArray, " AND ")
+            If lstParams.Count > 0 Then
+                strSQLSelect += " WHERE " & Microsoft.VisualBasic.Join(lstParams.ToArray, " AND ")
             End If
             Using scCommand As New SqlCommand(strSQLSelect, scConnection, stTransaction)
                 scCommand.Parameters.AddRange(aspParams)
@@ -2968,7 +2968,7 @@ Friend NotInheritable Class clsDbtbRFIDTags
     Friend Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams() As SqlParameter) As clsDttbRFIDTags
         Dim dttbRFIDTags As clsDttbRFIDTags
         Dim strSQLSelect As String
-        Dim aListFieldNames As New List(Of String)
+        Dim lstParams As New List(Of String)
         Try
             CheckOrderBy(strOrderBy)
             'SQL Select statement
@@ -2980,10 +2980,10 @@ Friend NotInheritable Class clsDbtbRFIDTags
                     Throw New ApplicationException("Parameter name missing leading '@'. " & _
                         "Parameter: " & spParam.ParameterName)
                 CheckParameterName(spParam.ParameterName)
-                aListFieldNames.Add("[" & spParam.ParameterName.Trim(New Char() {"@"c}) & "] = " & spParam.ParameterName)
+                lstParams.Add("[" & spParam.ParameterName.Trim(New Char() {"@"c}) & "] = " & spParam.ParameterName)
             Next
-            If aListFieldNames.Count > 0 Then
-                strSQLSelect += " WHERE " & Microsoft.VisualBasic.Join(aListFieldNames.ToArray, " AND ")
+            If lstParams.Count > 0 Then
+                strSQLSelect += " WHERE " & Microsoft.VisualBasic.Join(lstParams.ToArray, " AND ")
             End If
             strSQLSelect += " ORDER BY " & strOrderBy
             Using scCommand As New SqlCommand(strSQLSelect, scConnection, stTransaction)
@@ -3007,7 +3007,7 @@ Friend NotInheritable Class clsDbtbRFIDTags
     Friend Shared Function GetDataTableLike(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams() As SqlParameter) As clsDttbRFIDTags
         Dim dttbRFIDTags As clsDttbRFIDTags
         Dim strSQLSelect As String
-        Dim aListFieldNames As New List(Of String)
+        Dim lstParams As New List(Of String)
         Try
             'SQL Select statement
             strSQLSelect = "SELECT [RecordID], [TagID], [Description], [CreatedDate] " & _
@@ -3019,13 +3019,13 @@ Friend NotInheritable Class clsDbtbRFIDTags
                         "Parameter: " & spParam.ParameterName)
                 CheckParameterName(spParam.ParameterName)
                 If TypeOf spParam.Value Is String Then
-                    aListFieldNames.Add("[" & spParam.ParameterName.Trim(New Char() {"@"c}) & "] LIKE " & spParam.ParameterName)
+                    lstParams.Add("[" & spParam.ParameterName.Trim(New Char() {"@"c}) & "] LIKE " & spParam.ParameterName)
                 Else
-                    aListFieldNames.Add("[" & spParam.ParameterName.Trim(New Char() {"@"c}) & "] = " & spParam.ParameterName)
+                    lstParams.Add("[" & spParam.ParameterName.Trim(New Char() {"@"c}) & "] = " & spParam.ParameterName)
                 End If
             Next
-            If aListFieldNames.Count > 0 Then
-                strSQLSelect += " WHERE " & Microsoft.VisualBasic.Join(aListFieldNames.ToArray, " AND ")
+            If lstParams.Count > 0 Then
+                strSQLSelect += " WHERE " & Microsoft.VisualBasic.Join(lstParams.ToArray, " AND ")
             End If
             Using scCommand As New SqlCommand(strSQLSelect, scConnection, stTransaction)
                 scCommand.Parameters.AddRange(aspParams)
@@ -3048,7 +3048,7 @@ Friend NotInheritable Class clsDbtbRFIDTags
     Friend Shared Function GetDataTableLikeSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams() As SqlParameter) As clsDttbRFIDTags
         Dim dttbRFIDTags As clsDttbRFIDTags
         Dim strSQLSelect As String
-        Dim aListFieldNames As New List(Of String)
+        Dim lstParams As New List(Of String)
         Try
             CheckOrderBy(strOrderBy)
             'SQL Select statement
@@ -3061,13 +3061,13 @@ Friend NotInheritable Class clsDbtbRFIDTags
                         "Parameter: " & spParam.ParameterName)
                 CheckParameterName(spParam.ParameterName)
                 If TypeOf spParam.Value Is String Then
-                    aListFieldNames.Add("[" & spParam.ParameterName.Trim(New Char() {"@"c}) & "] LIKE " & spParam.ParameterName)
+                    lstParams.Add("[" & spParam.ParameterName.Trim(New Char() {"@"c}) & "] LIKE " & spParam.ParameterName)
                 Else
-                    aListFieldNames.Add("[" & spParam.ParameterName.Trim(New Char() {"@"c}) & "] = " & spParam.ParameterName)
+                    lstParams.Add("[" & spParam.ParameterName.Trim(New Char() {"@"c}) & "] = " & spParam.ParameterName)
                 End If
             Next
-            If aListFieldNames.Count > 0 Then
-                strSQLSelect += " WHERE " & Microsoft.VisualBasic.Join(aListFieldNames.ToArray, " AND ")
+            If lstParams.Count > 0 Then
+                strSQLSelect += " WHERE " & Microsoft.VisualBasic.Join(lstParams.ToArray, " AND ")
             End If
             strSQLSelect += " ORDER BY " & strOrderBy
             Using scCommand As New SqlCommand(strSQLSelect, scConnection, stTransaction)
@@ -3200,7 +3200,7 @@ Friend NotInheritable Class clsDbtbRFIDTags
     Friend Shared Function GetDataSet(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams() As SqlParameter) As clsDstbRFIDTags
         Dim dstbRFIDTags As clsDstbRFIDTags
         Dim strSQLSelect As String
-        Dim aListFieldNames As New List(Of String)
+        Dim lstParams As New List(Of String)
         Try
             'SQL Select statement
             strSQLSelect = "SELECT [RecordID], [TagID], [Description], [CreatedDate] " & _
@@ -3211,10 +3211,10 @@ Friend NotInheritable Class clsDbtbRFIDTags
                     Throw New ApplicationException("Parameter name missing leading '@'. " & _
                         "Parameter: " & spParam.ParameterName)
                 CheckParameterName(spParam.ParameterName)
-                aListFieldNames.Add("[" & spParam.ParameterName.Trim(New Char() {"@"c}) & "] = " & spParam.ParameterName)
+                lstParams.Add("[" & spParam.ParameterName.Trim(New Char() {"@"c}) & "] = " & spParam.ParameterName)
             Next
-            If aListFieldNames.Count > 0 Then
-                strSQLSelect += " WHERE " & Microsoft.VisualBasic.Join(aListFieldNames.ToArray, " AND ")
+            If lstParams.Count > 0 Then
+                strSQLSelect += " WHERE " & Microsoft.VisualBasic.Join(lstParams.ToArray, " AND ")
             End If
             Using scCommand As New SqlCommand(strSQLSelect, scConnection, stTransaction)
                 scCommand.Parameters.AddRange(aspParams)
@@ -3238,7 +3238,7 @@ Friend NotInheritable Class clsDbtbRFIDTags
     Friend Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams() As SqlParameter) As clsDstbRFIDTags
         Dim dstbRFIDTags As clsDstbRFIDTags
         Dim strSQLSelect As String
-        Dim aListFieldNames As New List(Of String)
+        Dim lstParams As New List(Of String)
         Try
             CheckOrderBy(strOrderBy)
             'SQL Select statement
@@ -3250,10 +3250,10 @@ Friend NotInheritable Class clsDbtbRFIDTags
                     Throw New ApplicationException("Parameter name missing leading '@'. " & _
                         "Parameter: " & spParam.ParameterName)
                 CheckParameterName(spParam.ParameterName)
-                aListFieldNames.Add("[" & spParam.ParameterName.Trim(New Char() {"@"c}) & "] = " & spParam.ParameterName)
+                lstParams.Add("[" & spParam.ParameterName.Trim(New Char() {"@"c}) & "] = " & spParam.ParameterName)
             Next
-            If aListFieldNames.Count > 0 Then
-                strSQLSelect += " WHERE " & Microsoft.VisualBasic.Join(aListFieldNames.ToArray, " AND ")
+            If lstParams.Count > 0 Then
+                strSQLSelect += " WHERE " & Microsoft.VisualBasic.Join(lstParams.ToArray, " AND ")
             End If
             strSQLSelect += " ORDER BY " & strOrderBy
             Using scCommand As New SqlCommand(strSQLSelect, scConnection, stTransaction)
@@ -3277,7 +3277,7 @@ Friend NotInheritable Class clsDbtbRFIDTags
     Friend Shared Function GetDataSetLike(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams() As SqlParameter) As clsDstbRFIDTags
         Dim dstbRFIDTags As clsDstbRFIDTags
         Dim strSQLSelect As String
-        Dim aListFieldNames As New List(Of String)
+        Dim lstParams As New List(Of String)
         Try
             'SQL Select statement
             strSQLSelect = "SELECT [RecordID], [TagID], [Description], [CreatedDate] " & _
@@ -3289,13 +3289,13 @@ Friend NotInheritable Class clsDbtbRFIDTags
                         "Parameter: " & spParam.ParameterName)
                 CheckParameterName(spParam.ParameterName)
                 If TypeOf spParam.Value Is String Then
-                    aListFieldNames.Add("[" & spParam.ParameterName.Trim(New Char() {"@"c}) & "] LIKE " & spParam.ParameterName)
+                    lstParams.Add("[" & spParam.ParameterName.Trim(New Char() {"@"c}) & "] LIKE " & spParam.ParameterName)
                 Else
-                    aListFieldNames.Add("[" & spParam.ParameterName.Trim(New Char() {"@"c}) & "] = " & spParam.ParameterName)
+                    lstParams.Add("[" & spParam.ParameterName.Trim(New Char() {"@"c}) & "] = " & spParam.ParameterName)
                 End If
             Next
-            If aListFieldNames.Count > 0 Then
-                strSQLSelect += " WHERE " & Microsoft.VisualBasic.Join(aListFieldNames.ToArray, " AND ")
+            If lstParams.Count > 0 Then
+                strSQLSelect += " WHERE " & Microsoft.VisualBasic.Join(lstParams.ToArray, " AND ")
             End If
             Using scCommand As New SqlCommand(strSQLSelect, scConnection, stTransaction)
                 scCommand.Parameters.AddRange(aspParams)
@@ -3319,7 +3319,7 @@ Friend NotInheritable Class clsDbtbRFIDTags
     Friend Shared Function GetDataSetLikeSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams() As SqlParameter) As clsDstbRFIDTags
         Dim dstbRFIDTags As clsDstbRFIDTags
         Dim strSQLSelect As String
-        Dim aListFieldNames As New List(Of String)
+        Dim lstParams As New List(Of String)
         Try
             CheckOrderBy(strOrderBy)
             'SQL Select statement
@@ -3332,13 +3332,13 @@ Friend NotInheritable Class clsDbtbRFIDTags
                         "Parameter: " & spParam.ParameterName)
                 CheckParameterName(spParam.ParameterName)
                 If TypeOf spParam.Value Is String Then
-                    aListFieldNames.Add("[" & spParam.ParameterName.Trim(New Char() {"@"c}) & "] LIKE " & spParam.ParameterName)
+                    lstParams.Add("[" & spParam.ParameterName.Trim(New Char() {"@"c}) & "] LIKE " & spParam.ParameterName)
                 Else
-                    aListFieldNames.Add("[" & spParam.ParameterName.Trim(New Char() {"@"c}) & "] = " & spParam.ParameterName)
+                    lstParams.Add("[" & spParam.ParameterName.Trim(New Char() {"@"c}) & "] = " & spParam.ParameterName)
                 End If
             Next
-            If aListFieldNames.Count > 0 Then
-                strSQLSelect += " WHERE " & Microsoft.VisualBasic.Join(aListFieldNames.ToArray, " AND ")
+            If lstParams.Count > 0 Then
+                strSQLSelect += " WHERE " & Microsoft.VisualBasic.Join(lstParams.ToArray, " AND ")
             End If
             strSQLSelect += " ORDER BY " & strOrderBy
             Using scCommand As New SqlCommand(strSQLSelect, scConnection, stTransaction)
@@ -3419,7 +3419,7 @@ Friend NotInheritable Class clsDbtbRFIDTags
     Friend Shared Function GetRecord(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams() As SqlParameter) As clsDstbRFIDTags
         Dim dstbRFIDTags As clsDstbRFIDTags
         Dim strSQLSelect As String
-        Dim aListFieldNames As New List(Of String)
+        Dim lstParams As New List(Of String)
         Try
             'SQL Select statement
             strSQLSelect = "SELECT [RecordID], [TagID], [Description], [CreatedDate] " & _
@@ -3430,10 +3430,10 @@ Friend NotInheritable Class clsDbtbRFIDTags
                     Throw New ApplicationException("Parameter name missing leading '@'. " & _
                         "Parameter: " & spParam.ParameterName)
                 CheckParameterName(spParam.ParameterName)
-                aListFieldNames.Add("[" & spParam.ParameterName.Trim(New Char() {"@"c}) & "] = " & spParam.ParameterName)
+                lstParams.Add("[" & spParam.ParameterName.Trim(New Char() {"@"c}) & "] = " & spParam.ParameterName)
             Next
-            If aListFieldNames.Count > 0 Then
-                strSQLSelect += " WHERE " & Microsoft.VisualBasic.Join(aListFieldNames.ToArray, " AND ")
+            If lstParams.Count > 0 Then
+                strSQLSelect += " WHERE " & Microsoft.VisualBasic.Join(lstParams.ToArray, " AND ")
             End If
             Using scCommand As New SqlCommand(strSQLSelect, scConnection, stTransaction)
                 scCommand.Parameters.AddRange(aspParams)
@@ -3456,7 +3456,7 @@ Friend NotInheritable Class clsDbtbRFIDTags
     Friend Shared Function GetRecordLike(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams() As SqlParameter) As clsDstbRFIDTags
         Dim dstbRFIDTags As clsDstbRFIDTags
         Dim strSQLSelect As String
-        Dim aListFieldNames As New List(Of String)
+        Dim lstParams As New List(Of String)
         Try
             'SQL Select statement
             strSQLSelect = "SELECT [RecordID], [TagID], [Description], [CreatedDate] " & _
@@ -3468,13 +3468,13 @@ Friend NotInheritable Class clsDbtbRFIDTags
                         "Parameter: " & spParam.ParameterName)
                 CheckParameterName(spParam.ParameterName)
                 If TypeOf spParam.Value Is String Then
-                    aListFieldNames.Add("[" & spParam.ParameterName.Trim(New Char() {"@"c}) & "] LIKE " & spParam.ParameterName)
+                    lstParams.Add("[" & spParam.ParameterName.Trim(New Char() {"@"c}) & "] LIKE " & spParam.ParameterName)
                 Else
-                    aListFieldNames.Add("[" & spParam.ParameterName.Trim(New Char() {"@"c}) & "] = " & spParam.ParameterName)
+                    lstParams.Add("[" & spParam.ParameterName.Trim(New Char() {"@"c}) & "] = " & spParam.ParameterName)
                 End If
             Next
-            If aListFieldNames.Count > 0 Then
-                strSQLSelect += " WHERE " & Microsoft.VisualBasic.Join(aListFieldNames.ToArray, " AND ")
+            If lstParams.Count > 0 Then
+                strSQLSelect += " WHERE " & Microsoft.VisualBasic.Join(lstParams.ToArray, " AND ")
             End If
             Using scCommand As New SqlCommand(strSQLSelect, scConnection, stTransaction)
                 scCommand.Parameters.AddRange(aspParams)
