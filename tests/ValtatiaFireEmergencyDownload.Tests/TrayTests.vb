@@ -129,6 +129,26 @@ Public Class TrayTests
         Assert.False(CBool(GetMember(GetType(mdlStartUp), "m_blnIsDeviceConnected")))
     End Sub
 
+    ' The tray's Settings item: the admin password, then the settings form (handed to
+    ' actOnSettings), closed with Exit.
+    Private Shared Function SettingsWithPassword(Optional ByVal actOnSettings As Action(Of frmSettings) = Nothing) As Func(Of Boolean)
+        Return UiDriver.Modal(Sub() TrayItem("m_settingsMenu").PerformClick(),
+                              Function()
+                                  Dim frm = UiDriver.Find(Of frmAdminPass)()
+                                  If frm Is Nothing Then Return False
+                                  frm.txtPassword.Text = g_AdminPassword
+                                  frm.btnOK.PerformClick()
+                                  Return True
+                              End Function,
+                              Function()
+                                  Dim frm = UiDriver.Find(Of frmSettings)()
+                                  If frm Is Nothing Then Return False
+                                  If actOnSettings IsNot Nothing Then actOnSettings(frm)
+                                  frm.btnExitProgram.PerformClick()
+                                  Return True
+                              End Function)
+    End Function
+
     <Fact>
     Public Sub RFIDReads_BecomeCsvRowsAndTbRFIDLogRows()
         Dim strTag As String = "E200" & Guid.NewGuid().ToString("N").Substring(0, 12).ToUpper()
@@ -147,20 +167,7 @@ Public Class TrayTests
                         Return True
                     End Function,
                     Function() File.Exists(strCsv) AndAlso File.ReadAllLines(strCsv).Length >= 4,
-                    UiDriver.Modal(Sub() TrayItem("m_settingsMenu").PerformClick(),
-                    Function()
-                        Dim frm = UiDriver.Find(Of frmAdminPass)()
-                        If frm Is Nothing Then Return False
-                        frm.txtPassword.Text = g_AdminPassword
-                        frm.btnOK.PerformClick()
-                        Return True
-                    End Function,
-                    Function()
-                        Dim frm = UiDriver.Find(Of frmSettings)()
-                        If frm Is Nothing Then Return False
-                        frm.btnExitProgram.PerformClick()
-                        Return True
-                    End Function),
+                    SettingsWithPassword(),
                     Function()
                         ' The settings round trip opens a new reader, whose tag list starts empty:
                         ' the same read on the same antenna is logged again.
@@ -343,21 +350,7 @@ Public Class TrayTests
                     blnSettingsAfterRefusal = Application.OpenForms.OfType(Of frmSettings).Any()
                     Return True
                 End Function,
-                UiDriver.Modal(Sub() TrayItem("m_settingsMenu").PerformClick(),
-                Function()
-                    Dim frm = UiDriver.Find(Of frmAdminPass)()
-                    If frm Is Nothing Then Return False
-                    frm.txtPassword.Text = g_AdminPassword
-                    frm.btnOK.PerformClick()
-                    Return True
-                End Function,
-                Function()
-                    Dim frm = UiDriver.Find(Of frmSettings)()
-                    If frm Is Nothing Then Return False
-                    blnSettingsOpened = True
-                    frm.btnExitProgram.PerformClick()
-                    Return True
-                End Function))
+                SettingsWithPassword(Sub(frm) blnSettingsOpened = True))
         Assert.Equal("Incorrect password.", strRefusal)
         Assert.True(blnStillOpen)
         Assert.False(blnSettingsAfterRefusal)
