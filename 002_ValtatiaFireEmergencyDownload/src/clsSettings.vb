@@ -116,22 +116,18 @@ Public Class clsSettings
     ''' Any exception is passed on to the caller, so a failed save is not reported as done.
     ''' </summary>
     Public Sub SaveSettings()
-        Try
-            Dim ser As System.Xml.Serialization.XmlSerializer
-            Dim infoSettingsFile As System.IO.FileInfo = New FileInfo(SettingsFile)
-            ' Creates the folder first so opening the stream does not fail on a first run.
-            If infoSettingsFile.Directory.Exists = False Then infoSettingsFile.Directory.Create()
-            ' Create truncates an existing file before serializing, so a failure mid-write can
-            ' leave it incomplete.
-            Using fsSettings As New FileStream(infoSettingsFile.FullName, IO.FileMode.Create)
-                ser = New System.Xml.Serialization.XmlSerializer(GetType(clsSettings))
-                ser.Serialize(fsSettings, Me)
-                fsSettings.Flush()
-                fsSettings.Close()
-            End Using
-        Catch ex As Exception
-            Throw
-        End Try
+        Dim ser As System.Xml.Serialization.XmlSerializer
+        Dim infoSettingsFile As System.IO.FileInfo = New FileInfo(SettingsFile)
+        ' Creates the folder first so opening the stream does not fail on a first run.
+        If infoSettingsFile.Directory.Exists = False Then infoSettingsFile.Directory.Create()
+        ' Create truncates an existing file before serializing, so a failure mid-write can
+        ' leave it incomplete.
+        Using fsSettings As New FileStream(infoSettingsFile.FullName, IO.FileMode.Create)
+            ser = New System.Xml.Serialization.XmlSerializer(GetType(clsSettings))
+            ser.Serialize(fsSettings, Me)
+            fsSettings.Flush()
+            fsSettings.Close()
+        End Using
     End Sub
 
     ''' <summary>
