@@ -6,24 +6,19 @@ Imports System.Data.SqlClient
 Partial Friend NotInheritable Class clsDbJobs
 
   ''' <summary>
-  ''' Throws ArgumentException if any character is not a letter, digit, whitespace, underscore,
-  ''' square bracket, comma or period. Semicolons, quotes, dashes and parentheses are therefore
-  ''' refused, while "[Priority] DESC, [PickupTime]" passes. Letters follow Char rules, so non-ASCII
-  ''' letters also pass. Each key must then pass IsSafeOrderByClause, so a further word such as
-  ''' "Priority DROP" throws too. Nothing is returned unchanged.
+  ''' Throws ArgumentException unless IsSafeOrderByClause accepts the text: letters, digits,
+  ''' whitespace, underscore, square brackets, commas and periods only, making a list of names each
+  ''' with an optional ASC or DESC. So "[Priority] DESC, [PickupTime]" passes, while a semicolon,
+  ''' quote, dash, parenthesis or a further word such as "Priority DROP" throws. Nothing is
+  ''' returned unchanged.
   ''' </summary>
   Private Shared Function CheckOrderBy(
       ByVal strOrderBy As String
       ) As String
     '  Allow only column names, brackets, commas, periods and sort keywords
     '  in an ORDER BY clause.
-    If strOrderBy IsNot Nothing Then
-      For Each ch As Char In strOrderBy
-        If Not (Char.IsLetterOrDigit(ch) OrElse Char.IsWhiteSpace(ch) OrElse "_[],.".IndexOf(ch) >= 0) Then
-          Throw New ArgumentException("Invalid ORDER BY clause: " & strOrderBy)
-        End If
-      Next
-      If Not IsSafeOrderByClause(strOrderBy) Then Throw New ArgumentException("Invalid ORDER BY clause: " & strOrderBy)
+    If strOrderBy IsNot Nothing AndAlso Not IsSafeOrderByClause(strOrderBy) Then
+      Throw New ArgumentException("Invalid ORDER BY clause: " & strOrderBy)
     End If
     Return strOrderBy
   End Function
