@@ -12,6 +12,9 @@ Public Class frmJobQueueDisplay
 
         panMain.Controls.Clear()
 
+        ' Clear the new-jobs flag before the read, so a job added while the tiles are rebuilt
+        ' raises it again and the next tick shows that job.
+        clsDbJobMonitors.UpdateNewJobsStatus(False)
 
         Dim dt As DataTable = GetJobs(String.Empty, String.Empty, String.Empty, False)
 
@@ -19,10 +22,6 @@ Public Class frmJobQueueDisplay
             Dim ucJobQueue As New ucJobQueue(row("ID"))
             panMain.Controls.Add(ucJobQueue)
         Next
-
-        ' Clear the new-jobs flag only after the tiles are rebuilt, so the next tick reacts only
-        ' to jobs that arrive later.
-        clsDbJobMonitors.UpdateNewJobsStatus(False)
 
     End Sub
 

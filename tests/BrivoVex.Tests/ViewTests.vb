@@ -315,6 +315,22 @@ Public Class ViewTests
                     Threading.Thread.Sleep(50)
                 End While
                 Assert.NotNull(Tile(frmDisplay, strCustomer))
+
+                ' Another station adds a job while the display builds its tiles: a later tick shows it.
+                Dim strLate As String = NewTag()
+                Dim ehAdded As ControlEventHandler = Sub(sender, e)
+                                                         RemoveHandler frmDisplay.panMain.ControlAdded, ehAdded
+                                                         InsertJob(strLate, Date.Now.AddHours(1))
+                                                         clsDbJobMonitors.UpdateNewJobsStatus(True)
+                                                     End Sub
+                AddHandler frmDisplay.panMain.ControlAdded, ehAdded
+                clsDbJobMonitors.UpdateNewJobsStatus(True)
+                dtDeadline = Date.Now.AddSeconds(15)
+                While Tile(frmDisplay, strLate) Is Nothing AndAlso Date.Now < dtDeadline
+                    Application.DoEvents()
+                    Threading.Thread.Sleep(50)
+                End While
+                Assert.NotNull(Tile(frmDisplay, strLate))
                 Assert.Equal(clsDbJobs.GetJobs("", "", "", False).Rows.Count, frmDisplay.panMain.Controls.Count)
                 Assert.False(clsDbJobMonitors.HasNewJobs())
             End Using
