@@ -271,7 +271,7 @@ Public Class frmSettings
     Private Sub btnBrowse_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBrowseItem.Click, _
         btnBrowseAccount.Click, btnBrowseCostCentre.Click, btnBrowseFund.Click, btnBrowseProject.Click, _
         btnBrowseReasonCode.Click, btnBrowseReceiptShipTo.Click, btnBrowseValidAccLink.Click, _
-        btnBrowseRequestor.Click, btnBrowseUOM.Click, btnBrowseRFIDLogFolder.Click, btnBrowseAsset.Click, _
+        btnBrowseRequestor.Click, btnBrowseUOM.Click, btnBrowseAsset.Click, _
         btnBrowseAssetStatus.Click, btnBrowseAssetWorkArea.Click, btnBrowseAssetCriticalFactor.Click, _
         btnBrowseAssetCostCenter.Click, btnBrowseAssetCode.Click, btnBrowseAssetLocation.Click, _
         btnBrowseAssetGroupCode.Click, btnBrowseAssetManufacturer.Click, btnBrowseAssetModel.Click, _
@@ -309,9 +309,6 @@ Public Class frmSettings
 
             ElseIf sender Is Me.btnBrowseValidAccLink Then
                 txtValidAccLinkFile.Text = OpenFileDialog1.FileName
-
-            ElseIf sender Is Me.btnBrowseRFIDLogFolder Then
-                txtRFIDLogFolder.Text = OpenFileDialog1.FileName
 
             ElseIf sender Is Me.btnBrowseAsset Then
                 txtAssetFile.Text = OpenFileDialog1.FileName
@@ -351,8 +348,8 @@ Public Class frmSettings
     End Sub
 
     Private Sub btnBrowseBulkLoad_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBrowseStocktake.Click, _
-        btnBrowseLoadRIC.Click, btnBrowseLoadReceipt.Click, btnBrowseAssetFolder.Click
-        ' All four folder buttons share one FolderBrowserDialog; Cancel changes nothing.
+        btnBrowseLoadRIC.Click, btnBrowseLoadReceipt.Click, btnBrowseAssetFolder.Click, btnBrowseRFIDLogFolder.Click
+        ' All five folder buttons share one FolderBrowserDialog; Cancel changes nothing.
         If FolderBrowserDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then
             If sender Is Me.btnBrowseLoadRIC Then
                 txtLoadRICFolder.Text = FolderBrowserDialog1.SelectedPath
@@ -362,6 +359,8 @@ Public Class frmSettings
                 txtStocktakeFolder.Text = FolderBrowserDialog1.SelectedPath
             ElseIf sender Is Me.btnBrowseAssetFolder Then
                 txtAssetFolder.Text = FolderBrowserDialog1.SelectedPath
+            ElseIf sender Is Me.btnBrowseRFIDLogFolder Then
+                txtRFIDLogFolder.Text = FolderBrowserDialog1.SelectedPath
             End If
 
         End If

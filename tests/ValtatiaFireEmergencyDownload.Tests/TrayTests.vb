@@ -412,7 +412,10 @@ Public Class TrayTests
                                  ' Browse for the item list in Mono's own file dialog.
                                  frm.tabControlMain.SelectedTab = frm.tabGeneral
                                  UiDriver.Modal(Sub() frm.btnBrowseItem.PerformClick(), UiDriver.ChooseFile(frm.OpenFileDialog1, strItems))()
-                                 frm.txtRFIDLogFolder.Text = "rfid-after"
+                                 ' The RFID log folder is chosen in the folder dialog.
+                                 frm.tabControlMain.SelectedTab = frm.tabRFID
+                                 frm.FolderBrowserDialog1.SelectedPath = m_strTemp
+                                 UiDriver.Modal(Sub() frm.btnBrowseRFIDLogFolder.PerformClick(), UiDriver.ChooseFolder(frm.FolderBrowserDialog1))()
                                  ' Typed over the stored 0, an edit Mono's NumericUpDown can miss.
                                  frm.numSchedule.Text = "5"
                                  Using objDriver As New UiDriver(Function() UiDriver.CloseMessageBox(strSaved))
@@ -430,7 +433,7 @@ Public Class TrayTests
         Assert.Contains("Saved successfully!", strSaved)
         Dim objSaved As clsSettings = clsSettings.LoadSettings()
         Assert.Equal(strItems, objSaved.ItemFile)
-        Assert.Equal("rfid-after", objSaved.RFIDLogFolder)
+        Assert.Equal(m_strTemp, objSaved.RFIDLogFolder)
         Assert.Equal(5, objSaved.SyncDataInMinutes)
         Assert.Equal("127.0.0.1", objSaved.RFIDDeviceHost)
         Assert.Equal(2, objSaved.RFIDAntenna1TransmitPowerIndex)

@@ -141,6 +141,15 @@ Friend Class UiDriver
                End Function
     End Function
 
+    ' A step in Mono's own folder dialog: press OK on the folder it opened at.
+    Friend Shared Function ChooseFolder(ByVal dlg As FolderBrowserDialog) As Func(Of Boolean)
+        Return Function()
+                   If Not DirectCast(GetMember(dlg, "form"), Form).Visible Then Return False
+                   DirectCast(GetMember(dlg, "okButton"), Button).PerformClick()
+                   Return True
+               End Function
+    End Function
+
     ' Mono's MessageBox is a form of its own; its text is the message.
     Friend Shared Function CloseMessageBox(ByRef strMessage As String) As Boolean
         Dim frm As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.Visible AndAlso f.GetType.Name = "MessageBoxForm")
