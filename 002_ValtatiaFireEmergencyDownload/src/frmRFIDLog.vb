@@ -237,7 +237,7 @@ Public Class frmRFIDLog
     End Sub
 
     Private Sub dgItem_InitializeLayout(sender As Object, e As Infragistics.Win.UltraWinGrid.InitializeLayoutEventArgs) Handles dgItem.InitializeLayout
-        e.Layout.Bands(0).Columns("EventTimestamp").Format = "dd-MM-yyyy hh:mm:ss:fff"
+        e.Layout.Bands(0).Columns("EventTimestamp").Format = "dd-MM-yyyy HH:mm:ss:fff"
     End Sub
 
     Private Sub ImportItemToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ImportItemToolStripMenuItem.Click

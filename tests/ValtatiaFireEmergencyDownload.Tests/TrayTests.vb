@@ -198,9 +198,9 @@ Public Class TrayTests
         Dim strTag As String = "LOG" & Guid.NewGuid().ToString("N").Substring(0, 10)
         clsDbtbRFIDTags.Insert(strTag, "Breathing apparatus", Date.Now)
         clsDbtbRFIDLog.Insert(Date.Now, strTag, "1", "-40")
-        clsDbtbRFIDLog.Insert(Date.Today.AddDays(-3).AddHours(9), strTag, "2", "-41")
+        clsDbtbRFIDLog.Insert(Date.Today.AddDays(-3).AddHours(14).AddMinutes(5), strTag, "2", "-41")
         Dim strXls As String = Path.Combine(m_strTemp, "log.xls")
-        Dim intToday, intFrom3DaysAgo As Integer, strDescription As String = Nothing, strSaved As String = Nothing
+        Dim intToday, intFrom3DaysAgo As Integer, strDescription As String = Nothing, strSaved As String = Nothing, strShown As String = Nothing
         Dim funTagRows = Function(frm As frmRFIDLog) frm.dgItem.Rows.Cast(Of Infragistics.Win.UltraWinGrid.UltraGridRow).Where(Function(r) CStr(r.Cells("TagID").Value) = strTag).ToList()
         RunMain(UiDriver.Modal(Sub() TrayItem("m_RFIDMenu").PerformClick(),
                 Function()
@@ -211,6 +211,7 @@ Public Class TrayTests
                     frm.dtpStartDate.Value = Date.Today.AddDays(-3)
                     frm.btnSearch.PerformClick()
                     intFrom3DaysAgo = funTagRows(frm).Count
+                    strShown = CStr(CType(frm.dgItem, DataGridView).Rows(funTagRows(frm).Single(Function(r) CDate(r.Cells("EventTimestamp").Value) < Date.Today).Index).Cells("EventTimestamp").FormattedValue)
                     Using objDriver As New UiDriver(Function() UiDriver.CloseMessageBox(strSaved))
                         CallMember(frm, "ExportToExcel", strXls)
                         objDriver.AssertDone()
@@ -221,6 +222,7 @@ Public Class TrayTests
         Assert.Equal(1, intToday)
         Assert.Equal("Breathing apparatus", strDescription)
         Assert.Equal(2, intFrom3DaysAgo)
+        Assert.StartsWith(Date.Today.AddDays(-3).ToString("dd-MM-yyyy") & " 14:05:00", strShown)
         Assert.Contains("Saved Successfully!", strSaved)
         Using fs As New FileStream(strXls, FileMode.Open, FileAccess.Read)
             Dim sh = New HSSFWorkbook(fs).GetSheetAt(0)
