@@ -88,7 +88,7 @@ Partial Module mdlStartUp
                 If x_rapi.DeviceFileExists(strSourceFile) Then
                     ' The timestamp in the target name keeps a file from this sync from replacing
                     ' an earlier LoadRic file on the share.
-                    Dim strTargetFile As String = g_strBulkLoadRICFolder & "\LoadRic_" & Date.Now.ToString("ddMMyyyhhmmssfff") & ".csv"
+                    Dim strTargetFile As String = g_strBulkLoadRICFolder & "\LoadRic_" & Date.Now.ToString("ddMMyyyHHmmssfff") & ".csv"
                     Dim tokenHandle As IntPtr = New IntPtr(0)
 
                     ' LOGON32_LOGON_NEW_CREDENTIALS applies these credentials only to outbound
@@ -122,7 +122,7 @@ Partial Module mdlStartUp
 
                 strSourceFile = g_strDeviceLoadReceiptDir & "\LoadReceipt.csv"
                 If x_rapi.DeviceFileExists(strSourceFile) Then
-                    Dim strTargetFile As String = g_strBulkLoadReceiptFolder & "\LoadReceipt_" & Date.Now.ToString("ddMMyyyhhmmssfff") & ".csv"
+                    Dim strTargetFile As String = g_strBulkLoadReceiptFolder & "\LoadReceipt_" & Date.Now.ToString("ddMMyyyHHmmssfff") & ".csv"
                     Dim tokenHandle As IntPtr = New IntPtr(0)
 
                     If clsMethods.LogonUser(g_strBulkLoadUser, g_strBulkLoadDomain, g_strBulkLoadPass, clsMethods.LOGON32_LOGON_NEW_CREDENTIALS, clsMethods.LOGON32_PROVIDER_DEFAULT, tokenHandle) Then
@@ -188,7 +188,7 @@ Partial Module mdlStartUp
                                         Dim objFile As OpenNETCF.Desktop.Communication.FileInformation = objFileList.Item(i)
                                         ' Replace removes every case-sensitive ".csv" in the name, so
                                         ' "AST01.csv" becomes "AST01_" plus the stamp plus ".csv".
-                                        Dim strTargetFile As String = g_strBulkLoadAssetFolder & "\" & objFile.FileName.Replace(".csv", "") & "_" & Date.Now.ToString("ddMMyyyhhmmssfff") & ".csv"
+                                        Dim strTargetFile As String = g_strBulkLoadAssetFolder & "\" & objFile.FileName.Replace(".csv", "") & "_" & Date.Now.ToString("ddMMyyyHHmmssfff") & ".csv"
                                         strSourceFile = g_strDeviceAssetDir & "\" & objFile.FileName
                                         ' True allows replacing an existing file of the same name on the
                                         ' share.
