@@ -2993,11 +2993,9 @@ Friend NotInheritable Class clsDbJobBoardStatus
 		' The pattern allows only a comma-separated list of column names, each optionally in
 		' brackets, dotted and followed by ASC or DESC. So "RemainHours DESC, [Name]" passes, while
 		' a quote, semicolon, dash, parenthesis, '@' or a further word such as "Name DROP" throws
-		' before any SQL is built. Nothing skips the check, and so does an empty string, because the
-		' list is optional. Column names are not checked against the table, so an unknown column
-		' only fails at the server.
-		Const strTerm As String = "\[?\w+\]?(\.\[?\w+\]?)*(\s+(ASC|DESC))?"
-		If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "^\s*(" & strTerm & "(\s*,\s*" & strTerm & ")*)?\s*$", RegexOptions.IgnoreCase) Then
+		' before any SQL is built. Nothing, an empty and a blank string skip the check. Column names
+		' are not checked against the table, so an unknown column only fails at the server.
+		If Not String.IsNullOrWhiteSpace(strOrderBy) AndAlso Not clsDbJobMonitors.IsOrderByList(strOrderBy) Then
 			Throw New System.ApplicationException("Invalid sort expression: " & strOrderBy)
 		End If
 	End Sub

@@ -4217,14 +4217,8 @@ Friend NotInheritable Class clsDbJobMonitors
   ''' <returns>The unchanged sort expression.</returns>
   ''' <remarks></remarks>
   Private Shared Function ValidateOrderBy(ByVal strOrderBy As String) As String
-    ' Each term is one column name, optionally in brackets and optionally dotted, followed by an
-    ' optional ASC or DESC. For example "[Name] DESC, IsValid" passes, while "Name)" or "Name DESC
-    ' NULLS" fails.
-    Const strTerm As String = "\[?\w+\]?(\.\[?\w+\]?)*(\s+(ASC|DESC))?"
-    ' The whole string must be such terms separated by commas, with only whitespace around them.
-    ' An empty or blank string fails because a term needs at least one word character. IgnoreCase
-    ' lets "asc" and "Desc" through. Nothing skips the check and is returned as it came.
-    If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "^\s*" & strTerm & "(\s*,\s*" & strTerm & ")*\s*$", RegexOptions.IgnoreCase) Then
+    ' Nothing skips the check and is returned as it came.
+    If strOrderBy IsNot Nothing AndAlso Not IsOrderByList(strOrderBy) Then
       ' The sort expression is pasted into the statement text rather than sent as a parameter.
       ' This check is therefore the only limit on what follows ORDER BY. Inside the callers' Try
       ' blocks this exception comes back wrapped in ApplicationException.
@@ -4233,6 +4227,21 @@ Friend NotInheritable Class clsDbJobMonitors
     ' The accepted text is not rewritten. Column names are not checked against the table, so an
     ' unknown column fails only at the server.
     Return strOrderBy
+  End Function
+
+  ''' <summary>
+  ''' True when strOrderBy is a list of sort terms. The JobBoardStatus and PaintMixers sort checks
+  ''' use it too.
+  ''' </summary>
+  Friend Shared Function IsOrderByList(ByVal strOrderBy As String) As Boolean
+    ' Each term is one column name, optionally in brackets and optionally dotted, followed by an
+    ' optional ASC or DESC. For example "[Name] DESC, IsValid" passes, while "Name)" or "Name DESC
+    ' NULLS" fails.
+    Const strTerm As String = "\[?\w+\]?(\.\[?\w+\]?)*(\s+(ASC|DESC))?"
+    ' The whole string must be such terms separated by commas, with only whitespace around them.
+    ' An empty or blank string fails because a term needs at least one word character. IgnoreCase
+    ' lets "asc" and "Desc" through.
+    Return Regex.IsMatch(strOrderBy, "^\s*" & strTerm & "(\s*,\s*" & strTerm & ")*\s*$", RegexOptions.IgnoreCase)
   End Function
 
 #End Region

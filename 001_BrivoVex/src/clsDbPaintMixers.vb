@@ -10,8 +10,7 @@ Friend NotInheritable Class clsDbPaintMixers
    Private Shared Function SafeOrderBy(ByVal strOrderBy As String) As String
       ' Null or empty skips the check and is returned unchanged. The Sort callers would then end
       ' their statement with a bare "ORDER BY ", so they need a non-empty expression.
-      Const strTerm As String = "\[?\w+\]?(\.\[?\w+\]?)*(\s+(ASC|DESC))?"
-      If Not String.IsNullOrEmpty(strOrderBy) AndAlso Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, "^\s*" & strTerm & "(\s*,\s*" & strTerm & ")*\s*$", System.Text.RegularExpressions.RegexOptions.IgnoreCase) Then
+      If Not String.IsNullOrEmpty(strOrderBy) AndAlso Not clsDbJobMonitors.IsOrderByList(strOrderBy) Then
          ' This throw happens inside the calling method's Try, so the caller receives it wrapped
          ' again in that method's own ApplicationException.
          Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
