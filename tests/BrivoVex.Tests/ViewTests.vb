@@ -118,6 +118,16 @@ Public Class ViewTests
     Private Shared Function Tile(ByVal frm As frmJobQueueDisplay, ByVal strCustomer As String) As ucJobQueue
         Return frm.panMain.Controls.OfType(Of ucJobQueue).SingleOrDefault(Function(uc) uc.lblCustomer.Text = strCustomer)
     End Function
+
+    ''' <summary>Lets the display's timer run until the customer's tile shows, for at most 15 seconds.</summary>
+    Private Shared Function WaitForTile(ByVal frm As frmJobQueueDisplay, ByVal strCustomer As String) As ucJobQueue
+        Dim dtDeadline As Date = Date.Now.AddSeconds(15)
+        While Tile(frm, strCustomer) Is Nothing AndAlso Date.Now < dtDeadline
+            Application.DoEvents()
+            Threading.Thread.Sleep(50)
+        End While
+        Return Tile(frm, strCustomer)
+    End Function
 #End Region
 
     <Fact>
@@ -309,12 +319,7 @@ Public Class ViewTests
                 AddJobThroughView(Host(Of frmJobView)("Jobs"), strCustomer, Date.Now.AddHours(1))
 
                 ' The display's 1-second poll sees HasNewJobs and rebuilds every tile.
-                Dim dtDeadline As Date = Date.Now.AddSeconds(15)
-                While Tile(frmDisplay, strCustomer) Is Nothing AndAlso Date.Now < dtDeadline
-                    Application.DoEvents()
-                    Threading.Thread.Sleep(50)
-                End While
-                Assert.NotNull(Tile(frmDisplay, strCustomer))
+                Assert.NotNull(WaitForTile(frmDisplay, strCustomer))
 
                 ' Another station adds a job while the display builds its tiles: a later tick shows it.
                 Dim strLate As String = NewTag()
@@ -325,12 +330,7 @@ Public Class ViewTests
                                                      End Sub
                 AddHandler frmDisplay.panMain.ControlAdded, ehAdded
                 clsDbJobMonitors.UpdateNewJobsStatus(True)
-                dtDeadline = Date.Now.AddSeconds(15)
-                While Tile(frmDisplay, strLate) Is Nothing AndAlso Date.Now < dtDeadline
-                    Application.DoEvents()
-                    Threading.Thread.Sleep(50)
-                End While
-                Assert.NotNull(Tile(frmDisplay, strLate))
+                Assert.NotNull(WaitForTile(frmDisplay, strLate))
                 Assert.Equal(clsDbJobs.GetJobs("", "", "", False).Rows.Count, frmDisplay.panMain.Controls.Count)
                 Assert.False(clsDbJobMonitors.HasNewJobs())
             End Using
